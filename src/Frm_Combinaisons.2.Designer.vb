@@ -1,0 +1,50 @@
+Partial Class Frm_Combinaisons
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmd_Precedent As System.Windows.Forms.Button
+    Friend WithEvents cmd_Annuler As System.Windows.Forms.Button
+    Friend WithEvents cmd_Valider As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents Tab_ELU As System.Windows.Forms.TabPage
+    Friend WithEvents Tab_ELS As System.Windows.Forms.TabPage
+    Friend WithEvents Tab_ELC As System.Windows.Forms.TabPage
+    Friend WithEvents grp_ELUCustom As System.Windows.Forms.GroupBox
+    Friend WithEvents grp_ELUReglementaires As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_ELUCombinaison02 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELUCombinaison01 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELUCombinaison04 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELUCombinaison03 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELUCombinaison06 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELUCombinaison05 As System.Windows.Forms.CheckBox
+    Friend WithEvents img_ELU_Eq01 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELU_Eq04 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELU_Eq03 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELU_Eq02 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELU_Eq06 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELU_Eq05 As System.Windows.Forms.PictureBox
+    Friend WithEvents txt_ELU05_GQ2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ELU05_GQ1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELU05_Q1 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELU05_GG As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELU05_G As System.Windows.Forms.Label
+    Friend WithEvents etq_ELU05_Q2 As System.Windows.Forms.Label
+    Friend WithEvents etq_ELU06_Q2 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELU06_GQ2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ELU06_GQ1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELU06_Q1 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELU06_GG As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELU06_G As System.Windows.Forms.Label
+    Friend WithEvents Err_GGELU05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ1ELU05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ2ELU05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GGELU06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ1ELU06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ2ELU06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents HelpProvider As System.Windows.Forms.HelpProvider
+    Friend WithEvents grp_ELSCustom As System.Windows.Forms.GroupBox
+    Friend WithEvents etq_ELS06_Q2 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELS06_GQ2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ELS06_GQ1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELS06_Q1 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELS06_GG As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class Frm_Combinaisons
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents etq_ELS06_G As System.Windows.Forms.Label
+    Friend WithEvents etq_ELS05_Q2 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELS05_GQ2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ELS05_GQ1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELS05_Q1 As System.Windows.Forms.Label
+    Friend WithEvents txt_ELS05_GG As System.Windows.Forms.TextBox
+    Friend WithEvents etq_ELS05_G As System.Windows.Forms.Label
+    Friend WithEvents img_ELS_Eq06 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELS_Eq05 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_ELSCombinaison06 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELSCombinaison05 As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_ELSReglementaires As System.Windows.Forms.GroupBox
+    Friend WithEvents img_ELS_Eq04 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELS_Eq03 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELS_Eq02 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_ELS_Eq01 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_ELSCombinaison04 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELSCombinaison03 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELSCombinaison02 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_ELSCombinaison01 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Err_GGELS05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ1ELS05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ2ELS05 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GGELS06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ1ELS06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GQ2ELS06 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Tab_Feu As System.Windows.Forms.TabPage
+    Friend WithEvents Grp_FeuReglementaires As System.Windows.Forms.GroupBox
+    Friend WithEvents img_Feu_Eq03 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_Feu_Eq02 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_Feu_Eq01 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FeuCombinaison03 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FeuCombinaison02 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FeuCombinaison01 As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_FeuCustom As System.Windows.Forms.GroupBox
+    Friend WithEvents etq_Feu05_Q2 As System.Windows.Forms.Label
+    Friend WithEvents txt_Feu05_GQ2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Feu05_GQ1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_Feu05_Q1 As System.Windows.Forms.Label
+    Friend WithEvents txt_Feu05_GG As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class Frm_DecoupeLWO
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmd_Precedent As System.Windows.Forms.Button
+    Friend WithEvents cmd_Annuler As System.Windows.Forms.Button
+    Friend WithEvents cmd_Valider As System.Windows.Forms.Button
+    Friend WithEvents grp_Draw As System.Windows.Forms.GroupBox
+    Friend WithEvents img_Dessin As System.Windows.Forms.PictureBox
+    Friend WithEvents txt_Cotation As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ToolsMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip_RepGauche As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_RepDroite As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FirstSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip_Ajoute As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_Supprime As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip_Magnetik As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_Modify As System.Windows.Forms.ToolStripButton
+    Friend WithEvents etq_Espion As System.Windows.Forms.Label
+    Friend WithEvents Pan_Ouverture As System.Windows.Forms.Panel
+    Friend WithEvents txt_Excentrement As System.Windows.Forms.TextBox
+    Friend WithEvents txt_xPos As System.Windows.Forms.TextBox
+    Friend WithEvents etq_Unit_xPos As System.Windows.Forms.Label
+    Friend WithEvents txt_Largeur As System.Windows.Forms.TextBox
+    Friend WithEvents txt_HauteurDiametre As System.Windows.Forms.TextBox
+    Friend WithEvents cmd_OuvAnnuler As System.Windows.Forms.Button
+    Friend WithEvents cmd_OuvAppliquer As System.Windows.Forms.Button
+    Friend WithEvents etq_UnitLargeur As System.Windows.Forms.Label
+    Friend WithEvents etq_UnitHauteurDiametre As System.Windows.Forms.Label
+    Friend WithEvents etq_UnitExcentricite As System.Windows.Forms.Label
+    Friend WithEvents cmb_Shape As System.Windows.Forms.ComboBox
+    Friend WithEvents etq_Shape As System.Windows.Forms.Label
+    Friend WithEvents etq_Largeur As System.Windows.Forms.Label
+    Friend WithEvents etq_HauteurDiametre As System.Windows.Forms.Label
+    Friend WithEvents etq_Excentrement As System.Windows.Forms.Label
+    Friend WithEvents etq_xPos As System.Windows.Forms.Label
+    Friend WithEvents etq_Unites As System.Windows.Forms.Label
+    Friend WithEvents err_Cotation As System.Windows.Forms.ErrorProvider
+    Friend WithEvents etq_Information As System.Windows.Forms.Label
+    Friend WithEvents etq_TitrePan As System.Windows.Forms.Label
+    Friend WithEvents Err_PanXpos As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_PanExcent As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_PanHD As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_PanLargeur As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ToolStrip_EtqUnit As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStrip_CmbUnites As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStrip_EtqSingulier As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStrip_CmbSingulier As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStrip_BtnAfficheDimensions As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_BtnAfficheEntraxes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_BtnAfficheMontants As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,56 @@
+Partial Class Frm_GammaFactors
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grp_Charges As System.Windows.Forms.GroupBox
+    Friend WithEvents cmd_Precedent As System.Windows.Forms.Button
+    Friend WithEvents cmd_Annuler As System.Windows.Forms.Button
+    Friend WithEvents cmd_Valider As System.Windows.Forms.Button
+    Friend WithEvents grp_Resistances As System.Windows.Forms.GroupBox
+    Friend WithEvents HelpProvider As System.Windows.Forms.HelpProvider
+    Friend WithEvents grp_Entete As System.Windows.Forms.GroupBox
+    Friend WithEvents etq_Entete As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaQ As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaGInf As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaGSup As System.Windows.Forms.TextBox
+    Friend WithEvents etq_EgalM1 As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaM1 As System.Windows.Forms.TextBox
+    Friend WithEvents etq_EgalM0 As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaM0 As System.Windows.Forms.TextBox
+    Friend WithEvents grp_Outils As System.Windows.Forms.GroupBox
+    Friend WithEvents etq_Rinit As System.Windows.Forms.Label
+    Friend WithEvents chk_SetAsDefaut As System.Windows.Forms.CheckBox
+    Friend WithEvents cmd_ReInit As System.Windows.Forms.Button
+    Friend WithEvents Err_GammaGSup As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GammaGInf As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GammaQ As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GammaM0 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Err_GammaM1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents grp_Accompagnement As System.Windows.Forms.GroupBox
+    Friend WithEvents img_Psi0 As System.Windows.Forms.PictureBox
+    Friend WithEvents txt_Q1Psi0 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q2Psi1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q1Psi1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q2Psi0 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q2Psi2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Q1Psi2 As System.Windows.Forms.TextBox
+    Friend WithEvents img_Psi2 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_Psi1 As System.Windows.Forms.PictureBox
+    Friend WithEvents etq_Q2 As System.Windows.Forms.Label
+    Friend WithEvents etq_Q1 As System.Windows.Forms.Label
+    Friend WithEvents etq_PsiDefaut As System.Windows.Forms.Label
+    Friend WithEvents img_GammaM0 As System.Windows.Forms.PictureBox
+    Friend WithEvents img_GammaMFeu As System.Windows.Forms.PictureBox
+    Friend WithEvents etq_EgalMFeu As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaMFeu As System.Windows.Forms.TextBox
+    Friend WithEvents img_GammaV As System.Windows.Forms.PictureBox
+    Friend WithEvents etq_EgalV As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaV As System.Windows.Forms.TextBox
+    Friend WithEvents img_GammaC As System.Windows.Forms.PictureBox
+    Friend WithEvents etq_EgalC As System.Windows.Forms.Label
+    Friend WithEvents txt_GammaC As System.Windows.Forms.TextBox
+End Class
