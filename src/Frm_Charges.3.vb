@@ -1,7 +1,6 @@
 Partial Public Class Frm_Charges
     Inherits System.Windows.Forms.Form
 
-    Private xRegle As Double                                                    ' Condition de normalitÈ avec regle de trois (double clic expansion)
 
     ''' <summary>
     ''' Builds the window state for tabPoutres(iPoutreEnCours), and the order of steps matters.

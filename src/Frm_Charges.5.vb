@@ -4,9 +4,6 @@ Partial Public Class Frm_Charges
 
 #Region "Déclarations"
 
-    Private lShear As Boolean       'Indique si Affichage Efforts Tranchants activé
-    Private lNormal As Boolean      'Indique si Affichage Efforts Normaux activé
-    Private lDiagramme As Boolean   'Indique si Affichage Diagrammes est activé
 
     'Diagrammes
 

@@ -12,7 +12,6 @@ Partial Public Class Frm_Charges
     ''' Selects which end of the load matching iLineic is highlighted: 0 for the first end, 1 for
     ''' the second.
     ''' </summary>
-    Private iLineicG As Integer
 
     'AFFICHAGE
 

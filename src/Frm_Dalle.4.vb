@@ -7,7 +7,6 @@ Partial Public Class Frm_Dalle
     ''' Fraction of half the flange width used by DrawBacContinuity as the half-gap when the deck is
     ''' split over the beam. With Bf = 0.2 the gap runs from -0.08 to 0.08.
     ''' </summary>
-    Private Const ZONESPACINGMAX As Double = 0.8 'Max global spacing along studs direction
 
 #Region "Gestion Autres options"
 

@@ -7,11 +7,6 @@ Partial Public Class Frm_Dalle
     ''' Every limit here is in SI units; the handlers divide it by the current unit factor before
     ''' comparing it with the typed value, which is in display units.
     ''' </summary>
-    Private Const EPMAX As Double = 10 'epaisseur max de la dalle beton (m)
-    Private Const DENSITEMAX As Double = 2500 '(kg/m3)
-    Private Const RETRAITMIN As Double = 200 '(micro deformations)
-    Private Const RETRAITMAX As Double = 500 '(micro deformations)
-    Private Const FYMAX As Double = 1000 'Limite elastique max de l'acier (MPa)
 
 #End Region
 

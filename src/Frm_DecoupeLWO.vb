@@ -246,27 +246,6 @@ Partial Public Class Frm_DecoupeLWO
     Dim lDupEnCours As Boolean = False
     Dim DeltaDupLoc As Single
 
-    ''' <summary>
-    ''' struc_ZoneCote is a value type, so ZoneCotes(i) returns a copy. To change a field, read the
-    ''' item into a variable, change it, and store it back in ZoneCotes(i). Assigning a field on
-    ''' ZoneCotes(i) directly does not compile.
-    ''' </summary>
-    Friend Structure struc_ZoneCote
-        ''' <summary>
-        ''' In a new struc_ZoneCote the three cell indices are 0, not -1, so an unset entry looks as
-        ''' if it points at the first cell.
-        ''' </summary>
-        Dim iCellOri As Integer
-        Dim type As Integer 'Ent=1, Mont=2
-        Dim iCellDeb As Integer
-        Dim iCellFin As Integer
-        Dim yCot As Single
-        ''' <summary>
-        ''' Both cotation strings are Nothing in a new structure.
-        ''' </summary>
-        Dim cotation_mm As String
-        Dim cotation_usr As String
-    End Structure
 
     ''' <summary>
     ''' This list is created empty for each form instance.

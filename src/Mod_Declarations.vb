@@ -11,7 +11,7 @@ Imports System.Drawing.Drawing2D
 ''' qualification. Field initialisers run once, in the order they are written, so a field that reads
 ''' another field must stay below it.
 ''' </summary>
-Module Mod_Declarations
+Public Module Mod_Declarations
 
 #Region "Declarations pour géometrie ACB"
 

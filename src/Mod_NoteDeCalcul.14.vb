@@ -9,8 +9,6 @@ Partial Module Mod_NoteDeCalcul
 	''' Row height passed to InitialiseLigne for data rows; the two header rows of each table use
 	''' the taller HLIGNEENTETE instead.
 	''' </summary>
-	Private Const HLIGNE As Single = 1.4!
-	Private Const HLIGNEENTETE As Single = 1.8!
 	
 	''' <summary>
 	''' Prints one row per opening with the slab, top-chord and bottom-chord axial and shear forces

@@ -6,7 +6,6 @@ Partial Module Mod_NoteDeCalcul
     ''' The same height is passed to every InitialiseLigne call below, so section header rows and
     ''' check rows are all drawn at one height.
     ''' </summary>
-    Private Const HLIGNE As Single = 1.4F
 
 #End Region
 

@@ -6,8 +6,6 @@ Imports System.Collections.Generic
 
 Partial Module Mod_NoteDeCalcul
 
-    Private Const HLIGNE As Single = 1.4!
-    Private Const HLIGNEENTETE As Single = 1.8!
 
     ''' <summary>
     ''' Starts a 15-style table and writes its three-cell header row (widths 7, 10 and 10, total

@@ -1,7 +1,5 @@
 Imports System.Math
 Partial Module Mod_NoteDeCalcul
-    Private Const DTABE1 As String = "\T48" & "=" & "\T51"
-    Private Const DTABE2 As String = "\T73" & "=" & "\T76"
 
 #Region "IMPRESSION DES NOTES DE CALCUL"
 

@@ -4,7 +4,6 @@ Partial Module Mod_NoteDeCalcul
     ''' Joins "\T48", "=" and "\T51". The opening checks below write this same sequence inline
     ''' between a symbol and its value.
     ''' </summary>
-    Private Const DTABE1 As String = "\T48" & "=" & "\T51"
 
 #Region "ULS verifications"
 

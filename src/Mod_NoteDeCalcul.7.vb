@@ -4,8 +4,6 @@ Partial Module Mod_NoteDeCalcul
     ''' Row heights passed to InitialiseLigne: HLIGNE for value rows, HLIGNEENTETE for the taller
     ''' header rows.
     ''' </summary>
-    Private Const HLIGNE As Single = 1.4F
-    Private Const HLIGNEENTETE As Single = 1.8F
 
     ''' <summary>
     ''' Writes one wide table with a gross-section row and then one row per web opening, each

@@ -8,11 +8,9 @@ Partial Module Mod_NoteDeCalcul
     ''' Row height for the body rows of the lateral restraint table; the page-fit check in
     ''' EditionMaintienLateral uses the same 1.4 value.
     ''' </summary>
-    Private Const HLIGNE As Single = 1.4F
     ''' <summary>
     ''' Row height for the header row of the lateral restraint table.
     ''' </summary>
-    Private Const HLIGNEENTETE As Single = 1.8F
 
 #End Region
 
