@@ -14,11 +14,16 @@ Partial Public Class Cls_Beam
         SemelleSupHorizontale
         SemelleInfHorizontale
     End Enum
-    Public Enum Enu_TypeBeam
-        HauteurConstante
-        HauteurVariableMonoPente
-        HauteurVariableBiPente
-        PoutreCourbe
+    Public Enum Enu_TypeBeam As Short
+        HauteurConstante = 1
+        HauteurVariableMonoPente = 2
+        HauteurVariableBiPente = 3
+        PoutreCourbe = 4
+        PoutreMixte = 5
+        SmartBeam = 6
+        SmartBeamMixte = 7
+        LWOAcier = 8
+        LWOMixte = 9
     End Enum
     Public Enum Enu_Supports
         BiAppuyee

@@ -1008,13 +1008,12 @@ Public Class Cls_Section
     ''' so those types get at most 0. The result is capped by ValCrit90TW*Tw when that criterion is
     ''' on, then by DIAMETREMAXI.
     ''' </summary>
-    Public Function DiametreMax(ByVal TypePoutre As TYPEPOUTRE, ByVal Alpha As Double) As Double
+    Public Function DiametreMax(ByVal TypePoutre As Short, ByVal Alpha As Double) As Double
         'Done - 03/10/2013
         Dim Delta As Double
         Dim DiamMaxi As Double
         Select Case TypePoutre
-            Case TYPEPOUTRE.CellularBeam, _
-                  TYPEPOUTRE.ParallelChordLatticedGirder, TYPEPOUTRE.SimpleLatticedGirder
+            Case BeamConst.POUTREDROITE To BeamConst.SMARTBEAMMIXTE
                 Dim MaxDecoupeA_Ctreillis = Math.Max(Mod_Declarations.DecoupeC + Tf, _
                                                      Mod_Declarations.DecoupeA + Rc + Tf)
                 Dim DecoupeB_Ctreillis = Mod_Declarations.DecoupeB
@@ -1063,7 +1062,7 @@ Public Class Cls_Section
     ''' it also takes the smaller root of the quadratic used in DiametreMax. The asymmetric beam
     ''' case is empty, so only the floor applies to it.
     ''' </summary>
-    Public Function DiametreMin(ByVal TypePoutre As TYPEPOUTRE, ByVal Alpha As Double) As Double
+    Public Function DiametreMin(ByVal TypePoutre As Short, ByVal Alpha As Double) As Double
         'Done - 03/10/2013
         Dim Delta As Double
         Dim DiamMini As Double
@@ -1071,10 +1070,7 @@ Public Class Cls_Section
         MacroDiametreMin = Math.Max(DIAMETREMINI, WMONTANTMINI / (ALPHAMAXI - 1))
         MacroDiametreMin = Math.Max(MacroDiametreMin, WMONTANTMINI + 2 * DecoupeB)
         Select Case TypePoutre
-            Case TYPEPOUTRE.AsymetricCellularBeam
-            Case TYPEPOUTRE.CellularBeam, _
-                TYPEPOUTRE.ParallelChordLatticedGirder, _
-                TYPEPOUTRE.SimpleLatticedGirder
+            Case BeamConst.POUTREDROITE To BeamConst.SMARTBEAMMIXTE
                 Dim MaxDecoupeA_Ctreillis = Math.Max(Mod_Declarations.DecoupeC + Tf, _
                                                      Mod_Declarations.DecoupeA + Rc + Tf)
                 Dim DecoupeB_Ctreillis As Double = Mod_Declarations.DecoupeB
@@ -1112,12 +1108,12 @@ Public Class Cls_Section
     ''' 57600, its root is 240, so the result is Ht/2 + 60. A negative radicand returns -1, a
     ''' near-zero one returns Ht/2, and other beam types return 0.
     ''' </summary>
-    Public Function HMembrureDecoupe(ByVal TypePoutre As TYPEPOUTRE, ByVal wMontant As Double, ByVal Diametre As Double, ByVal dDecoupe As Double) As Double
+    Public Function HMembrureDecoupe(ByVal TypePoutre As Short, ByVal wMontant As Double, ByVal Diametre As Double, ByVal dDecoupe As Double) As Double
         'Done - 03/10/2013
         Dim hM As Single
         Dim Delta As Single
         Select Case TypePoutre
-            Case TYPEPOUTRE.CellularBeam
+            Case BeamConst.POUTREDROITE To BeamConst.SMARTBEAMMIXTE
                 Delta = (Diametre - 2 * dDecoupe) ^ 2 - wMontant ^ 2
                 If Math.Abs(Delta) < 0.0000000001! Then
                     hM = Ht / 2

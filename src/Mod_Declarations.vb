@@ -3,7 +3,6 @@ Imports System.Math
 Imports System.Drawing
 Imports System.Drawing.Color
 Imports System.Drawing.Brush
-Imports System.Drawing.pen
 Imports System.Drawing.Drawing2D
 
 ''' <summary>
@@ -986,6 +985,158 @@ Public Module Mod_Declarations
     ''' </summary>
     Public SolutionsDecoupe As New List(Of struc_SolutionDecoupe)
     Public strImposedParameters As String
+#End Region
+
+#Region "Structures de calcul"
+    'Transformation écran : x = uOri + CRed * (X - XpMin), y = vOri - CRed * (Y - YpMin)
+    Public Structure strAffichage
+        Public XpMin As Double, YpMin As Double
+        Public CRed As Double
+        Public uOri As Double, vOri As Double
+    End Structure
+
+    Public Structure struc_Raidisseur
+        Public bSl As Double, tSl As Double, aVs As Double
+        Public lDefault As Boolean
+    End Structure
+
+    Public Structure strucCoefficientsPartiels
+        Public GammaGSup As Double, GammaGInf As Double, GammaQ As Double
+        Public GammaM0 As Double, GammaM1 As Double, GammaM2 As Double
+        Public GammaMFeu As Double, GammaCFeu As Double, GammaVFeu As Double
+        Public GammaV As Double, GammaV2 As Double, GammaC As Double, GammaS As Double, GammaP As Double
+        Public lDiffGammaV As Boolean
+    End Structure
+
+    'Plage d'épaisseur (m) et résistances fy, fu (MPa)
+    Public Structure strucPlage
+        Public Ep As Double, Fy As Double, Fu As Double
+    End Structure
+
+    'Combinaison et référence (section ou ouverture) du critère maximal ; -1 si non défini
+    Public Structure struc_Indices
+        Public iCombinaison As Integer
+        Public iReference As Integer
+    End Structure
+
+    Public Structure struc_VerificationOuverture
+        Public ValCritere As Double
+        Public Indices As struc_Indices
+        Public AnglePhi As Double
+        Public lTopChord As Boolean
+    End Structure
+
+    Public Structure struc_Verifications
+        Public ELUFlexionBrut As Double, ELUCisaillementBrut As Double, ELUInteractionBrut As Double
+        Public ELUCisaillementMontant As Double, ELUStabiliteMontant As Double
+        Public ELUVoilementCisaillement As Double, ELUInteractionVoilementCisaillement As Double
+        Public ELUDeversement As Double, ELUGorgeSoudure As Double
+        Public ClasseELUFlexionBrut As Integer
+        Public lClasse3FELUFlexionBrut As Boolean, lMontantELUFlexionBrut As Boolean, lMontantELUCisaillementBrut As Boolean
+        Public lMontantELUInteractionBrut As Boolean, lMontantELUVoilementCisaillement As Boolean
+        Public lMontantELUInteractionVoilementCisaillement As Boolean, lVerifObligeeELUVoilementCisaillement As Boolean
+        Public IndiceELUFlexionBrut As struc_Indices, IndiceELUCisaillementBrut As struc_Indices, IndiceELUInteractionBrut As struc_Indices
+        Public IndiceELUDeversement As struc_Indices, IndiceELUGorge As struc_Indices
+        Public IndiceELUShearMontant As struc_Indices, IndiceELUStabMontant As struc_Indices
+        Public IndiceELUVoilementCisaillement As struc_Indices, IndiceELUInteractionVoilementCisaillement As struc_Indices
+        Public ELUOuvFlexion As struc_VerificationOuverture, ELUOuvNormal As struc_VerificationOuverture
+        Public ELUOuvTranchant As struc_VerificationOuverture, ELUOuvInteractionMN As struc_VerificationOuverture
+        Public ELUOuvInteractionMV As struc_VerificationOuverture, ELUOuvInteractionNV As struc_VerificationOuverture
+        Public ELUOuvInteractionMNV As struc_VerificationOuverture
+        Public tabELURatioShearMontant(,) As Double, tabELURatioStabMontant(,) As Double
+    End Structure
+
+    Public Structure struc_CritereLWO
+        Public RatioMax As Double
+        Public Indice As struc_Indices
+        Public TabRatio(,) As Double
+    End Structure
+
+    Public Structure struc_VerificationsLWO
+        Public ELU_OuvGlobalM As struc_CritereLWO, ELU_OuvGlobalMV As struc_CritereLWO, ELU_OuvGlobalV As struc_CritereLWO
+        Public ELU_OuvGlobalNBucklingOP As struc_CritereLWO, ELU_OuvGlobalNBucklingIP As struc_CritereLWO
+        Public ELU_OuvFlambWeb As struc_CritereLWO, ELU_OuvVierendeel As struc_CritereLWO
+        Public ELU_MontantBLocal As struc_CritereLWO, ELU_MontantMLocal As struc_CritereLWO, ELU_MontantVLocal As struc_CritereLWO
+        Public ELU_BrutM As struc_CritereLWO, ELU_BrutV As struc_CritereLWO, ELU_BrutVb As struc_CritereLWO
+        Public ELU_BrutMV As struc_CritereLWO, ELU_BrutMVb As struc_CritereLWO
+        Public ELU_Deversement As struc_CritereLWO
+    End Structure
+
+    Public Structure struc_VerificationsMixtes
+        Public DegreConnexion() As Double
+        Public iSecMaxConnexion() As Integer
+        Public DegreConnexionMini As Double
+    End Structure
+
+    Public Structure struc_ParamCritereFeu
+        Public Classe As Integer
+        Public Critere As Double, Duree As Double, Massivete As Double, TCritique As Double
+        Public IndicesMax As struc_Indices
+    End Structure
+
+    Public Structure struc_VerificationsFeu
+        Public NetFlexion As struc_ParamCritereFeu, NetNormal As struc_ParamCritereFeu, NetTranchant As struc_ParamCritereFeu
+        Public NetInteractionMN As struc_ParamCritereFeu, NetInteractionMV As struc_ParamCritereFeu
+        Public NetInteractionNV As struc_ParamCritereFeu, NetInteractionMNV As struc_ParamCritereFeu
+        Public CisaillementMontant As struc_ParamCritereFeu, StabiliteMontant As struc_ParamCritereFeu
+        Public BrutCisaillement As struc_ParamCritereFeu, BrutFlexion As struc_ParamCritereFeu
+        Public BrutInteraction As struc_ParamCritereFeu, Deversement As struc_ParamCritereFeu
+        Public AngleELUFlexionNet As Double, AngleELUNormalNet As Double, AngleELUTranchantNet As Double
+        Public AngleELUInteractionMN As Double, AngleELUInteractionMV As Double
+        Public AngleELUInteractionNV As Double, AngleELUInteractionMNV As Double
+    End Structure
+
+    Public Structure struc_HivossParam
+        Public lApplyMethod As Boolean, lCeiling As Boolean, lSwimScreed As Boolean, lFreqDalle As Boolean
+        Public FurnitureType As Integer, IndCombiQ As Integer, IndChargeQ As Integer, IndUsage As Integer
+        Public Amortissement() As Decimal
+    End Structure
+
+    Public Structure struc_RebarMax
+        Public AsfSurSfBrut As Double, AsfSurSf As Double, DeltaF As Double
+        Public HfSurfPot As Double, TetaF As Double, vEd As Double
+        Public iCombi As Integer, iSection As Integer
+        Public lFlexMax As Boolean
+    End Structure
+
+    Public Structure struc_TauLongi
+        Public CritereBeton() As Double, TetaBeton() As Double, HfBeton() As Double, DeltaFxBeton() As Double
+        Public lFlexMaxBeton() As Boolean
+        Public IndiceMaxBeton() As struc_Indices
+        Public RebarSurf() As struc_RebarMax
+        Public lFlexionPure As Boolean
+        Public AsfSurSfMin As Double
+        Public RebarBot As struc_RebarMax, RebarTop As struc_RebarMax
+    End Structure
+
+    Public Enum Enu_ShearOpenDeflectionMethod
+        Simplified
+        Actual
+        NotConsidered
+    End Enum
+
+    Public Enum Enu_Alignement
+        Gauche
+        Droite
+        Centre
+    End Enum
+    'Codes retournés par ValideSaisieTextBox
+    Public Enum Enu_ValidationValeur
+        Succes = 0
+        ErrValeur = -1
+        ErrValNum = -2
+        ErrVal_HLim0 = -3
+        ErrVal_HLim1 = -4
+    End Enum
+
+    'Indices des cas de charges de Cls_Beam.Chargements
+    Public Enum Enu_Chargements
+        G = 0
+        Q1 = 1
+        Q2 = 2
+        QC = 3
+        PoidsPropre = 4
+    End Enum
 #End Region
 
 End Module
