@@ -560,7 +560,7 @@ Partial Public Class Cls_Beam
     ''' the array. Type 4 takes precedence over the IsolatedWebOpening cut, and every other beam
     ''' uses the cellular routine. lExtremite is passed through unchanged.
     ''' </summary>
-    Public Sub PointsSinguliers(ByRef xPoints() As Double, ByRef nbPoints As Integer, ByVal lExtremite As Boolean)
+    Public Sub PointsSinguliers(ByRef xPoints() As Double, ByRef nbPoints As Integer, Optional ByVal lExtremite As Boolean = True)
 
         Dim lpoutreCrbe As Boolean
         Dim lpoutreIsolee As Boolean

@@ -189,11 +189,10 @@ Partial Public Class Cls_Beam
         End If
 
         ' Data spécifiques pour poutre a ouverture isolée et pour les poutrelles
-        Select Case Me.Type
-            ' Beam types other than these three write no Height, Diameter, Spacing or CellNumb
-            ' lines in the cutting block, although the general block has already written Diameter
-            ' and Spacing.
-            Case Enu_TypeBeam.GirderAvecOuvertureIsolee
+        Select Case Me.Decoupe
+            ' Every cutting kind writes Height, Diameter, Spacing and CellNumb here, although the
+            ' general block has already written Diameter and Spacing.
+            Case Enu_TypeDecoupe.IsolatedWebOpening
                 result.Add("   Height    = " & Format(Me.HauteurOri, sFormat))
 
                 result.Add("   Diameter  = " & Format(Me.Diametre, sFormat))
@@ -202,9 +201,9 @@ Partial Public Class Cls_Beam
                 ' le nombre d'ouvertures
                 result.Add("   CellNumb  = " & Format(Me.Ouvertures.Count, "0"))
 
-            ' Fixed-end and Poutrelle beams also record the bottom chord height and the position
+            ' SmartBeam and PoutrelleACB cuts also record the bottom chord height and the position
             ' of the first opening.
-            Case Enu_TypeBeam.Encastree, Enu_TypeBeam.Poutrelle
+            Case Enu_TypeDecoupe.SmartBeam, Enu_TypeDecoupe.PoutrelleACB
                 result.Add("   Height    = " & Format(Me.HauteurOri, sFormat))
 
                 result.Add("   BotChord  = " & Format(Me.HMembInfOri, sFormat))
@@ -715,7 +714,7 @@ Partial Public Class Cls_Beam
         Me.FileName = NomFichier
 
         ' position du répertoire de travail
-        REPTRAVAIL = Repertoire(NomFichier)
+        MyConst.REPTRAVAIL = Repertoire(NomFichier)
         DonneesSauvees = True
 
     End Sub

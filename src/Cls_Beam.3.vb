@@ -136,7 +136,7 @@ Partial Public Class Cls_Beam
                 ' DecomposeLine splits the line into tokens that the code reads from buffer(1) to
                 ' buffer(NbItems). The first token is therefore the keyword, and buffer(NbItems)
                 ' is the last value on the line.
-                DecomposeLine(currentFile.Lines(k), SEPARATEURS_1, buffer, NbItems)
+                DecomposeLine(currentFile.Lines(k), MyConst.SEPARATEURS_1, buffer, NbItems)
 
 
                 ' Blank lines yield no tokens and are skipped without changing the current block.
@@ -1745,7 +1745,7 @@ Partial Public Class Cls_Beam
 
             ' A curved beam sizes its lateral restraints from AnglePoutreCourbe; any other type
             ' uses the span PorteeH.
-            If Type = Cls_Beam.Enu_Beams.CurvedBeam Then
+            If Type = Enu_TypeBeam.PoutreCourbe Then
 
                 MaintienLateral.MAJ_NouvelleLongueurPoutreCourbe(AnglePoutreCourbe)
             Else
@@ -1788,8 +1788,8 @@ Partial Public Class Cls_Beam
 
             ' dans les dalles simplifiées, seule la zone 1 a une valeur de remplie, donc on met la meme configuration
             ' pour toutes les zones.
-            If Type = Cls_Beam.Enu_Beams.SheetMetalDeckSlab OrElse _
-               Type = Cls_Beam.Enu_Beams.CompositeBeamOnACB Then
+            If Type = Enu_TypeBeam.LWOMixte OrElse _
+               Type = Enu_TypeBeam.PoutreMixte Then
 
                 ' Zones from nZones up to the last array slot copy the spacing of zone 0 and get
                 ' one row. For example, with nZones = 1 and an upper bound of 2, zones 1 and 2

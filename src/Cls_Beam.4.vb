@@ -603,7 +603,7 @@ Partial Public Class Cls_Beam
     ''' Draws the beam outline in grey for its Type; the slab is drawn only for types 5 and 9, and
     ''' only when lDrawDalle is set.
     ''' </summary>
-    Public Sub TraceDrawBasic(ByVal MyGr As Graphics, ByRef MyParAff As strAffichage, ByVal lDrawDalle As Boolean)
+    Public Sub TraceDrawBasic(ByVal MyGr As Graphics, ByRef MyParAff As strAffichage, Optional ByVal lDrawDalle As Boolean = True)
         Dim MyColor As Color
 
         MyColor = Color.DimGray

@@ -430,6 +430,31 @@ Partial Public Class Cls_Beam
         SuppPoutre.Dispose()
     End Sub
     ''' <summary>
+    ''' Draws the support symbols in ColorSupport, sized from the left end height Ht: a fixed pin (a
+    ''' Ht / 5 high triangle under (xG, yG)) and a roller (same triangle over a line under (xD, yD)). A
+    ''' cantilever only gets a hatched wall, Ht / 5 wide, left of its clamped end (xG, yG).
+    ''' </summary>
+    Public Sub DrawSupport(MyGr As Graphics, ParAff As strAffichage, xG As Double, yG As Double, xD As Double, yD As Double)
+        Dim Ht As Double = If(Decoupe = Enu_TypeDecoupe.PoutrelleACB, HauteurOri, SectionSup.Ht)
+        Dim d As Double = Ht / 5
+        If Support = Enu_Supports.Console Then
+            Dim MyHatch As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, Color.Black, ColorSupport.Couleur)
+            AddRectanglePlein(MyGr, MyHatch, Pens.Black, xG - d, yG, xG, yG + Ht, ParAff, True, True)
+            MyHatch.Dispose()
+            Exit Sub
+        End If
+        Dim MyBrush As New SolidBrush(ColorSupport.Couleur)
+        Dim xPts(2) As Single, yPts(2) As Single
+        For Each P As PointF In {New PointF(CSng(xG), CSng(yG)), New PointF(CSng(xD), CSng(yD))}
+            xPts(0) = P.X : yPts(0) = P.Y
+            xPts(1) = CSng(P.X - 0.6 * d) : yPts(1) = CSng(P.Y - d)
+            xPts(2) = CSng(P.X + 0.6 * d) : yPts(2) = CSng(P.Y - d)
+            RemplirZone(MyGr, MyBrush, xPts, yPts, 3, ParAff, True)
+        Next
+        AddLigne(MyGr, xD - 0.8 * d, yD - 1.25 * d, xD + 0.8 * d, yD - 1.25 * d, ParAff)
+        MyBrush.Dispose()
+    End Sub
+    ''' <summary>
     ''' Draws one vertical line per stud row, from the top fibre up by the connector height. Rows
     ''' are laid out zone by zone from the zone data that MAJConnexionZones refreshes for the
     ''' current span.

@@ -11,7 +11,7 @@ Partial Public Class Cls_Beam
     ''' drawn first, then the slab and its connection, then the load symbols. Both brushes are
     ''' disposed at the end, so the callees must not keep them.
     ''' </summary>
-    Public Overloads Sub FilledDrawBasic(ByVal MyGr As Graphics, ByVal sHI As Single, ByVal sWI As Single, ByRef MyParAff As strAffichage, ByVal lForces As Boolean, ByVal lNumOuv As Boolean, ByVal lSupport As Boolean, ByVal lOuvExt As Boolean, ByVal lDrawConnexion As Boolean, ByVal lRaidissage As Boolean, ByVal lDrawDalle As Boolean, ByVal yTop As Single)
+    Public Overloads Sub FilledDrawBasic(ByVal MyGr As Graphics, ByVal sHI As Single, ByVal sWI As Single, ByRef MyParAff As strAffichage, Optional ByVal lForces As Boolean = False, Optional ByVal lNumOuv As Boolean = True, Optional ByVal lSupport As Boolean = True, Optional ByVal lOuvExt As Boolean = False, Optional ByVal lDrawConnexion As Boolean = False, Optional ByVal lRaidissage As Boolean = False, Optional ByVal lDrawDalle As Boolean = True, Optional ByVal yTop As Single = 0)
         Dim myBrushTop As Drawing2D.LinearGradientBrush
         Dim myRemplissage2 As List(Of Integer)
         Dim myBrushBot As Drawing2D.LinearGradientBrush

@@ -2,7 +2,7 @@ Partial Public Class Cls_Beam
     Private Const NDIVSINGULIER As Integer = 10
     Private Const TOLERANCE As Double = 0.00001
 
-    Public Type As Short = enu_TypePoutre.PLEINELORLAZO
+    Public Type As Short = Enu_TypeBeam.HauteurConstante
     Public Support As Enu_Supports = Enu_Supports.BiAppuyee
     Public SemelleBase As Short = 0
     Public Decoupe As Enu_TypeDecoupe = Enu_TypeDecoupe.PoutrelleACB
@@ -399,7 +399,7 @@ Partial Public Class Cls_Beam
             If lOrigine Then
                 iRef = 0
             Else
-                ' For ALVEOLAIRE beams only half the openings count as reference, so the far end
+                ' For HauteurVariableBiPente beams only half the openings count as reference, so the far end
                 ' is at key Count/2 - 1.
                 iRef = NombreOuverturesReference - 1
             End If
@@ -488,8 +488,8 @@ Partial Public Class Cls_Beam
             Loop
         End If
         If lTrouvee Then
-            If Type = enu_TypePoutre.CIRCULAIRE Then
-                ' A CIRCULAIRE beam uses the beam-wide spacing and diameter instead of individual
+            If Type = Enu_TypeBeam.PoutreCourbe Then
+                ' A PoutreCourbe beam uses the beam-wide spacing and diameter instead of individual
                 ' openings. With the constructor defaults this gives 0.48 - 0.36 = 0.12.
                 Return Espacement - Diametre
             Else
@@ -505,12 +505,12 @@ Partial Public Class Cls_Beam
 
     End Function
     ''' <summary>
-    ''' ALVEOLAIRE beams count half their openings as reference. Every other type counts all of
+    ''' HauteurVariableBiPente beams count half their openings as reference. Every other type counts all of
     ''' them.
     ''' </summary>
     Public ReadOnly Property NombreOuverturesReference As Integer
         Get
-            If Type = Enu_TypePoutre.ALVEOLAIRE Then
+            If Type = Enu_TypeBeam.HauteurVariableBiPente Then
                 ' Count / 2 is a Double, and CInt rounds halves to the nearest even number. So 5
                 ' openings give 2, while 7 give 4.
                 Return CInt(Ouvertures.Count / 2)
@@ -588,18 +588,18 @@ Partial Public Class Cls_Beam
     End Property
     ''' <summary>
     ''' Slope of the neutral axis taken from the change in HMembInf along the span. Types that are
-    ''' not listed, such as CIRCULAIRE, return 0.
+    ''' not listed, such as PoutreCourbe, return 0.
     ''' </summary>
     Public ReadOnly Property AlphaAxeNeutre As Double
         Get
             Select Case Type
-                Case enu_TypePoutre.PLEINELORLAZO, Enu_TypePoutre.PLEINE_HOURDIS
+                Case Enu_TypeBeam.HauteurConstante, Enu_TypeBeam.PoutreMixte
                     AlphaAxeNeutre = 0
-                Case enu_TypePoutre.ALVEOLAIRE
+                Case Enu_TypeBeam.HauteurVariableBiPente
                     ' The difference is taken over half the span. For example, HMembInfOri 0.2,
                     ' HMembInfExt 0.3 and PorteeH 10 give 2 × 0.1 / 10 = 0.02.
                     AlphaAxeNeutre = 2 * (HMembInfExt - HMembInfOri) / PorteeH
-                Case enu_TypePoutre.TREILLIS
+                Case Enu_TypeBeam.HauteurVariableMonoPente
                     Select Case ConfigurationHV
                         Case Enu_ConfigurationHVariable.AxeNeutreHorinzontal
                             AlphaAxeNeutre = 0
@@ -619,11 +619,11 @@ Partial Public Class Cls_Beam
     Public ReadOnly Property AlphaSemelleSup As Double
         Get
             Select Case Type
-                Case enu_TypePoutre.PLEINELORLAZO, Enu_TypePoutre.PLEINE_HOURDIS
+                Case Enu_TypeBeam.HauteurConstante, Enu_TypeBeam.PoutreMixte
                     AlphaSemelleSup = 0
-                Case enu_TypePoutre.ALVEOLAIRE
+                Case Enu_TypeBeam.HauteurVariableBiPente
                     AlphaSemelleSup = 2 * (HauteurExt - HauteurOri) / PorteeH
-                Case enu_TypePoutre.TREILLIS
+                Case Enu_TypeBeam.HauteurVariableMonoPente
                     Select Case ConfigurationHV
                         Case Enu_ConfigurationHVariable.AxeNeutreHorinzontal
                             ' With a horizontal neutral axis, the height change is split equally
@@ -638,17 +638,17 @@ Partial Public Class Cls_Beam
         End Get
     End Property
     ''' <summary>
-    ''' Slope of the lower flange. It is nonzero only for TREILLIS beams that are not held
+    ''' Slope of the lower flange. It is nonzero only for HauteurVariableMonoPente beams that are not held
     ''' horizontal at the bottom.
     ''' </summary>
     Public ReadOnly Property AlphaSemelleInf As Double
         Get
             Select Case Type
-                Case enu_TypePoutre.PLEINELORLAZO, Enu_TypePoutre.PLEINE_HOURDIS
+                Case Enu_TypeBeam.HauteurConstante, Enu_TypeBeam.PoutreMixte
                     AlphaSemelleInf = 0
-                Case enu_TypePoutre.ALVEOLAIRE
+                Case Enu_TypeBeam.HauteurVariableBiPente
                     AlphaSemelleInf = 0
-                Case enu_TypePoutre.TREILLIS
+                Case Enu_TypeBeam.HauteurVariableMonoPente
                     Select Case ConfigurationHV
                         Case Enu_ConfigurationHVariable.AxeNeutreHorinzontal
                             AlphaSemelleInf = -(HauteurExt - HauteurOri) / PorteeH / 2.0
@@ -687,17 +687,17 @@ Partial Public Class Cls_Beam
 
     End Property
     ''' <summary>
-    ''' TREILLIS exits without assigning a value. TREILLIS, ALVEOLAIRE and any other type not listed
+    ''' HauteurVariableMonoPente exits without assigning a value. HauteurVariableMonoPente, HauteurVariableBiPente and any other type not listed
     ''' therefore return 0.
     ''' </summary>
     Public ReadOnly Property Longueur As Double
         Get
             Select Case Type
-                Case enu_TypePoutre.PLEINELORLAZO, Enu_TypePoutre.PLEINE_HOURDIS
+                Case Enu_TypeBeam.HauteurConstante, Enu_TypeBeam.PoutreMixte
                     Longueur = PorteeH
-                Case enu_TypePoutre.CIRCULAIRE
+                Case Enu_TypeBeam.PoutreCourbe
                     Longueur = RayCourbe * AnglePoutreCourbe
-                Case enu_TypePoutre.TREILLIS
+                Case Enu_TypeBeam.HauteurVariableMonoPente
                     Exit Property
             End Select
 
@@ -710,7 +710,7 @@ Partial Public Class Cls_Beam
     ''' </summary>
     Public ReadOnly Property AnglePoutreCourbe As Double
         Get
-            If Type = enu_TypePoutre.CIRCULAIRE Then
+            If Type = Enu_TypeBeam.PoutreCourbe Then
                 AnglePoutreCourbe = 2 * Math.Asin(PorteeH / (2 * RayCourbe))
             Else
                 AnglePoutreCourbe = 0.0

@@ -156,13 +156,13 @@ Public Class Frm_AddBac
         End If
 
         'Attribuer les dimensions suivant les réglages 
-        etq_Unit_E.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_Unit_b1.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_Unit_b2.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_Unit_H.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_Unit_Hpg.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_Unit_T.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_UnitFY.Text = tabUnitPression.Item(indUnitPression)
+        etq_Unit_E.Text = tabUnitLongueur(indUnitDimensions)
+        etq_Unit_b1.Text = tabUnitLongueur(indUnitDimensions)
+        etq_Unit_b2.Text = tabUnitLongueur(indUnitDimensions)
+        etq_Unit_H.Text = tabUnitLongueur(indUnitDimensions)
+        etq_Unit_Hpg.Text = tabUnitLongueur(indUnitDimensions)
+        etq_Unit_T.Text = tabUnitLongueur(indUnitDimensions)
+        etq_UnitFY.Text = tabUnitPression(indUnitPression)
         ' Mass always uses kg/m2 and is never converted: it is formatted with "0.00" below and
         ' validated with a factor of 1.
         etq_UnitM.Text = "kg/m2"
@@ -248,21 +248,21 @@ Public Class Frm_AddBac
         ' Each call validates one box and writes its result into lTmp. lret is then ANDed with it,
         ' so one bad field fails the form without stopping the remaining checks. The b1 and b2
         ' bounds of 0.05 to 1 match the live check in BacDimChanged.
-        Call GestionErreurTextBox(txt_b1, Err_b1, 0.05, True, BACDIMMAXI, True, kUnitLongueur.Item(indUnitDimensions), lTmp, "b1", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitDimensions), MyBac.b1)
+        Call GestionErreurTextBox(txt_b1, Err_b1, 0.05, True, BACDIMMAXI, True, kUnitLongueur(indUnitDimensions), lTmp, "b1", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur(indUnitDimensions), MyBac.b1)
         lret = lret And lTmp
-        Call GestionErreurTextBox(txt_b2, Err_b2, 0.05, True, BACDIMMAXI, True, kUnitLongueur.Item(indUnitDimensions), lTmp, "b2", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitDimensions), MyBac.b2)
+        Call GestionErreurTextBox(txt_b2, Err_b2, 0.05, True, BACDIMMAXI, True, kUnitLongueur(indUnitDimensions), lTmp, "b2", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur(indUnitDimensions), MyBac.b2)
         lret = lret And lTmp
-        Call GestionErreurTextBox(txt_H, Err_H, 0, True, 1, True, kUnitLongueur.Item(indUnitDimensions), lTmp, "h", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitDimensions), MyBac.h)
+        Call GestionErreurTextBox(txt_H, Err_H, 0, True, 1, True, kUnitLongueur(indUnitDimensions), lTmp, "h", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur(indUnitDimensions), MyBac.h)
         lret = lret And lTmp
-        Call GestionErreurTextBox(txt_E, Err_E, 0, True, 1, True, kUnitLongueur.Item(indUnitDimensions), lTmp, "e", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitDimensions), MyBac.e)
+        Call GestionErreurTextBox(txt_E, Err_E, 0, True, 1, True, kUnitLongueur(indUnitDimensions), lTmp, "e", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur(indUnitDimensions), MyBac.e)
         lret = lret And lTmp
         ' t, M and fy take a lower bound of 0 with the upper-limit flag False, the same pattern as
         ' their live checks. Hpg has no call here, so its range is only checked as the user types.
-        Call GestionErreurTextBox(txt_T, Err_T, 0, True, 0, False, kUnitLongueur.Item(indUnitDimensions), lTmp, "t", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitDimensions), MyBac.t)
+        Call GestionErreurTextBox(txt_T, Err_T, 0, True, 0, False, kUnitLongueur(indUnitDimensions), lTmp, "t", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur(indUnitDimensions), MyBac.t)
         lret = lret And lTmp
         Call GestionErreurTextBox(txt_M, Err_M, 0, True, 0, False, 1, lTmp, "M", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), "kg/m2", MyBac.M)
         lret = lret And lTmp
-        Call GestionErreurTextBox(txt_FY, Err_Fy, 0, True, 0, False, kUnitLongueur.Item(indUnitPression), lTmp, "t", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitLongueur.Item(indUnitPression), MyBac.fy)
+        Call GestionErreurTextBox(txt_FY, Err_Fy, 0, True, 0, False, kUnitPression(indUnitPression), lTmp, "fy", BlocMessage.Item("ERRVALEUR"), BlocMessage.Item("ERRVALNUM"), BlocMessage.Item("ERRVALHLIM"), tabUnitPression(indUnitPression), MyBac.fy)
         lret = lret And lTmp
         Return lret
     End Function
@@ -287,14 +287,14 @@ Public Class Frm_AddBac
         Select Case sender.name
             Case txt_b1.Name, txt_b2.Name
                 lenable = True
-                minval = 0.05 / kUnitLongueur.Item(indUnitDimensions)
-                maxval = BACDIMMAXI / kUnitLongueur.Item(indUnitDimensions)
+                minval = 0.05 / kUnitLongueur(indUnitDimensions)
+                maxval = BACDIMMAXI / kUnitLongueur(indUnitDimensions)
                 lAvecSigne = True
 
             Case txt_E.Name, txt_H.Name
                 lenable = True
-                minval = 0 / kUnitLongueur.Item(indUnitDimensions)
-                maxval = 1 / kUnitLongueur.Item(indUnitDimensions)
+                minval = 0 / kUnitLongueur(indUnitDimensions)
+                maxval = 1 / kUnitLongueur(indUnitDimensions)
                 lAvecSigne = True
 
             Case txt_Hpg.Name
@@ -302,8 +302,8 @@ Public Class Frm_AddBac
                 ' The Hpg range depends on the current h. For example, with h = 0.05 and a factor
                 ' of 0.001 the accepted display range is 50 to 60. It is computed from h at the
                 ' moment of typing and is not rechecked when h changes later.
-                minval = MyBac.h / kUnitLongueur.Item(indUnitDimensions)
-                maxval = 1.2 * MyBac.h / kUnitLongueur.Item(indUnitDimensions)
+                minval = MyBac.h / kUnitLongueur(indUnitDimensions)
+                maxval = 1.2 * MyBac.h / kUnitLongueur(indUnitDimensions)
                 lAvecSigne = True
             Case txt_T.Name
                 lenable = True
@@ -332,18 +332,18 @@ Public Class Frm_AddBac
         Else
             Select Case sender.name
                 Case txt_E.Name
-                    MyBac.e = MyVal * kUnitLongueur.Item(indUnitDimensions)
+                    MyBac.e = MyVal * kUnitLongueur(indUnitDimensions)
                 Case txt_H.Name
-                    MyBac.h = MyVal * kUnitLongueur.Item(indUnitDimensions)
+                    MyBac.h = MyVal * kUnitLongueur(indUnitDimensions)
                 Case txt_Hpg.Name
                     ' MyBac stores the part of Hpg above h rather than Hpg itself. For example,
                     ' with h = 0.05 and a factor of 0.001, typing 58 gives hrs = round(0.058 -
                     ' 0.05, 4) = 0.008.
-                    MyBac.hrs = Math.Round(MyVal * kUnitLongueur.Item(indUnitDimensions) - MyBac.h, 4)
+                    MyBac.hrs = Math.Round(MyVal * kUnitLongueur(indUnitDimensions) - MyBac.h, 4)
                 Case txt_b1.Name
-                    MyBac.b1 = MyVal * kUnitLongueur.Item(indUnitDimensions)
+                    MyBac.b1 = MyVal * kUnitLongueur(indUnitDimensions)
                 Case txt_b2.Name
-                    MyBac.b2 = MyVal * kUnitLongueur.Item(indUnitDimensions)
+                    MyBac.b2 = MyVal * kUnitLongueur(indUnitDimensions)
             End Select
 
             ' Even when a single value parses, the sheet may fail DimensionsOK as a whole. The

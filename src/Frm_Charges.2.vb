@@ -68,8 +68,8 @@ Partial Public Class Frm_Charges
             etq_MaDroite.Text = msgsFormat("MRIGHT")
             'efforts normaux extrémités
             Select Case tabPoutres(iPoutreEnCours).Type
-                ' Banche beams get their own end-force title; every other type shares ENDFORCES.
-                Case Cls_Beam.Enu_TypePoutre.Banche
+                ' Curved beams get their own end-force title; every other type shares ENDFORCES.
+                Case Cls_Beam.Enu_TypeBeam.PoutreCourbe
                     grp_NExtremites.Text = msgsFormat("ENDFCURVEDB")
                 Case Else
                     grp_NExtremites.Text = msgsFormat("ENDFORCES")

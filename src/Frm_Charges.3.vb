@@ -43,9 +43,9 @@ Partial Public Class Frm_Charges
             lPoidsPropreG = True
         End If
         If lPoidsPropreG Then
-            iCasPP = Enu_CasCharge.Permanents
+            iCasPP = Enu_Chargements.G
         Else
-            iCasPP = Enu_CasCharge.Permanents
+            iCasPP = Enu_Chargements.G
         End If
 
         MyFont = New Font("Arial", 8)
@@ -72,7 +72,7 @@ Partial Public Class Frm_Charges
         '------------------------------------------------------------------
         ' RÈvolution de la courbure si nÈcessaire et angle sous-tendu
         '-------------------------------------------------------------------
-        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypePoutre.Curviligne
+        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe
         RCourbure = tabPoutres(iPoutreEnCours).RayCourbe
         HMembSup = tabPoutres(iPoutreEnCours).HMembSupOri
         ' AnglePoutreCourbe is read only for a curved beam; otherwise it keeps its earlier value.
@@ -91,9 +91,9 @@ Partial Public Class Frm_Charges
         ' With a projected span of 12, EPSILON is 0.012. A zero span gives a zero tolerance.
         EPSILON = Portee / 1000                                 ' PrÈcision pour les tests
 
-        ' A Dessous beam flips the drawing sign to -1 and is handled as two segments. Every other
+        ' A double-slope beam flips the drawing sign to -1 and is handled as two segments. Every other
         ' type keeps sign 1 and a single segment.
-        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypePoutre.Dessous Then
+        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente Then
             kSigne = -1
             nTroncons = 2
         End If
@@ -292,13 +292,13 @@ Partial Public Class Frm_Charges
         ' Mise en place des boutons radio de sÈlection du cas de charge
         '-------------------------------------------------------------
         Select Case iCas
-            Case Enu_CasCharge.Permanents
+            Case Enu_Chargements.G
                 opt_G.Checked = True
-            Case Enu_CasCharge.Q1
+            Case Enu_Chargements.Q1
                 opt_Q1.Checked = True
-            Case Enu_CasCharge.Q2
+            Case Enu_Chargements.Q2
                 opt_Q2.Checked = True
-            Case Enu_CasCharge.Qc
+            Case Enu_Chargements.QC
                 opt_Qc.Checked = True
         End Select
     End Sub
@@ -338,14 +338,14 @@ Partial Public Class Frm_Charges
         ' Remplissage des informations de chargement linÈique
         ' On tient compte du poids propre si c'est le premier cas
         '---------------------------------------------------------------------------------
-        tabTxt_Qx1Pos(0).ReadOnly = ((iCas = Enu_CasCharge.Permanents) Or lCourbe)
-        tabTxt_Qx2Pos(0).ReadOnly = ((iCas = Enu_CasCharge.Permanents) Or lCourbe)
-        tabTxt_Q1Value(0).ReadOnly = iCas = Enu_CasCharge.Permanents
-        tabTxt_Q2Value(0).ReadOnly = ((iCas = Enu_CasCharge.Permanents) Or lCourbe)
+        tabTxt_Qx1Pos(0).ReadOnly = ((iCas = Enu_Chargements.G) Or lCourbe)
+        tabTxt_Qx2Pos(0).ReadOnly = ((iCas = Enu_Chargements.G) Or lCourbe)
+        tabTxt_Q1Value(0).ReadOnly = iCas = Enu_Chargements.G
+        tabTxt_Q2Value(0).ReadOnly = ((iCas = Enu_Chargements.G) Or lCourbe)
         ' In the permanent case the orientation is fixed to vertical, so a read-only text box
         ' takes the place of the combo.
-        tabCmb_QOrient(0).Visible = iCas <> Enu_CasCharge.Permanents
-        txt_OrientationPP.Visible = iCas = Enu_CasCharge.Permanents
+        tabCmb_QOrient(0).Visible = iCas <> Enu_Chargements.G
+        txt_OrientationPP.Visible = iCas = Enu_Chargements.G
         ' The information button follows iCasPP rather than testing for the permanent case
         ' directly.
         cmd_InfoPP.Visible = iCas = iCasPP
@@ -353,7 +353,7 @@ Partial Public Class Frm_Charges
         txt_OrientationPP.ReadOnly = True
         txt_OrientationPP.Text = strVertical
 
-        If iCas = Enu_CasCharge.Permanents Then
+        If iCas = Enu_Chargements.G Then
             tabTxt_Qx1Pos(0).BackColor = ColorPP
             tabTxt_Qx2Pos(0).BackColor = ColorPP
             tabTxt_Q1Value(0).BackColor = ColorPP

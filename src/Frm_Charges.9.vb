@@ -11,7 +11,7 @@ Partial Public Class Frm_Charges
 
 #Region "Mise à jour CL Poids propre"
     Private Sub MAJ_ChargeLineicPP()
-        If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.ENCASTRE And tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.ARCBIARTICULER Then
+        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente And tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
             Exit Sub
         End If
         ' The steel mass is divided by the horizontal span PorteeH to get a mass per length, so a

@@ -30,7 +30,7 @@ Partial Public Class Frm_Combinaisons
         iComWnd = Enu_Fenetre.Annuler
         cmd_Precedent.Visible = lWizard
 
-        HelpProvider.HelpNamespace = FileACB.Help()
+        HelpProvider.HelpNamespace = FileACB.Help
 
         ' Hidden first and made visible again further down only when lConstruction is True.
         Grp_ConstructionELS.Visible = False

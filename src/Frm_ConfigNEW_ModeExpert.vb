@@ -70,7 +70,7 @@ Public Class Frm_ConfigNEW_ModeExpert
         Dim lValide As Boolean = False
         Dim words As String()
         Dim Count As Integer
-        DecomposeLine(Me.txt_Expert.Text, SEPARATEURS_1, words, Count)
+        DecomposeLine(Me.txt_Expert.Text, MyConst.SEPARATEURS_1, words, Count)
         If Count >= 2 Then
             ' Lengths are capped so Substring never asks for more characters than a token holds;
             ' for example, "expert" gives 4 and compares "EXPE", while "ex" gives 2 and compares

@@ -438,7 +438,7 @@ Partial Public Class Frm_Dalle
         ' signals a rejection with a nonzero return.
         If MyDalle.nZones > 1 Then
             For iZone = 0 To MyDalle.nZones - 1
-                iWrk = ValideSaisieTextBox(tabTxt_ZonLongueur(iZone), True, 0, True, tabPoutres(iPoutreEnCours).PorteeH, rValeur)
+                iWrk = ValideSaisieTextBox(tabTxt_ZonLongueur(iZone), True, 0, True, tabPoutres(iPoutreEnCours).PorteeH / kUnitLongueur(indUnitLongueur), rValeur)
                 If iWrk <> 0 Then
                     lGlbErreur = False
                     sDetails = sDetails & SptMsg & RemplaceDollar(BlocErreur.Item("ZONELENGTH"), CStr(iZone + 1))

@@ -506,6 +506,27 @@ Partial Public Class Frm_Dalle
     End Sub
 
     ''' <summary>
+    ''' Validates a zone length between 0 and the beam's span PorteeH, both in the length unit, and
+    ''' stores it in metres. Skipped while lBuildZ is set, like EspacementZoneChanged.
+    ''' </summary>
+    Private Sub LongueurZoneChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim ValSaisie As Double, Cancel As Boolean
+        Dim iZone As Integer
+
+        If lBuildZ Then Exit Sub
+
+        iZone = Val(sender.name.substring(3))
+        Cancel = ValideSaisieTextbox(sender, True, 0, True, tabPoutres(iPoutreEnCours).PorteeH / kUnitLongueur(indUnitLongueur), ValSaisie)
+        If Cancel Then
+            sender.ForeColor = ColorError
+        Else
+            sender.ForeColor = ColorOK
+            MyDalle.ZonLongueur(iZone) = ValSaisie * kUnitLongueur(indUnitLongueur)
+            img_Semelle.Invalidate()
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The zone index is the number after the first underscore in the combo's name. Selected index
     ''' 0 stores one row, so the stored row count is always the list position plus one.
     ''' </summary>

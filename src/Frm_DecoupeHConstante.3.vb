@@ -14,7 +14,7 @@ Partial Public Class Frm_DecoupeHConstante
 
         ' lCourbe is True only for a curved beam. It decides whether the radius controls are shown
         ' and whether LongueurD below is an arc length or the horizontal span.
-        lCourbe = tabPoutres(iPoutreEnCours).Type = Enu_GenPoutre.Courbe
+        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe
         lSymetric = tabPoutres(iPoutreEnCours).lSymetric
         ' lWizard must be read from iComWnd before the next line overwrites it with Annuler.
         ' Swapping the two lines would test Annuler instead of the caller's value.
@@ -327,7 +327,7 @@ Partial Public Class Frm_DecoupeHConstante
             ' Données d'entrée
             grp_WDimensions.Text = tabLg("GRPDIM")
             ' The length label follows the beam type, the same test that sets lCourbe.
-            If tabPoutres(iPoutreEnCours).Type = Enu_GenPoutre.Courbe Then
+            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
                 etq_WPortee.Text = tabLg("CURVEDLENGTH")
             Else
                 etq_WPortee.Text = tabLg("SPANLENGTH")
@@ -348,7 +348,7 @@ Partial Public Class Frm_DecoupeHConstante
 
             ' Dimensions
             Grp_SDimensions.Text = tabLg("GRPDIM")
-            If tabPoutres(iPoutreEnCours).Type = Enu_GenPoutre.Courbe Then
+            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
                 etq_SPortee.Text = tabLg("CURVEDLENGTH")
             Else
                 etq_SPortee.Text = tabLg("SPANLENGTH")

@@ -142,7 +142,7 @@ Partial Public Class Frm_DecoupeHConstante
         If ValideSaisie() Then
             TransfertSaisie()
             If lWizard Then
-                If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.PlancherCellulaire Then
+                If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                     iComWnd = Enu_Fenetre.Dalle
                 Else
                     iComWnd = Enu_Fenetre.Cellules

@@ -124,7 +124,7 @@ Partial Public Class Frm_DecoupeHConstante
         Dim msg As String
         Select Case sender.name
             Case txt_SHMembSup.Name
-                msg = GetStringInUnit(hMSupMin, Enu_TypeVariable.Dimension, 4, 3) & " <= Hm,sup <= " & _
+                msg = GetStringInUnit(hMSupMin, Enu_TypeVariable.Dimension, 4, 3, False) & " <= Hm,sup <= " & _
                     GetStringInUnit(hMSupMax, Enu_TypeVariable.Dimension, 4, 3, True)
                 etq_SExtremaH.Text = msg
                 etq_SExtremaH.Visible = True
@@ -133,7 +133,7 @@ Partial Public Class Frm_DecoupeHConstante
                 ' In symmetric mode the lower chord follows the upper one, so no range is shown
                 ' for it.
                 If lSymetric Then Exit Sub
-                msg = GetStringInUnit(hMInfMin, Enu_TypeVariable.Dimension, 4, 3) & " <= Hm,inf <= " & _
+                msg = GetStringInUnit(hMInfMin, Enu_TypeVariable.Dimension, 4, 3, False) & " <= Hm,inf <= " & _
                     GetStringInUnit(hMInfMax, Enu_TypeVariable.Dimension, 4, 3, True)
                 etq_SExtremaH.Text = msg
                 etq_SExtremaH.Visible = True
@@ -196,14 +196,14 @@ Partial Public Class Frm_DecoupeHConstante
                 ' changes.
                 MyBeam.HauteurOri = MyBeam.HMembInfOri + MyBeam.HMembSupOri
                 MyBeam.HauteurExt = MyBeam.HMembInfExt + MyBeam.HMembSupExt
-                txt_SHauteur.Text = GetStringInUnit(MyBeam.HauteurOri, Enu_TypeVariable.Dimension, 4, 3)
+                txt_SHauteur.Text = GetStringInUnit(MyBeam.HauteurOri, Enu_TypeVariable.Dimension, 4, 3, False)
 
             Case txt_SHMembInf.Name
                 MyBeam.HMembInfOri = Valeurtemp * kUnitLongueur(indUnitDimensions)
                 MyBeam.HMembInfExt = MyBeam.HMembInfOri
                 MyBeam.HauteurOri = MyBeam.HMembInfOri + MyBeam.HMembSupOri
                 MyBeam.HauteurExt = MyBeam.HMembInfExt + MyBeam.HMembSupExt
-                txt_SHauteur.Text = GetStringInUnit(MyBeam.HauteurOri, Enu_TypeVariable.Dimension, 4, 3)
+                txt_SHauteur.Text = GetStringInUnit(MyBeam.HauteurOri, Enu_TypeVariable.Dimension, 4, 3, False)
         End Select
         ' The picture is repainted and the solution display refreshed only after every beam field
         ' has been updated.

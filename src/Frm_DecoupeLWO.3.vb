@@ -46,7 +46,7 @@ Partial Public Class Frm_DecoupeLWO
             ' window, all others to the cells window.
             If lWizard Then
                 'Affectation ToolBar
-                If tabPoutres(iPoutreEnCours).Type = Cls_Poutre.Enu_TypePoutre.Dalle Then
+                If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
                     iComWnd = Enu_Fenetre.Dalle
                 Else
                     iComWnd = Enu_Fenetre.Cellules
@@ -96,7 +96,7 @@ Partial Public Class Frm_DecoupeLWO
                         lModif = True
                     Else
                         '--- Verification identité de dimension
-                        Select Case MyOuv(i).Shape()
+                        Select Case MyOuv(i).Shape
                             Case Cls_Ouverture.Enu_Shape.OUVERTURECIRCULAIRE
                                 If tabPoutres(iPoutreEnCours).Ouvertures(i).Diametre <> MyOuv(i).Diametre Then
                                     lModif = True

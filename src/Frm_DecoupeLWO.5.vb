@@ -805,16 +805,16 @@ Partial Public Class Frm_DecoupeLWO
 		' Otherwise an error keeps the box open and shows the reason, while a correct value is
 		' applied and conflicts are recomputed.
 		Select Case iSaisie
-			Case champDefaut.Correct
+			Case Enu_ValidationValeur.Succes
 				TransfertSaisieCotation(xSaisie, iZoneCoteEnSaisie)
 				InitialiseConflits()
 				img_Dessin.Invalidate()
 
 
-			Case champDefaut.ErreurNumerique
+			Case Enu_ValidationValeur.ErrValNum
 				If lFermetureImposee = False Then err_Cotation.SetError(txt_Cotation, BlocMessage("ERRVALNUM"))
 
-			Case champDefaut.ErreurLimInf, champDefaut.ErreurLimSup
+			Case Enu_ValidationValeur.ErrVal_HLim0, Enu_ValidationValeur.ErrVal_HLim1
 				If lFermetureImposee = False Then
 					Dim strErr As String
 					strErr = BlocMessage("ERRVALHLIM") & " : " & PrepareStringInUnitLocal(ValSaisieMin) & " < x < " & PrepareStringInUnitLocal(ValSaisieMax)
@@ -823,12 +823,12 @@ Partial Public Class Frm_DecoupeLWO
 					err_Cotation.SetError(txt_Cotation, strErr)
 				End If
 
-			Case champDefaut.ErreurValeur
+			Case Enu_ValidationValeur.ErrValeur
 				If lFermetureImposee = False Then err_Cotation.SetError(txt_Cotation, BlocMessage("ERRVALEUR"))
 
 		End Select
 
-		If lFermetureImposee Or iSaisie = champDefaut.Correct Then
+		If lFermetureImposee Or iSaisie = Enu_ValidationValeur.Succes Then
 			txt_Cotation.Visible = False
 			etq_Information.Visible = False
 			lEdit = False

@@ -65,20 +65,20 @@ Partial Public Class Frm_DecoupeLWO
 
         If lRaidi Then
             Select Case MyBeam.Type
-                Case Cls_Beam.Enu_Type.AB_IPE_ACIER
+                Case Cls_Beam.Enu_TypeBeam.LWOAcier
                     Ratio = Me.RatioLSURHACIERRAIDI
 
-                Case Cls_Beam.Enu_Type.AB_IPE_MIXTE
+                Case Cls_Beam.Enu_TypeBeam.LWOMixte
                     Ratio = Me.RatioLSURHMIXTERAIDI
 
             End Select
 
         Else
             Select Case MyBeam.Type
-                Case Cls_Beam.Enu_Type.AB_IPE_ACIER
+                Case Cls_Beam.Enu_TypeBeam.LWOAcier
                     Ratio = Me.RatioLSURHACIER
 
-                Case Cls_Beam.Enu_Type.AB_IPE_MIXTE
+                Case Cls_Beam.Enu_TypeBeam.LWOMixte
                     Ratio = Me.RatioLSURHMIXTE
 
             End Select
@@ -112,10 +112,10 @@ Partial Public Class Frm_DecoupeLWO
         Dim Ratio As Double
 
         Select Case MyBeam.Type
-            Case Cls_Beam.Enu_Type.AB_IPE_ACIER
+            Case Cls_Beam.Enu_TypeBeam.LWOAcier
                 Ratio = Me.RatioLSURHACIER
 
-            Case Cls_Beam.Enu_Type.AB_IPE_MIXTE
+            Case Cls_Beam.Enu_TypeBeam.LWOMixte
                 Ratio = Me.RatioLSURHMIXTE
 
         End Select
@@ -411,7 +411,7 @@ Partial Public Class Frm_DecoupeLWO
         ' The centre must stay at least the end-post width plus half the opening width from either
         ' support.
         Dim xPosOrigine As Double = LargeurMin + MyOuvL.Largeur / 2
-        lEpaisseurOuvTest = (MyBeamR.Type = Cls_Beam.Enu_Type.AB_IPE_MIXTE)
+        lEpaisseurOuvTest = (MyBeamR.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
         '
         'Y a t il un intervalle libre avant la premiere ouverture ?
         '   entraxe min entre les ouvertures est calculee par rapport a MyOuvL

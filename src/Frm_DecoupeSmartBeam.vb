@@ -154,11 +154,11 @@ Public Class Frm_DecoupeSmartBeam
         sWI = img_Dessin.ClientRectangle.Width : sHI = img_Dessin.ClientRectangle.Height
         ' The span uses the length unit (indUnitLongueur). Diameter, spacing and post widths use
         ' the section dimension unit (indUnitDimensions).
-        etq_UnitLenght.Text = tabUnitLongueur.Item(indUnitLongueur)          ' Libellé des unités de longueur
-        etq_UnitDiameter.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_UnitSpacing.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_UnitwMFin.Text = tabUnitLongueur.Item(indUnitDimensions)
-        etq_UnitwMOri.Text = tabUnitLongueur.Item(indUnitDimensions)
+        etq_UnitLenght.Text = tabUnitLongueur(indUnitLongueur)          ' Libellé des unités de longueur
+        etq_UnitDiameter.Text = tabUnitLongueur(indUnitDimensions)
+        etq_UnitSpacing.Text = tabUnitLongueur(indUnitDimensions)
+        etq_UnitwMFin.Text = tabUnitLongueur(indUnitDimensions)
+        etq_UnitwMOri.Text = tabUnitLongueur(indUnitDimensions)
         etq_UnitMasse.Text = "kg"
 
 
@@ -350,7 +350,7 @@ Public Class Frm_DecoupeSmartBeam
             ' In the wizard, the next window depends on the beam type: a basic slab goes to Dalle,
             ' anything else to Cellules. Outside the wizard, Nulle returns to the drawing window.
             If lWizard Then                           ' Gestion de la suite des saisies 
-                If tabPoutres(iPoutreEnCours).Type = Enu_Beam.DalleBasique Then
+                If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                     iComWnd = Enu_Fenetre.Dalle
                 Else
                     iComWnd = Enu_Fenetre.Cellules

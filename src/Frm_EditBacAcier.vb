@@ -89,14 +89,14 @@ Public Class Frm_EditBacAcier
                 ' Length headers carry the unit chosen in the options, because GetStringNoUnit
                 ' writes cell values in that unit without a suffix. M keeps a fixed daN/m2 header
                 ' because its values are shown as stored.
-                Col_b1.HeaderText = "b1 (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
-                Col_b2.HeaderText = "b2 (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
-                Col_E.HeaderText = "e (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
-                Col_H.HeaderText = "h (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
-                Col_hpg.HeaderText = "hpg (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
-                Col_T.HeaderText = "t (" & tabUnitLongueur.Item(indUnitDimensions) & ")"
+                Col_b1.HeaderText = "b1 (" & tabUnitLongueur(indUnitDimensions) & ")"
+                Col_b2.HeaderText = "b2 (" & tabUnitLongueur(indUnitDimensions) & ")"
+                Col_E.HeaderText = "e (" & tabUnitLongueur(indUnitDimensions) & ")"
+                Col_H.HeaderText = "h (" & tabUnitLongueur(indUnitDimensions) & ")"
+                Col_hpg.HeaderText = "hpg (" & tabUnitLongueur(indUnitDimensions) & ")"
+                Col_T.HeaderText = "t (" & tabUnitLongueur(indUnitDimensions) & ")"
                 Col_M.HeaderText = "M (daN/m2)"
-                Col_Fy.HeaderText = "fy (" & tabUnitPression.Item(indUnitPression) & ")"
+                Col_Fy.HeaderText = "fy (" & tabUnitPression(indUnitPression) & ")"
                 Col_Ind.HeaderCell.ToolTipText = .Item("INDICE")
                 Col_Label.HeaderCell.ToolTipText = .Item("LABEL")
                 Col_b1.HeaderCell.ToolTipText = .Item("DIMENSION") & " b1"

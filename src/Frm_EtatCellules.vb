@@ -168,7 +168,7 @@ Public Class Frm_EtatCellules
         ' Copies the current beam into MyBeam so changes can be discarded on cancel.
         MyBeam.TransfertFrom(tabPoutres(iPoutreEnCours))
 
-        lCourbe = (MyBeam.Type = Cls_Beam.Enu_TypePoutre.COURBE)
+        lCourbe = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe)
 
         img_Main.Invalidate()
 
@@ -269,7 +269,7 @@ Public Class Frm_EtatCellules
 
         If ValideSaisie() Then
             TransfertSaisie()
-            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypePoutre.DALLE Then
+            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                 iComWnd = Enu_Fenetre.Dalle
             Else
                 iComWnd = Enu_Fenetre.Decoupe

@@ -172,7 +172,7 @@ Public Class Frm_Implantation
         ' Default outcome is Annuler, so closing by Cancel or the window frame reports a cancel;
         ' only Valider and Precedent replace it.
         iComWnd = Enu_Fenetre.Annuler
-        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeProfil.CourbeSym
+        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe
 
         If lCourbe Then
             OldDimension = tabPoutres(iPoutreEnCours).AnglePoutreCourbe

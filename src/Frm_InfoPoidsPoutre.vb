@@ -61,7 +61,7 @@ Public Class Frm_InfoPoidsPoutre
             Me.Text = BlocFILE("TITLE")
 
             'mise à jour du bouton de validation
-            If TabPoutres.Item(iPoutreEnCours).Type = eTypeBeam.RectWithSlab Then
+            If TabPoutres.Item(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                 cmd_Valider.Text = BlocFILE("OK") 'ok
             Else
                 cmd_Valider.Text = BlocFILE("CLOSE") 'fermer
@@ -160,8 +160,8 @@ Public Class Frm_InfoPoidsPoutre
         txt_RhoAcier.Text = Format(RHOACIER, "0.")
 
         ' Both slab types count as composite here, while the OK/CLOSE caption in GestionLangue
-        ' checks RectWithSlab only.
-        lMixte = TabPoutres.Item(iPoutreEnCours).Type = eTypeBeam.RectWithSlab Or TabPoutres.Item(iPoutreEnCours).Type = eTypeBeam.CompoSlab
+        ' checks PoutreMixte only.
+        lMixte = TabPoutres.Item(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Or TabPoutres.Item(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte
 
         If lMixte = True Then
             'Debut du cas POUTRE MIXTE

@@ -230,8 +230,8 @@ Partial Public Class Frm_LorlaZo
 
     ''' <summary>
     ''' Draws vertical height dimensions beside the beam ends, chosen by MyBeam.Type. Left columns
-    ''' sit at negative x (-dRef, plus a second column further out for HEA), right columns sit
-    ''' beyond PorteeH, and TMC adds a label at mid-span. Heights run from y = 0 except on the HEA
+    ''' sit at negative x (-dRef, plus a second column further out for a single slope), right columns sit
+    ''' beyond PorteeH, and a double slope adds a label at mid-span. Heights run from y = 0 except on the single-slope
     ''' right side, which starts at the bottom fibre. Beam types not listed in the Select Case get
     ''' no height dimensions.
     ''' </summary>
@@ -255,7 +255,7 @@ Partial Public Class Frm_LorlaZo
                 ' Pour le mode horizontal
                 '-----------------------------------------------------------
 
-            Case Enu_BeamType.HA_NORMAL, Enu_BeamType.GNOME_Hexa
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.LWOAcier
                 ' Fleche => Hauteur extrémité
                 xt = -dRef
                 ' The left column is a single arrow for the whole end height HauteurOri at x =
@@ -334,7 +334,7 @@ Partial Public Class Frm_LorlaZo
                 ' Pour le mode horizontal
                 '-----------------------------------------------------------
 
-            Case Enu_BeamType.PLAT
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte
                 ' Fleche => Hauteur extrémité
                 xt = -dRef
                 ' The left height includes the slab, so the arrow runs from 0 to HauteurOri +
@@ -452,11 +452,11 @@ Partial Public Class Frm_LorlaZo
                          xt, MyBeam.HauteurExt + MyBeam.Dalle.Epaisseur / 2, _
                          MyParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
-            Case Enu_BeamType.HEA
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
 
                 'Fleche => Hauteur extremité (gauche)
                 xt = -dRef
-                ' HEA has two columns per end. The inner column at xt splits the height at
+                ' A single slope has two columns per end. The inner column at xt splits the height at
                 ' HMembInfOri, and the outer column at xt2 carries the full height; sTexteRef
                 ' separates them so the right-aligned inner labels fit between. Example: dRef 50
                 ' and sTexteRef 200 give xt = -50 and xt2 = -300. The base and top lines then run
@@ -572,10 +572,10 @@ Partial Public Class Frm_LorlaZo
                          MyParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
 
-            ' For TMC, the left side is a single arrow for HauteurOri, and the right column splits
+            ' For a double slope, the left side is a single arrow for HauteurOri, and the right column splits
             ' HauteurOri at HMembInfOri. Both ends use Ori values here; HauteurExt is used only
             ' for the mid-span mark.
-            Case Enu_BeamType.TMC
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
 
                 ' Fleche => Hauteur extremité
                 xt = -dRef
@@ -671,7 +671,7 @@ Partial Public Class Frm_LorlaZo
     ''' <summary>
     ''' Labels opening diameters inside the openings, with two short diagonal arrows and the value
     ''' centred at (xPos, yPos). It needs more than one opening; with one, nothing is drawn. By
-    ''' default only the first opening is labelled. For HEA and TMC every opening is labelled when
+    ''' default only the first opening is labelled. For single and double slopes every opening is labelled when
     ''' the first and last diameters differ; openings in between are not compared.
     ''' </summary>
     Private Sub DrawCotationsDiametreOuvertures(ByVal MyGr As System.Drawing.Graphics, ByVal MyBeam As Cls_Beam, ByVal MyParAff As strAffichage,
@@ -684,7 +684,7 @@ Partial Public Class Frm_LorlaZo
 
             lSame = True
             Select Case MyBeam.Type
-                Case Enu_BeamType.HEA, Enu_BeamType.TMC
+                Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                     If MyBeam.Ouvertures(0).Diametre <> MyBeam.Ouvertures(MyBeam.Ouvertures.Count - 1).Diametre Then
                         lSame = False
                     End If
@@ -746,7 +746,7 @@ Partial Public Class Frm_LorlaZo
     ''' <summary>
     ''' Entry point for all dimensions of one beam drawing. It draws the overall span, then the
     ''' opening row, then the end heights, then the diameter labels, in that order. dRef sets row
-    ''' spacing and tick size, sTexteRef the room left for text between the HEA height columns, and
+    ''' spacing and tick size, sTexteRef the room left for text between the single-slope height columns, and
     ''' y0Ref the height the horizontal rows are offset from.
     ''' </summary>
     Private Sub DrawCotations(ByVal MyGr As System.Drawing.Graphics, ByVal MyBeam As Cls_Beam, ByVal MyParAff As strAffichage,

@@ -219,7 +219,7 @@ Partial Public Class Frm_LorlaZo
         ' instead.
         Select Case tabPoutres(iPoutreEnCours).Type
 
-            Case Enu_TypeBeam.Isotherm, Enu_TypeBeam.UB, Enu_TypeBeam.CH, Enu_TypeBeam.HEA, Enu_TypeBeam.HEM, Enu_TypeBeam.LWO, Enu_TypeBeam.CellularSymetrique
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOAcier, Cls_Beam.Enu_TypeBeam.LWOMixte
                 Frm_ExportBIM.ShowDialog()
                 ' Disposing the default form instance after the dialog closes makes the next
                 ' export use a fresh instance.
@@ -338,10 +338,10 @@ Partial Public Class Frm_LorlaZo
 
         If lChangeToLWO Then
             Select Case tabPoutres(iNewBeam).Type
-                Case Enu_TypeBeam.Isotherm
-                    tabPoutres(iNewBeam).Type = Enu_TypeBeam.LWO
-                Case Enu_TypeBeam.HEM
-                    tabPoutres(iNewBeam).Type = Enu_TypeBeam.CellularSymetrique
+                Case Cls_Beam.Enu_TypeBeam.HauteurConstante
+                    tabPoutres(iNewBeam).Type = Cls_Beam.Enu_TypeBeam.LWOAcier
+                Case Cls_Beam.Enu_TypeBeam.PoutreMixte
+                    tabPoutres(iNewBeam).Type = Cls_Beam.Enu_TypeBeam.LWOMixte
             End Select
             tabPoutres(iNewBeam).Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening
         End If

@@ -364,7 +364,7 @@ Public Class Frm_MaintienLateral
 
         Me.HelpProvider.HelpNamespace = FileACB.Help
 
-        lCourbe = (tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.Curved)
+        lCourbe = (tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe)
         If lCourbe Then
             ' A finer grid step for curved beams, where dragged positions are angles in radians
             ' and a 0.01 step would be too coarse.
@@ -373,13 +373,13 @@ Public Class Frm_MaintienLateral
 
         Me.etq_Warning.ForeColor = ColorFinal
         Select Case tabPoutres(iPoutreEnCours).Type
-            Case Enu_TypePoutre.Mixte, Enu_TypePoutre.TrapezoidalWebBeam
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOMixte
                 If tabPoutres(iPoutreEnCours).Dalle.lEtaiement Then
                     Me.etq_Warning.Text = strMixteEtayee
                 Else
                     Me.etq_Warning.Text = strMixteNonEtayee
                 End If
-            Case Enu_TypePoutre.Curved
+            Case Cls_Beam.Enu_TypeBeam.PoutreCourbe
                 ' The limit is RatioLTBCourbe times eight times the radius. For example, a ratio
                 ' of 0.1 on a 20 m radius gives 16 m. The warning label shows it with three
                 ' decimals.
@@ -396,7 +396,7 @@ Public Class Frm_MaintienLateral
         Me.Btn_ReferenceG.Checked = lReferenceG
         Me.btn_ReferenceD.Checked = Not lReferenceG
 
-        lSmartBeam = (tabPoutres(iPoutreEnCours).Decoupe = Enu_TypeDecoupe.SmartBeam Or tabPoutres(iPoutreEnCours).Decoupe = Enu_TypeDecoupe.IsolatedWebOpening)
+        lSmartBeam = (tabPoutres(iPoutreEnCours).Decoupe = Cls_Beam.Enu_TypeDecoupe.SmartBeam Or tabPoutres(iPoutreEnCours).Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening)
 
         ' Copies the beam's restraint into the working object, so later edits never touch the beam
         ' until TransfertSaisie.
@@ -544,7 +544,7 @@ Public Class Frm_MaintienLateral
         MyBrushNoFond.Dispose()
         MyPenGrasCot.Dispose()
 
-        If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.Mixte Then
+        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             iComWnd = Enu_Fenetre.Dalle
         Else
             iComWnd = Enu_Fenetre.Decoupe
@@ -727,13 +727,13 @@ Public Class Frm_MaintienLateral
     ''' <summary>
     ''' Draws a strip EpSymb thick inside each flange over the whole span, filled with the given
     ''' brushes, then the supports. The geometry depends on the beam type: straight frame, sloped
-    ''' quadrilaterals, two halves meeting at mid-span for Angle, or concentric arcs for Curved.
+    ''' quadrilaterals, two halves meeting at mid-span for double slope, or concentric arcs for curved.
     ''' </summary>
     Private Sub DrawMaintienSemelle(ByRef MyGr As Graphics, ByRef MyBeam As Cls_Beam, ByRef ParAff As strAffichage, ByVal MyBrushSup As Brush, ByVal MyBrushInf As Brush, ByVal EpSymb As Single)
 
         Select Case MyBeam.Type
 
-            Case Enu_TypePoutre.Steel, Enu_TypePoutre.BoltedBeam, Enu_TypePoutre.Mixte, Enu_TypePoutre.TrapezoidalWebBeam
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.LWOAcier, Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOMixte
                 'Cadre de tracé 
                 AddRectanglePlein(MyGr, MyBrushInf, MyPenContour, 0, MyBeam.SectionInf.Tf, MyBeam.PorteeH, MyBeam.SectionInf.Tf - EpSymb, ParAff, Not lTrace)
                 ' Upper strip, lying just below the top flange thickness at both ends.
@@ -741,22 +741,22 @@ Public Class Frm_MaintienLateral
 
                 MyBeam.DrawSupport(MyGr, ParAff, 0, -EpSymb + MyBeam.SectionInf.Tf, MyBeam.PorteeH, -EpSymb + MyBeam.SectionInf.Tf)
 
-            Case Enu_TypePoutre.Timber
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
 
                 AddQuadrilaterePlein(MyGr, MyBrushInf, 0, MyBeam.SectionInf.Tf, 0, MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf, ParAff)
-                AddQuadrilaterePlein(MyGr, MyBrushSup, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, 0, MyBeam.HauteurOri - MyBeam.SectionInf.Tf + EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf, ParAff)
+                AddQuadrilaterePlein(MyGr, MyBrushSup, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH, MyBeam.Pente * MyBeam.PorteeH + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf, ParAff)
 
                 MyBeam.DrawSupport(MyGr, ParAff, 0, -EpSymb + MyBeam.SectionInf.Tf, MyBeam.PorteeH, MyBeam.YFibreInferieure(MyBeam.PorteeH) + MyBeam.SectionInf.Tf - EpSymb)
-            Case Enu_TypePoutre.Angle
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
 
                 AddQuadrilaterePlein(MyGr, MyBrushInf, 0, MyBeam.SectionInf.Tf, 0, MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf, ParAff)
-                AddQuadrilaterePlein(MyGr, MyBrushSup, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, 0, MyBeam.HauteurOri - MyBeam.SectionInf.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionInf.Tf, ParAff)
+                AddQuadrilaterePlein(MyGr, MyBrushSup, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, 0, MyBeam.HauteurOri - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf, ParAff)
 
                 AddQuadrilaterePlein(MyGr, MyBrushInf, MyBeam.PorteeH, MyBeam.SectionInf.Tf, MyBeam.PorteeH, MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf - EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri - MyBeam.HMembInfExt + MyBeam.SectionInf.Tf, ParAff)
-                AddQuadrilaterePlein(MyGr, MyBrushSup, MyBeam.PorteeH, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, MyBeam.PorteeH, MyBeam.HauteurOri - MyBeam.SectionInf.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionInf.Tf, ParAff)
+                AddQuadrilaterePlein(MyGr, MyBrushSup, MyBeam.PorteeH, MyBeam.HauteurOri - MyBeam.SectionSup.Tf, MyBeam.PorteeH, MyBeam.HauteurOri - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf + EpSymb, MyBeam.PorteeH / 2, MyBeam.Pente * MyBeam.PorteeH / 2 + MyBeam.HMembInfOri + MyBeam.HauteurExt - MyBeam.HMembInfExt - MyBeam.SectionSup.Tf, ParAff)
 
                 MyBeam.DrawSupport(MyGr, ParAff, 0, -EpSymb + MyBeam.SectionInf.Tf, MyBeam.PorteeH, -EpSymb + MyBeam.SectionInf.Tf)
-            Case Enu_TypePoutre.Curved
+            Case Cls_Beam.Enu_TypeBeam.PoutreCourbe
 
                 ' The arc spans AngleSemelle centred on the vertical, so the supports sit at plus
                 ' and minus half the angle, at (±x, y) on the neutral radius.
@@ -1144,7 +1144,7 @@ FinTrait:
             ' Overall dimension level: a third above the taller end height, raised by the slab
             ' thickness for composite beams.
             BaseCourbe = Math.Max(tabPoutres(iPoutreEnCours).HauteurOri, tabPoutres(iPoutreEnCours).HauteurExt) * 4 / 3 + EpSymb
-            If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.Mixte Then
+            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                 BaseCourbe = BaseCourbe + tabPoutres(iPoutreEnCours).Dalle.Epaisseur
             End If
 

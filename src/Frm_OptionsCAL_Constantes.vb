@@ -358,7 +358,7 @@ Public Class Frm_OptionsCAL_Constantes
 	Private Sub txt_TempReference_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt_TempReference.TextChanged
 		Dim sValeur As Double
 
-		If ValideSaisieTextBox(txt_TempReference, True, TEMPMIN, True, TEMPMAX, sValeur) <> Enu_CodeErreurSaisie.Valide Then
+		If ValideSaisieTextBox(txt_TempReference, True, TEMPMIN, True, TEMPMAX, sValeur) <> Enu_ValidationValeur.Succes Then
 			txt_TempReference.ForeColor = ColorError.Couleur
 			Frm_OptionsCAL.SaisieOKF4 = ValideSaisie()
 			Frm_OptionsCAL.FenetreErreur(3) = 4
@@ -379,7 +379,7 @@ Public Class Frm_OptionsCAL_Constantes
 	Private Sub txt_IncrementTemps_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt_IncrementTemps.TextChanged
 		Dim sValeur As Double
 
-		If ValideSaisieTextBox(sender, True, INCREMENTMIN, True, INCREMENTMAX, sValeur) <> Enu_CodeErreurSaisie.Valide Then
+		If ValideSaisieTextBox(sender, True, INCREMENTMIN, True, INCREMENTMAX, sValeur) <> Enu_ValidationValeur.Succes Then
 			txt_IncrementTemps.ForeColor = ColorError.Couleur
 			Frm_OptionsCAL.SaisieOKF4 = ValideSaisie()
 			Frm_OptionsCAL.FenetreErreur(3) = 4
@@ -400,7 +400,7 @@ Public Class Frm_OptionsCAL_Constantes
 	Private Sub txt_ThermConvection_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ThermConvection.TextChanged
 		Dim sValeur As Double
 
-		If ValideSaisieTextBox(txt_ThermConvection, True, CONVECTIONMIN, False, CONVECTIONMAX, sValeur) <> Enu_CodeErreurSaisie.Valide Then
+		If ValideSaisieTextBox(txt_ThermConvection, True, CONVECTIONMIN, False, CONVECTIONMAX, sValeur) <> Enu_ValidationValeur.Succes Then
 			txt_ThermConvection.ForeColor = ColorError.Couleur
 			Frm_OptionsCAL.SaisieOKF4 = ValideSaisie()
 			Frm_OptionsCAL.FenetreErreur(3) = 4
@@ -421,7 +421,7 @@ Public Class Frm_OptionsCAL_Constantes
 	Private Sub CoefficientChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txt_EmissiviteAcier.TextChanged, txt_EmissiviteFeu.TextChanged, txt_FacteurForme.TextChanged, txt_kEffetOmbre.TextChanged
 		Dim sValeur As Double
 
-		If ValideSaisieTextBox(sender, True, COEFFICIENTMIN, True, COEFFICIENTMAX, sValeur) <> Enu_CodeErreurSaisie.Valide Then
+		If ValideSaisieTextBox(sender, True, COEFFICIENTMIN, True, COEFFICIENTMAX, sValeur) <> Enu_ValidationValeur.Succes Then
 			sender.ForeColor = ColorError.Couleur
 			Frm_OptionsCAL.SaisieOKF4 = ValideSaisie()
 			Frm_OptionsCAL.FenetreErreur(3) = 4

@@ -177,14 +177,14 @@ Public Class Frm_ParametresHiVoss
         End If
 
 
-        ' Only Mixte_dalle and Mixte_cofra are labelled composite; every other beam type,
-        ' including aluminium and timber, gets the steel label.
+        ' Only PoutreMixte and LWOMixte are labelled composite; every other beam type gets the
+        ' steel label.
         Select Case tabPoutres(iPoutreEnCours).Type
-            Case Enu_TypePoutre.Acier_IPE, Enu_TypePoutre.Acier_IPN, Enu_TypePoutre.Acier_tube, Enu_TypePoutre.Acier_HEA, Enu_TypePoutre.Acier_HEB
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.SmartBeam
                 etq_TypeOfBeam.Text = strSteel
-            Case Enu_TypePoutre.Aluminium, Enu_TypePoutre.Bois  'Rapport 1593
+            Case Cls_Beam.Enu_TypeBeam.LWOAcier  'Rapport 1593
                 etq_TypeOfBeam.Text = strSteel
-            Case Enu_TypePoutre.Mixte_dalle, Enu_TypePoutre.Mixte_cofra
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOMixte
                 etq_TypeOfBeam.Text = strComposite
             Case Else
                 etq_TypeOfBeam.Text = strSteel

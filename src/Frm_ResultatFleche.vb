@@ -290,7 +290,7 @@ Public Class Frm_ResultatFleche
             TraitementFlechesPoutresMixtes(MyBeamSansO.nSec, FlechesCasElemSansO, FlechesConstruction, FlechesConstructionV, FlechesRetrait)
             TraitementFlechesMaxPoutresMixtes(MyT1, MyTInd1, FlechesRetrait, FlechesConstructionV, MyBeamSansO.nSec, my_lEtaiement, FlecheMaxCasElemSansO, SectFMaxCasElemSansO)
 
-        ElseIf MyBeam.Type = EnuTypePoutre.TPAcier Then
+        ElseIf MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOAcier Then
             CalculFlechesAcierLWO(MyBeam, MyCht, FlechesCasElem, FlecheMaxCasElem, SectFMaxCasElem)
             CalculFlechesAcierLWO(MyBeamSansO, MyChtSansO, FlechesCasElemSansO, FlecheMaxCasElemSansO, SectFMaxCasElemSansO)
         Else
@@ -528,9 +528,9 @@ Public Class Frm_ResultatFleche
 
     Private Sub DrawResultsCharge(ByRef MyGr As Graphics, sWI As Single, sHI As Single, MyPen As Pen, MyPenBrush As SolidBrush, MyPenDotedLine As Pen)
         Dim indC As Integer = IndiceCombo.Item(chargeSelected).Indice
-        ' The flag passed to the beam drawing is only True for glued-laminated beams. It becomes
+        ' The flag passed to the beam drawing is only True for composite LWO beams. It becomes
         ' False for row 0 unless the slab is propped.
-        Dim latteDispay As Boolean = (MyBeam.Type = EnuTypePoutre.PBoisLamelleColle)
+        Dim latteDispay As Boolean = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
         If latteDispay Then latteDispay = (indC <> INDgCOULAGE) Or MyBeam.Dalle.lEtaiement
         ' As in DrawResultsCombinaison, the second call sets the frame, so every case is drawn at
         ' the same scale.

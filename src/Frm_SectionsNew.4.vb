@@ -71,7 +71,7 @@ Partial Public Class Frm_SectionsNew
         MySectionInf = New Cls_Section(tabPoutres(iPoutreEnCours).SectionInf)           'MySectionInf = Section inf de la poutre
         ' Only the PrimStifCourbe beam type counts as curved; this flag alone controls whether the
         ' final radius label is visible.
-        lCourbe = (tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PrimStifCourbe)      'On ajoute la notion de section courbe
+        lCourbe = (tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe)      'On ajoute la notion de section courbe
         RCourbure = tabPoutres(iPoutreEnCours).RayCourbe
 
         img_Section.BorderStyle = BorderStyle.None                          'Pas de bordure au PictureBox
@@ -117,7 +117,7 @@ Partial Public Class Frm_SectionsNew
             ' For both ACB types and the curved type, the section is forced symmetric. The
             ' checkbox is disabled and the note label is coloured with ColorANoter so the user
             ' sees why.
-            Case Enu_TypeBeam.ACBtransverse, Enu_TypeBeam.ACBcentrale, Enu_TypeBeam.PrimStifCourbe 'Cas de ACB & PrimStifCourbe => section symétrique
+            Case Enu_TypeBeam.HauteurVariableMonoPente, Enu_TypeBeam.HauteurVariableBiPente, Enu_TypeBeam.PoutreCourbe 'Cas des poutres à hauteur variable & courbes => section symétrique
                 chk_Symetric.Enabled = False
                 etq_SectSym.ForeColor = ColorANoter                         'Etiquette en V.Architecte et Courbe caché
             ' For every other type, the user may choose symmetry, and the note label is hidden.
@@ -549,7 +549,7 @@ Partial Public Class Frm_SectionsNew
         Dim inFy As Double                                                  'InFy
         Dim supFy As Double                                                 'SupFy
         '
-        If MyBeam.Type = Enu_TypeBeam.PrimStifCourbe And MyBeam.Ouvertures.Count > 1 Then   'Seulement pour les poutres Courbes
+        If MyBeam.Type = Enu_TypeBeam.PoutreCourbe And MyBeam.Ouvertures.Count > 1 Then   'Seulement pour les poutres Courbes
             ' LimitesFy fills inFy and supFy; only supFy is used, with the original lower member
             ' height, the diameter and MySectionInf.
             MyBeam.LimitesFy(inFy, supFy)                                   'LimiteFy

@@ -255,7 +255,7 @@ Public Class Frm_TypePoutre
 
         ' A composite beam is treated as straight geometry, because MAJ_Disponibilite disables the
         ' curved and sloped options for PoutreMixte.
-        If TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Then Geometrie = Cls_Beam.Enu_TypePoutre.PoutreDroite Else Geometrie = TypePoutre
+        If TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Then Geometrie = Cls_Beam.Enu_TypeBeam.HauteurConstante Else Geometrie = TypePoutre
 
         ' Checks are set first with lBuild raised, then availability is applied, so no handler
         ' rebuilds the preview halfway through.
@@ -294,8 +294,8 @@ Public Class Frm_TypePoutre
         MAJ_BoutonSuivantOuOK()
 
         lNewEncours = tabPoutres(iPoutreEnCours).NouvellePoutre
-        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypePoutre.BoutDeRampantCourbe
-        lMixte = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypePoutre.PoutreMixte
+        lCourbe = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe
+        lMixte = tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte
 
         ' A Tag of "N" on the main form forces New mode. Otherwise Modify is used unless the beam
         ' is an existing curved or composite beam. For example, an existing composite beam not
@@ -427,8 +427,8 @@ Public Class Frm_TypePoutre
         ' Change detection compares against the target beam before it is overwritten. Composite
         ' types (PoutreMixte and 9) compare the type only, because their support is always forced
         ' to BiAppuyee below. Other types compare the type, then the support.
-        If TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Then
-            If tabPoutres(Mod_Declarations.iPoutreEnCours).Type <> Cls_Beam.Enu_TypePoutre.PoutreMixte Then lGeometrieChanged = True
+        If TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
+            If tabPoutres(Mod_Declarations.iPoutreEnCours).Type <> Cls_Beam.Enu_TypeBeam.PoutreMixte Then lGeometrieChanged = True
         ElseIf TypePoutre = 9 Then
             If tabPoutres(Mod_Declarations.iPoutreEnCours).Type <> 9 Then lGeometrieChanged = True
         ElseIf TypePoutre <> tabPoutres(Mod_Declarations.iPoutreEnCours).Type Then
@@ -443,19 +443,19 @@ Public Class Frm_TypePoutre
         tabPoutres(Mod_Declarations.iPoutreEnCours).Type = TypePoutre
 
         ' Composite types are always stored as simply supported, whatever Support holds.
-        If TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Or TypePoutre = 9 Then
+        If TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Or TypePoutre = 9 Then
             tabPoutres(Mod_Declarations.iPoutreEnCours).Support = Cls_Beam.Enu_Supports.BiAppuyee
         Else
             tabPoutres(Mod_Declarations.iPoutreEnCours).Support = Support
         End If
 
-        ' Reset to a horizontal neutral axis, then overridden: BiPenteACB always keeps the bottom
-        ' flange horizontal, and MonoPenteACB follows the flange option that is checked.
+        ' Reset to a horizontal neutral axis, then overridden: HauteurVariableBiPente always keeps the bottom
+        ' flange horizontal, and HauteurVariableMonoPente follows the flange option that is checked.
         tabPoutres(Mod_Declarations.iPoutreEnCours).ConfigurationHV = Cls_Beam.Enu_ConfigurationHVariable.AxeNeutreHorinzontal
         Select Case TypePoutre
-            Case Cls_Beam.Enu_TypePoutre.BiPenteACB
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 tabPoutres(Mod_Declarations.iPoutreEnCours).ConfigurationHV = Cls_Beam.Enu_ConfigurationHVariable.SemelleInfHorizontale
-            Case Cls_Beam.Enu_TypePoutre.MonoPenteACB
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                 If opt_SemSup.Checked Then
                     tabPoutres(Mod_Declarations.iPoutreEnCours).ConfigurationHV = Cls_Beam.Enu_ConfigurationHVariable.SemelleSupHorizontale
                 Else
@@ -599,20 +599,20 @@ Public Class Frm_TypePoutre
                 ' NON --> Modification type de poutre
                 '         déja définie
                 '
-                opt_PoutreMixte.Enabled = TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Or TypePoutre = 9
+                opt_PoutreMixte.Enabled = TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Or TypePoutre = 9
                 ' For an existing beam, only the current material stays enabled, and only the
                 ' geometry option matching the current type. For example, TypePoutre 3 leaves only
                 ' opt_PoutreBiPente enabled among the geometries and disables the cantilever
                 ' option.
-                opt_PoutreAcier.Enabled = Not (TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Or TypePoutre = 9)
+                opt_PoutreAcier.Enabled = Not (TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Or TypePoutre = 9)
                 chk_SmartBeam.Enabled = False
                 chk_SmartBeam.Enabled = InfoACB.lExpert
-                opt_PoutreDroite.Enabled = TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite Or TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte Or TypePoutre = 9 Or TypePoutre = 8
+                opt_PoutreDroite.Enabled = TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante Or TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte Or TypePoutre = 9 Or TypePoutre = 8
                 opt_PoutreBiPente.Enabled = TypePoutre = 3
                 opt_PoutreMonoPente.Enabled = TypePoutre = 2
                 opt_PoutreCourbe.Enabled = TypePoutre = 4
                 Select Case TypePoutre
-                    Case Cls_Beam.Enu_TypePoutre.PoutreDroite, Cls_Beam.Enu_TypePoutre.MonoPenteACB
+                    Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                         opt_PoutreConsole.Enabled = True
                     Case Else
                         opt_PoutreConsole.Enabled = False
@@ -668,20 +668,20 @@ Public Class Frm_TypePoutre
 
     ''' <summary>
     ''' Enables options by type. Composite disables curved and sloped geometries. The cantilever
-    ''' option is enabled for straight, MonoPenteACB or type 6. Because opt_SemInf is finally copied
-    ''' from opt_SemSup, both flange options end up enabled only for MonoPenteACB.
+    ''' option is enabled for straight, HauteurVariableMonoPente or type 6. Because opt_SemInf is finally copied
+    ''' from opt_SemSup, both flange options end up enabled only for HauteurVariableMonoPente.
     ''' </summary>
     Public Sub MAJ_Disponibilite(ByVal TypePoutre As Integer)
 
-        opt_PoutreCourbe.Enabled = TypePoutre <> Cls_Beam.Enu_TypePoutre.PoutreMixte
-        opt_PoutreMonoPente.Enabled = TypePoutre <> Cls_Beam.Enu_TypePoutre.PoutreMixte
-        opt_PoutreBiPente.Enabled = TypePoutre <> Cls_Beam.Enu_TypePoutre.PoutreMixte
-        opt_PoutreConsole.Enabled = TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite Or TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB Or TypePoutre = 6
-        opt_SemInf.Enabled = TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite Or TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte
-        opt_SemSup.Enabled = TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB
+        opt_PoutreCourbe.Enabled = TypePoutre <> Cls_Beam.Enu_TypeBeam.PoutreMixte
+        opt_PoutreMonoPente.Enabled = TypePoutre <> Cls_Beam.Enu_TypeBeam.PoutreMixte
+        opt_PoutreBiPente.Enabled = TypePoutre <> Cls_Beam.Enu_TypeBeam.PoutreMixte
+        opt_PoutreConsole.Enabled = TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante Or TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente Or TypePoutre = 6
+        opt_SemInf.Enabled = TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante Or TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte
+        opt_SemSup.Enabled = TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
         opt_SemInf.Enabled = opt_SemSup.Enabled
         ' SmartBeam is offered only to experts, and only for straight or composite beams.
-        chk_SmartBeam.Enabled = (TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite Or TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte) And InfoACB.lExpert
+        chk_SmartBeam.Enabled = (TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante Or TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte) And InfoACB.lExpert
 
     End Sub
 
@@ -702,7 +702,7 @@ Public Class Frm_TypePoutre
         ' Mis a jour du matériau de la poutre et du type de poutre
         '
         Select Case TypePoutre
-            Case Cls_Beam.Enu_TypePoutre.PoutreDroite
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante
                 opt_PoutreDroite.Checked = True
                 opt_PoutreAcier.Checked = True
             Case 2
@@ -714,7 +714,7 @@ Public Class Frm_TypePoutre
             Case 4
                 opt_PoutreCourbe.Checked = True
                 opt_PoutreAcier.Checked = True
-            Case Cls_Beam.Enu_TypePoutre.PoutreMixte
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte
                 opt_PoutreMixte.Checked = True
                 opt_PoutreDroite.Checked = True
 
@@ -756,7 +756,7 @@ Public Class Frm_TypePoutre
         Select Case TypePoutre
             ' Straight and composite types choose the default flange option from iMode; all other
             ' types default to the top flange.
-            Case Cls_Beam.Enu_TypePoutre.PoutreDroite, Cls_Beam.Enu_TypePoutre.PoutreMixte, 8, 9
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreMixte, 8, 9
                 If iMode = MyConst.MODECALCUL Then
                     opt_SemSup.Checked = True
                 ElseIf iMode = MyConst.MODEDESIGN Then
@@ -766,9 +766,9 @@ Public Class Frm_TypePoutre
                 opt_SemSup.Checked = True
         End Select
 
-        ' MonoPenteACB then shows the stored Orientation; every other type ends with opt_SemInf
+        ' HauteurVariableMonoPente then shows the stored Orientation; every other type ends with opt_SemInf
         ' checked, whatever was chosen above.
-        If TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB Then
+        If TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente Then
             Select Case Orientation
                 Case Cls_Beam.Enu_ConfigurationHVariable.SemelleInfHorizontale
                     opt_SemInf.Checked = True
@@ -786,7 +786,7 @@ Public Class Frm_TypePoutre
         Select Case TypePoutre
             ' For straight, composite and web-opening types, the SmartBeam checkbox and the
             ' web-openings options follow TypeDecoupe; all other types clear the checkbox.
-            Case 1, Cls_Beam.Enu_TypePoutre.PoutreMixte, 8, 9
+            Case 1, Cls_Beam.Enu_TypeBeam.PoutreMixte, 8, 9
                 Select Case TypeDecoupe
                     Case Cls_Beam.Enu_TypeDecoupe.PoutrelleACB
                         chk_SmartBeam.Checked = False
@@ -816,29 +816,29 @@ Public Class Frm_TypePoutre
             Select Case sender.name
                 Case "opt_PoutreAcier"
                     Select Case Geometrie
-                        Case Cls_Beam.Enu_TypePoutre.PoutreDroite
-                        Case Cls_Beam.Enu_TypePoutre.MonoPenteACB
-                        Case Cls_Beam.Enu_TypePoutre.BiPenteACB
-                        Case Cls_Beam.Enu_TypePoutre.BoutDeRampantCourbe
+                        Case Cls_Beam.Enu_TypeBeam.HauteurConstante
+                        Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
+                        Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
+                        Case Cls_Beam.Enu_TypeBeam.PoutreCourbe
                     End Select
                     TypePoutre = Geometrie
                 Case "opt_SmartBeam"
                     TypePoutre = 6
                 Case "opt_PoutreMixte"
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte
                 Case "opt_PoutreDroite"
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante
                     ' Geometrie keeps the chosen shape apart from TypePoutre, which the material
                     ' handlers may replace.
                     Geometrie = TypePoutre
                 Case "opt_PoutreMonoPente"
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                     Geometrie = TypePoutre
                 Case "opt_PoutreBiPente"
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.BiPenteACB
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                     Geometrie = TypePoutre
                 Case "opt_PoutreCourbe"
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.BoutDeRampantCourbe
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreCourbe
                     Geometrie = TypePoutre
                 Case "opt_PoutreBiAppuyee"
                     Support = Cls_Beam.Enu_Supports.BiAppuyee
@@ -877,9 +877,9 @@ Public Class Frm_TypePoutre
                 Case Cls_Beam.Enu_TypeDecoupe.PoutrelleACB, Cls_Beam.Enu_TypeDecoupe.SmartBeam
                     Select Case sender.name
                         Case opt_PoutreAcier.Name
-                            TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite
+                            TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante
                         Case opt_PoutreMixte.Name
-                            TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreMixte
+                            TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreMixte
                     End Select
 
                 Case Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening
@@ -916,13 +916,13 @@ Public Class Frm_TypePoutre
                 TypeDecoupe = Cls_Beam.Enu_TypeDecoupe.PoutrelleACB
 
                 If opt_PoutreDroite.Checked Then
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante
                 ElseIf opt_PoutreCourbe.Checked Then
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.BoutDeRampantCourbe
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreCourbe
                 ElseIf opt_PoutreMonoPente.Checked Then
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                 ElseIf opt_PoutreBiPente.Checked Then
-                    TypePoutre = Cls_Beam.Enu_TypePoutre.BiPenteACB
+                    TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 End If
 
             Case 1 ' "Web openings"
@@ -975,13 +975,13 @@ Public Class Frm_TypePoutre
         TypeDecoupe = Cls_Beam.Enu_TypeDecoupe.PoutrelleACB
 
         If opt_PoutreDroite.Checked Then
-            TypePoutre = Cls_Beam.Enu_TypePoutre.PoutreDroite
+            TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurConstante
         ElseIf opt_PoutreCourbe.Checked Then
-            TypePoutre = Cls_Beam.Enu_TypePoutre.BoutDeRampantCourbe
+            TypePoutre = Cls_Beam.Enu_TypeBeam.PoutreCourbe
         ElseIf opt_PoutreMonoPente.Checked Then
-            TypePoutre = Cls_Beam.Enu_TypePoutre.MonoPenteACB
+            TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
         ElseIf opt_PoutreBiPente.Checked Then
-            TypePoutre = Cls_Beam.Enu_TypePoutre.BiPenteACB
+            TypePoutre = Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
         End If
 
     End Sub

@@ -3,7 +3,7 @@ Module Mod_AccesFichiers
 
     ''' <summary>
     ''' Fills Lines with every line of the file, in order, clearing whatever the list held before; a
-    ''' read error is reported through GestionErreursZENLALIA instead of being thrown.
+    ''' read error is reported through GestionErreursACB instead of being thrown.
     ''' </summary>
     Public Sub Recupere2File(ByVal FileName As String, ByRef Lines As List(Of String))
 
@@ -20,7 +20,7 @@ Module Mod_AccesFichiers
                 Lines.Add(ligne)
             Loop Until ligne Is Nothing
         Catch
-            GestionErreursZENLALIA("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
+            GestionErreursACB("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
         Finally
             ' This removal drops the trailing Nothing added by the loop, which is why it runs in
             ' Finally after reading.
@@ -48,7 +48,7 @@ Module Mod_AccesFichiers
             Loop
 
         Catch
-            GestionErreursZENLALIA("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
+            GestionErreursACB("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
 
         Finally
             FileClose(10)
@@ -71,7 +71,7 @@ Module Mod_AccesFichiers
             End Using
 
         Catch
-            GestionErreursZENLALIA("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
+            GestionErreursACB("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
 
         Finally
             If Lines.Count > 0 Then Lines.RemoveAt(Lines.Count - 1) 'On vire automatiquement la dernière ligne qui est vide
@@ -221,8 +221,8 @@ Module Mod_AccesFichiers
             Dim BIMVersion As Int16
             Dim BIMNbrFichier As Int16
             Dim currentFichier As Integer
-            SupprimeBIM(RepZENLALIA.BimTemp)
-            My.Computer.FileSystem.CreateDirectory(RepZENLALIA.BimTemp)
+            SupprimeBIM(RepACB.BimTemp)
+            My.Computer.FileSystem.CreateDirectory(RepACB.BimTemp)
             FileBrut = My.Computer.FileSystem.ReadAllBytes(NomFichierBIM)
             FileOpen(12, NomFichierBIM, OpenMode.Binary)
 
@@ -256,8 +256,8 @@ Module Mod_AccesFichiers
                         Next i
 
                         'ecriture du fichier
-                        Dim DossierBase As String = System.IO.Path.GetFullPath(RepZENLALIA.BimTemp & "\")
-                        Dim CheminCible As String = System.IO.Path.GetFullPath(RepZENLALIA.BimTemp & "\" & NomFich.Trim)
+                        Dim DossierBase As String = System.IO.Path.GetFullPath(RepACB.BimTemp & "\")
+                        Dim CheminCible As String = System.IO.Path.GetFullPath(RepACB.BimTemp & "\" & NomFich.Trim)
                         ' A file is written only when its full path stays inside the BimTemp
                         ' folder, so a name that points outside that folder is skipped.
                         If CheminCible.StartsWith(DossierBase, StringComparison.OrdinalIgnoreCase) Then
@@ -281,8 +281,8 @@ Module Mod_AccesFichiers
     Public Sub SupprimeBIM(ByRef NomFichierBIM As String)
 
         Try
-            If My.Computer.FileSystem.DirectoryExists(RepZENLALIA.BimTemp) Then
-                My.Computer.FileSystem.DeleteDirectory(RepZENLALIA.BimTemp, FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists(RepACB.BimTemp) Then
+                My.Computer.FileSystem.DeleteDirectory(RepACB.BimTemp, FileIO.DeleteDirectoryOption.DeleteAllContents)
             End If
             Exit Sub
 
@@ -295,7 +295,7 @@ Module Mod_AccesFichiers
 
         ' Deletes every .LNG file in the Config folder; an error here is not caught and reaches
         ' the caller.
-        Files = System.IO.Directory.GetFiles(RepZENLALIA.Config, "*.LNG")
+        Files = System.IO.Directory.GetFiles(RepACB.Config, "*.LNG")
         For i = 0 To Files.GetUpperBound(0)
             System.IO.File.Delete(Files(i))
         Next i

@@ -42,9 +42,9 @@ Module Mod_Calculs
             ' Calcul des contraintes du béton au ELS rares pour Cellular Composite Beam
             Select Case MyBeam.Type
                 ' Both composite types take this branch. CalculContraintesBeton returns at once
-                ' for CBCompositeCorrige, so only CBCompositeMixte can be stopped by the slab
+                ' for LWOMixte (9), so only PoutreMixte (5) can be stopped by the slab
                 ' stress check.
-                Case Cls_Beam.Enu_TypePoutre.CBCompositeCorrige, Cls_Beam.Enu_TypePoutre.CBCompositeMixte
+                Case Cls_Beam.Enu_TypeBeam.LWOMixte, Cls_Beam.Enu_TypeBeam.PoutreMixte
                     If Not MyBeam.lLoadsByTables Then   'Valable uniquement dans le cas de charges définies par 'points'
                         CalculContraintesBeton(MyBeam, lValid)
                     End If
@@ -95,8 +95,8 @@ Module Mod_Calculs
 
         'Type de plancher = plancher mixte >> Etiquette du connecteur renseignée
         Select Case MyBeam.Type
-            Case Cls_Beam.Enu_TypePoutre.CBCompositeMixte
-                ' A CBCompositeMixte beam whose connector label is empty is refused with the
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte
+                ' A PoutreMixte (5) beam whose connector label is empty is refused with the
                 ' NOSTUD warning.
                 If MyBeam.Dalle.Connecteur.Etiquette = "" Then
                     UserWarning(BlocMessage("NOSTUD"))
@@ -140,7 +140,7 @@ Module Mod_Calculs
 
         ' For other types the routine leaves lBetonOk untouched, so the caller's True value
         ' stands.
-        If MyBeam.Type <> Cls_Beam.Enu_TypePoutre.CBCompositeMixte Then Exit Sub        'Calcul spécifique à la poutre AlvéoMixte
+        If MyBeam.Type <> Cls_Beam.Enu_TypeBeam.PoutreMixte Then Exit Sub        'Calcul spécifique à la poutre AlvéoMixte
 
         'Init.
         MyBeam.Dalle.SigmaEle = New List(Of Double())
@@ -384,10 +384,10 @@ Module Mod_Calculs
 
         'Niveau maximum
         Dim iNivMax As Integer
-        ' The loop runs over load cases 0 to iNivMax inclusive: four cases for CBCompositeMixte,
+        ' The loop runs over load cases 0 to iNivMax inclusive: four cases for PoutreMixte (5),
         ' three otherwise. CoefCombELU(iELU), ELMoments, ELTranchants and ELNormaux must have that
         ' many entries.
-        If MyBeam.Type = Cls_Beam.Enu_TypePoutre.CBCompositeMixte Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             iNivMax = 3       'Si alvéolaire Mixte >> Pas de combinaisons ELC avec ELE
         Else
             iNivMax = 2

@@ -284,7 +284,7 @@ Partial Module Mod_Demarrage
     ''' </summary>
     Public Function ACBIndiceVersion() As Single
         Dim Valeur As Single
-        Valeur = VersionACB.Principal + VersionACB.Secondaire / 10 + VersionACB.Revision / 100
+        Valeur = CSng(VersionACB.Principal + VersionACB.Secondaire / 10 + VersionACB.Revision / 100)
         Valeur = CSng(Math.Round(Valeur, 2))
         ACBIndiceVersion = Valeur
     End Function
@@ -723,6 +723,18 @@ Partial Module Mod_Demarrage
         OptionsDataBase.lSaveConfig = False
         'Modif 3.4.3.0
         OptionsDataBase.lShowEC3 = True
+    End Sub
+    ''' <summary>
+    ''' Editor window defaults; the NAVP and EDMX keys of the settings file can replace the two flags.
+    ''' </summary>
+    Private Sub InitialiseOptionsEditeur()
+        OptionsEditeur.lNavPane = True
+        OptionsEditeur.lMaximised = False
+        OptionsEditeur.WidthForm = 919
+        OptionsEditeur.HeightForm = 667
+        OptionsEditeur.LocationForm = New Point(0, 0)
+        OptionsEditeur.WidthNavPane = 200
+        OptionsEditeur.ZoomValue = 100
     End Sub
     ''' <summary>
     ''' Single source of the default partial factors: it fills GammaFactorsDefaut at startup and a

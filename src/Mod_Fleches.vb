@@ -305,8 +305,8 @@ Module Mod_Fleches
         Dim NcAdd As Double
 
         ' Connection resistance gained between the module ends: resistance at xDroite minus that
-        ' at xGauche, both with lADeduire True.
-        NcAdd = ResistanceConnexionMixte(xDroite, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=True) - ResistanceConnexionMixte(xGauche, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=True)
+        ' at xGauche, both with lGauche True.
+        NcAdd = ResistanceConnexionMixte(xDroite, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=True) - ResistanceConnexionMixte(xGauche, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=True)
         ' A zero difference gives a zero coefficient instead of a division by zero, which removes
         ' the slip term for this module.
         If NcAdd = 0 Then
@@ -408,9 +408,9 @@ Module Mod_Fleches
 
         Dim Nc As Double, Nc_ouv As Double, NcELS As Double
         ' Resistance at the post is taken without deduction and at the opening with deduction
-        ' (lADeduire True). Their absolute difference is the connection available over the module.
-        Nc = ResistanceConnexionMixte(xPost, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=False)
-        Nc_ouv = ResistanceConnexionMixte(xOuv, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=True)
+        ' (lGauche True). Their absolute difference is the connection available over the module.
+        Nc = ResistanceConnexionMixte(xPost, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=False)
+        Nc_ouv = ResistanceConnexionMixte(xOuv, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=True)
         NcELS = Math.Abs(Nc - Nc_ouv)
         ' No available connection gives a zero coefficient rather than a division by zero.
         If NcELS = 0 Then
@@ -1075,8 +1075,8 @@ Module Mod_Fleches
     ''' </summary>
     Private Function NPRdModule(ByVal xPostG As Double, ByVal xPostD As Double, ByVal MyBeam As Cls_Beam, ByVal GammaVRd1 As Double, ByVal GammaVRd2 As Double) As Double
         Dim NcoulageG As Double, NcoulageD As Double
-        NcoulageG = ResistanceConnexionMixte(xPostG, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=False)
-        NcoulageD = ResistanceConnexionMixte(xPostD, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lSoudURD:=False, lADeduire:=False)
+        NcoulageG = ResistanceConnexionMixte(xPostG, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=False)
+        NcoulageD = ResistanceConnexionMixte(xPostD, MyBeam.PorteeH, MyBeam.Dalle, GammaVRd1, GammaVRd2, lAuto:=False, lGauche:=False)
         NPRdModule = Math.Abs(NcoulageG - NcoulageD)
     End Function
 

@@ -446,7 +446,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' The V and C factors exist only for MixteAcier beams. When lDiffGammaV is set, two V
         ' factors are printed, each followed by its reference text.
-        If MyBeam.Type = Cls_Beam.Enu_Types.MixteAcier Then
+        If MyBeam.EstPoutreMixte Then
 
             ' Differenciation des GammaV eventuels
             If MyBeam.Gamma.lDiffGammaV Then
@@ -518,7 +518,7 @@ Partial Module Mod_NoteDeCalcul
         Select Case MyBeam.Type
             ' Fire combinations are printed only for steel and mixed steel beams; other types skip
             ' this series.
-            Case Cls_Beam.Enu_Types.Acier, Cls_Beam.Enu_Types.MixteAcier
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 SauteLigne()
                 EditionUneSerieCombinaisons(BlocG.Item("COMBFIRE"), lDefini, MyBeam.lCombFeuRules, "UF", MyBeam.CoefCombFeu, SymbLoad, BlocG.Item("NOCOMB"))
         End Select

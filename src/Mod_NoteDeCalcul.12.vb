@@ -36,7 +36,7 @@ Partial Module Mod_NoteDeCalcul
         'Essai si les justifications sont respectées
         nbOuv = MyBeam.Ouvertures.Count
         Ht = MyBeam.SectionSup.Ht
-        PoutreMixte = (MyBeam.Type = Enu_TypePoutre.PoutreMixteLWO)
+        PoutreMixte = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 
 
         'Préparation des cadres commun à tous les cas
@@ -81,7 +81,7 @@ Partial Module Mod_NoteDeCalcul
             For ind = 0 To nbOuv - 2
                 ' Minimum centre-to-centre spacing for each adjacent pair, taking half the section
                 ' height and whether the beam is composite.
-                EntraxeMin = EntraxeMontantIntermediaireMin(MyBeam.Ouvertures.Item(ind), MyBeam.Ouvertures.Item(ind + 1), 0.5 * MyBeam.SectionSup.Ht, (MyBeam.Type = Enu_TypePoutre.PoutreMixteLWO))
+                EntraxeMin = EntraxeMontantIntermediaireMin(MyBeam.Ouvertures.Item(ind), MyBeam.Ouvertures.Item(ind + 1), 0.5 * MyBeam.SectionSup.Ht, (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte))
                 ' A pair fails only when its centre distance falls short of the minimum by more
                 ' than 0.0001.
                 If MyBeam.Ouvertures.Item(ind + 1).xPos - MyBeam.Ouvertures.Item(ind).xPos < EntraxeMin - 0.0001 Then
@@ -198,7 +198,7 @@ Partial Module Mod_NoteDeCalcul
         'Essai si les justifications sont respectées
         nbOuv = MyBeam.Ouvertures.Count
         Ht = MyBeam.SectionSup.Ht
-        PoutreMixte = (MyBeam.Type = Enu_TypePoutre.PoutreMixteLWO)
+        PoutreMixte = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 
         If nbOuv > 0 Then
             With MyBeam.Ouvertures.Item(0)
@@ -219,7 +219,7 @@ Partial Module Mod_NoteDeCalcul
             End With  'Ouverture n
 
             For ind = 0 To nbOuv - 2
-                EntraxeMin = EntraxeMontantIntermediaireMin(MyBeam.Ouvertures.Item(ind), MyBeam.Ouvertures.Item(ind + 1), 0.5 * MyBeam.SectionSup.Ht, (MyBeam.Type = Enu_TypePoutre.PoutreMixteLWO))
+                EntraxeMin = EntraxeMontantIntermediaireMin(MyBeam.Ouvertures.Item(ind), MyBeam.Ouvertures.Item(ind + 1), 0.5 * MyBeam.SectionSup.Ht, (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte))
                 ' Adjacent-opening spacing test, identical to the report version.
                 If MyBeam.Ouvertures.Item(ind + 1).xPos - MyBeam.Ouvertures.Item(ind).xPos < EntraxeMin - 0.0001 Then
                     IsOutOfOriginalScopeLWO = True

@@ -127,7 +127,7 @@ Finish:
         Dim lIgnoreLesOuvertures As Boolean = False
 
         If Not MyBeam.lMNVInternes Then lIgnoreLesOuvertures = True
-        If Not (MyBeam.Type = Enu_TypePoutre.Mixte Or MyBeam.Type = Enu_TypePoutre.Mixte2) Then lIgnoreLesOuvertures = True
+        If Not (MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte) Then lIgnoreLesOuvertures = True
         If InfoACB.DetailNDC = Enum_NiveauDetailNDC.UltraSynthese Or InfoACB.DetailNDC = Enum_NiveauDetailNDC.DessinPoutre Then lIgnoreLesOuvertures = True
 
         '====> Paramètres de la note de calcul
@@ -141,7 +141,7 @@ Finish:
         ' Mixte2 beams use the 11-column layout, which adds an F_Steel column. Other composite
         ' beams use the 10-column layout, where the single steel resistance is printed once above
         ' the table instead.
-        lLWO = MyBeam.Type = Enu_TypePoutre.Mixte2
+        lLWO = MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
         lIntermédiaire = False
 
         '====> MOments résitants plastiques dans les ouvertures avec conection complête
@@ -418,7 +418,7 @@ Finish:
 
             Call MyBeam.ChargementsDefinis(lCombiDefinies)
 
-            lCourbe = MyBeam.Type = Enu_TypePoutre.Courbe
+            lCourbe = MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe
             RayonCourbe = MyBeam.RayCourbe
             AngleDeCourbe = MyBeam.AnglePoutreCourbe
 
@@ -444,13 +444,13 @@ Finish:
 
             ' Only Mixte beams without propping also print case 4 (self weight) and case 3
             ' (construction). Mixte2 beams do not, although lBoolTemp2 below includes them.
-            If MyBeam.Type = Enu_TypePoutre.Mixte And Not MyBeam.Dalle.lEtaiement Then
+            If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte And Not MyBeam.Dalle.lEtaiement Then
                 Call EditionMNVElementaire(MyBeam, 4, BlocCharges.Item("SELFWEIGHT"), UniteX, EnumX, lCourbe, RayonCourbe, AngleDeCourbe)
                 Call EditionMNVElementaire(MyBeam, 3, BlocCharges.Item("CONSTRUCTIONL"), UniteX, EnumX, lCourbe, RayonCourbe, AngleDeCourbe)
             End If
 
             '======== Etat Limite Ultime 
-            lBoolTemp = MyBeam.Type = Enu_TypePoutre.Mixte Or MyBeam.Type = Enu_TypePoutre.Mixte2  '#HMG12_SH2 #HMA29
+            lBoolTemp = MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte  '#HMG12_SH2 #HMA29
             lBoolTemp2 = lBoolTemp And Not MyBeam.Dalle.lEtaiement
             '#HMG12_SH2 :  Impression des sollicitations au ELU
 
@@ -520,7 +520,7 @@ Finish:
             Select Case MyBeam.Type
                 ' Only Rectangulaire and Mixte beams reach the fire section. Other types jump
                 ' straight to Suite.
-                Case Enu_TypePoutre.Rectangulaire, Enu_TypePoutre.Mixte
+                Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreMixte
                     'Do nothing
                 Case Else
                     GoTo Suite

@@ -64,14 +64,14 @@ Partial Module Mod_NoteDeCalcul
         InitialiseProprietesOuvertures(MyBeam, StructureIntermediaire)
 
         '=== Cherche s'il s'agit d'une section simplement raidie ou doublement raidie
-        HauteurVariable = (MyBeam.Type = Cls_Beam.Enu_TypeProfile.CellulaireRectangulaire Or MyBeam.Type = Cls_Beam.Enu_TypeProfile.HoneyCombColonne)
+        HauteurVariable = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente)
         ' ContinueSup selects a single table when both chords can be shown as one. For the three
         ' solid-web profile types it becomes False as soon as the total height differs from twice
         ' the bottom chord height by more than 0.001. Otherwise it takes the section comparison
         ' result. The other profile types keep True, but HauteurVariable still rules out the
         ' single table for them.
         ContinueSup = True
-        If MyBeam.Type = Cls_Beam.Enu_TypeProfile.LamineSuspendu Or MyBeam.Type = Cls_Beam.Enu_TypeProfile.HoneyCombRangée Or MyBeam.Type = Cls_Beam.Enu_TypeProfile.Reconstitue Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.HauteurConstante Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
             If Abs(MyBeam.HauteurOri - (2 * MyBeam.HMembInfOri)) > 0.001F Then
                 ContinueSup = False
             Else
@@ -84,7 +84,7 @@ Partial Module Mod_NoteDeCalcul
             ' Smooth profiles print at most two representative openings, not every opening. These
             ' are the first opening that is not CELLULEFERMEE and the first later opening whose
             ' fill is the opposite kind (open versus stiffened).
-            Case Cls_Beam.Enu_TypeProfile.LamineSuspendu, Cls_Beam.Enu_TypeProfile.Reconstitue, Cls_Beam.Enu_TypeProfile.HoneyCombRangée
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 Dim TrouveCellule As Boolean
                 Dim iOuv As Integer
                 TrouveCellule = False
@@ -130,7 +130,7 @@ Partial Module Mod_NoteDeCalcul
                 Lisse = True
             ' Variable-height profiles print every opening in order. Lisse = False forces the
             ' seven-column, two-sided layout.
-            Case Cls_Beam.Enu_TypeProfile.CellulaireRectangulaire, Cls_Beam.Enu_TypeProfile.HoneyCombColonne
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 iDeb = 1
                 iFin = MyBeam.Ouvertures.Count
                 iStep = 1

@@ -48,7 +48,7 @@ Partial Module Mod_NoteDeCalcul
             ' For the two IPEAO beam types, one table is printed per opening. For any other type,
             ' only the first opening gets a table. Example: with 3 openings, an IPEAO beam gives 3
             ' tables and another type gives 1.
-            If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.IPEAOVBUCKLING Or tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.IPEAO Then
+            If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOAcier Or tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
                 iFin = tabPoutres(iPoutreEnCours).Ouvertures.Count
 
             Else
@@ -216,7 +216,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' The composite connection summary is printed only for the main checks (iVerif = 0). lOuv
         ' starts True, so the early exit below can only occur if that call sets it to False.
-        If MyBeam.Type = Enu_TypePoutre.COMPOSITE And iVerif = 0 Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte And iVerif = 0 Then
             EditionSyntheseConnexionMixte(MyBeam, lOuv)
         End If
 
@@ -337,7 +337,7 @@ Partial Module Mod_NoteDeCalcul
         ' continuous. For the main checks, composite beams are also excluded. For iVerif = 1 a
         ' composite beam with discontinuous restraint still gets it.
         Dim lVeriftoNodal = Not MyBeam.MaintienLateral.lContinu
-        If iVerif = 0 Then lVeriftoNodal = lVeriftoNodal And Not MyBeam.Type = Enu_TypePoutre.COMPOSITE
+        If iVerif = 0 Then lVeriftoNodal = lVeriftoNodal And Not MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
 
         If lVeriftoNodal Then
             AddTitre(3, BlocELU("SBEAMLWO"))
@@ -427,13 +427,13 @@ Partial Module Mod_NoteDeCalcul
                 AAC_EditionDetailleeELU_LWO(MyBeam, 0)
             End If
 
-            If MyBeam.Type = Enu_TypePoutre.COMPOSITE Then
+            If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
                 EditionArmaturesTransversales(MyBeam)
             End If
 
             ' The construction-stage part applies only to composite beams whose slab is not
             ' propped (lEtaiement False). It starts on a new page with its own upper-case title.
-            If MyBeam.Type = Enu_TypePoutre.COMPOSITE AndAlso Not MyBeam.Dalle.lEtaiement Then
+            If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte AndAlso Not MyBeam.Dalle.lEtaiement Then
 
                 SautePage()
 
@@ -462,13 +462,13 @@ Partial Module Mod_NoteDeCalcul
 
     ''' <summary>
     ''' Starts the ULS results on a new page. The title is upper-cased, and the composite title is
-    ''' chosen when the type is MIXTE.
+    ''' chosen for a composite beam.
     ''' </summary>
     Private Sub EditResELU_Titre(ByVal MyBeam As Cls_Beam)
 
 
         SautePage()
-        If MyBeam.Type = Enu_TypePoutre.MIXTE Then
+        If MyBeam.EstPoutreMixte Then
             AddTitre(1, BlocELU("TITLECOMPOSITE").ToUpper)
         Else
             AddTitre(1, BlocELU("TITLE").ToUpper)

@@ -159,7 +159,7 @@ Partial Module Mod_NoteDeCalcul
         If MyBeam.Type <> 5 Then Exit Sub
         SauteLigne()
         ' Shown as a dimensionless number with 3 decimals.
-        AddLigneNDC("\T15" & BlocELU("DEGMIN") & " = " & Mod_Outils.GetStringInUnit(MyBeam.VerificationsMixtes.Item(0).DegreConnexionMini, Enu_TypeVariable.SansDimension, 3, 3, False))
+        AddLigneNDC("\T15" & BlocELU("DEGMIN") & " = " & Mod_Outils.GetStringInUnit(MyBeam.VerificationsMixtes(0).DegreConnexionMini, Enu_TypeVariable.SansDimension, 3, 3, False))
         SauteLigne()
 
     End Sub

@@ -44,7 +44,7 @@ Partial Module Mod_NoteDeCalcul
         AddLigneNDC("\TABLEAU 12")
 
         'Les cellules
-        If MyBeam.Type = EnumTypeBarre.Mixte Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
             ' Runs only for composite beams, so steel or timber beams go straight to the
             ' net-section block with Columns3 still True.
             DebutTableauMixteUltraELU(MyBeam, iLigneTableau, iColumns, iCelluleColumns4, Columns4, Columns3)
@@ -239,7 +239,7 @@ Partial Module Mod_NoteDeCalcul
             Select Case MyBeam.Type
                 ' For steel or timber beams, the buckling row gets only three cells, with the
                 ' ratio from entry 0 and no fourth cell even if Columns4 is set.
-                Case EnumTypeBarre.AcierOuBois
+                Case Cls_Beam.Enu_TypeBeam.LWOAcier
                     'Déversement
                     InitialiseLigne(1, HLIGNE)
                     AddCelluleFond(iCelluleColumns4, 15, Mod_Declarations.PositionTexteInCell.Gauche, "\G\I" & BlocELU("SBEAMLWO") & "\g\i")
@@ -254,7 +254,7 @@ Partial Module Mod_NoteDeCalcul
 
                 ' Beam types other than steel/timber and composite fall through the Select with no
                 ' buckling block.
-                Case EnumTypeBarre.Mixte
+                Case Cls_Beam.Enu_TypeBeam.LWOMixte
                     ' For composite beams, the buckling block appears only when the second-stage
                     ' column exists. The third cell is written empty, so the ratio from
                     ' VerificationsLWO(1) shows only under the fourth column.

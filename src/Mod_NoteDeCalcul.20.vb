@@ -41,7 +41,7 @@ Partial Module Mod_NoteDeCalcul
         AddLigneNDC("\TABLEAU 12")
         ' Composite beams get an extra leading part from DebutTableauMixteUltraELU before the
         ' net-section rows.
-        If MyBeam.Type = TypePrincipale.MIXTE Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             DebutTableauMixteUltraELU(MyBeam, Debut, PosCol, IndiceRef, lDeuxPages, lVoile)
             ' If lVoile is False after the composite part, the table is closed right away. None of
             ' the net-section, web, post, gross or buckling rows are written in that case.
@@ -240,7 +240,7 @@ Partial Module Mod_NoteDeCalcul
         Dim iCas As Integer = 0
         ' Composite beams show lateral buckling only when the second value column exists, since
         ' their ratio is read from Verifications(1).
-        If MyBeam.Type = TypePrincipale.MIXTE Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             lContinuer = lContinuer And lDeuxPages
             iCas = 1
         End If
@@ -258,7 +258,7 @@ Partial Module Mod_NoteDeCalcul
                 AddCellule(PosCol(1), 12, PositionTexteInCell.Gauche, "\SG\s\-LT,max\=")
                 ' For composite beams the first ratio column shows "/" and the value appears only
                 ' in the second column.
-                If MyBeam.Type = TypePrincipale.MIXTE Then
+                If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
                     AddCellule(PosCol(2), 12, PositionTexteInCell.Centre, "/")
                 Else
                     AddCellule(PosCol(2), 12, PositionTexteInCell.Centre, Format(Abs(MyBeam.Verifications(0).ELUDeversement), FORMATGAMMA))
@@ -316,11 +316,11 @@ Partial Module Mod_NoteDeCalcul
 
         ' The composite routines also receive FlecheAct and Flechevariab. The steel routines do
         ' not.
-        If MyBeam.Type = TypePrincipale.MIXTE Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             EditionFlechesMixte(lVoile, MyBeam, tabFleches, FlecheAct, Flechevariab)
-        ElseIf MyBeam.Type = TypePrincipale.MIXTE_LWO Then
+        ElseIf MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
             EditionFlechesMixteLWO(lVoile, MyBeam, tabFleches, FlecheElt, FlecheAct, Flechevariab)
-        ElseIf MyBeam.Type = TypePrincipale.ACIER_LWO Then
+        ElseIf MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOAcier Then
             EditionFlechesAcierLWO(lVoile, MyBeam, tabFleches, FlecheElt)
         Else
             ' Only this fallback branch receives tabFleches2; the other three branches share

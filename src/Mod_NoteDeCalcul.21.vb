@@ -140,7 +140,7 @@ Partial Module Mod_NoteDeCalcul
         AddTitre(TITRE1, BlocELS("TITLE").ToUpper)
         EditionFlechesMixte(False, MyBeam, FlechesCasElem, FlechePPmaxCoulage, FlechePPmaxMixte)
         ' FlechePPmaxMixte comes from EditionFlechesMixte, but the frequency routine recomputes
-        ' its own copy from the F_exp row before using it.
+        ' its own copy from deflection row 4 (full G, short-term modules) before using it.
         EditionFrequencesPropresMixte(MyBeam, FlechesCasElem, FlechePPmaxMixte, MyFreq)
 
         If (InfoACB.lExpert Or OptionsLogiciel.lHiVossDispo) AndAlso MyBeam.HivossParam.lApplyMethod Then
@@ -247,11 +247,11 @@ Partial Module Mod_NoteDeCalcul
         Dim secFy() As Integer
         ' ValMaxFy and secFy are indexed by combination number across all SLS combinations,
         ' including those not printed.
-        CombinaisonsELSFleches(MyBeam, bCasDef, Enu_ChargLeger.VbQF, FlechesCasElem, ValMaxFy, secFy)
+        CombinaisonsELSFleches(MyBeam, bCasDef, 3, FlechesCasElem, ValMaxFy, secFy)
         Dim ValMaxFx() As Double
         If lPlanVertical Then
             ' ValMaxFx is only computed for type 4, and it is only read under the same test.
-            CombinaisonsELSFlechesHPoutreCourbe(MyBeam, bCasDef, Enu_ChargLeger.VbQF, tabMaxFx, ValMaxFx)
+            CombinaisonsELSFlechesHPoutreCourbe(MyBeam, bCasDef, 3, tabMaxFx, ValMaxFx)
         End If
         Dim ncombi As Integer
         AddTitre(TITRE3, BlocELS("SLSCOMBI"))
@@ -261,7 +261,7 @@ Partial Module Mod_NoteDeCalcul
             If MyBeam.lCombELSRules(ncombi) Then
                 ' AddligneNoRetour writes the combination text without ending the line, and the
                 ' following AddLigneNDC completes that same line with the deflection.
-                AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELS(ncombi), "S" & ncombi + 1, Enu_ChargLeger.VbQF, bCasDef, MyBeam.Chargements, False))
+                AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELS(ncombi), "S" & ncombi + 1, 3, bCasDef, MyBeam.Chargements, False))
                 AddLigneNDC(" :" & "\T60" & "v = " & GetStringInUnit(ValMaxFy(ncombi), Enu_TypeVariable.Millimetres, 3, 3, True) & " (S" & secFy(ncombi) & ")" & _
                             ChaineFlecheSurPortee(MyBeam.PorteeH, ValMaxFy(ncombi)))
                 If lPlanVertical Then AddLigneNDC("\T60x = " & GetStringInUnit(ValMaxFx(ncombi), Enu_TypeVariable.Millimetres, 3, 2, True))
@@ -335,13 +335,13 @@ Partial Module Mod_NoteDeCalcul
             AddCellule(tabl(0), 5, PositionTexteInCell.Gauche, MyBeam.Chargements(Enu_Chargements.G).Symbole)
             AddCellule(tabl(1), 4, PositionTexteInCell.Centre, GetStringInUnit(FMonteeC, Enu_TypeVariable.Frequence, 3, 2, True))
             AddCellule(tabl(2), 4, PositionTexteInCell.Centre, GetStringInUnit(FMonteeD, Enu_TypeVariable.Frequence, 3, 2, True))
-            MyFreq(Enu_ChargLeger.G, 0) = FMonteeD
-            MyFreq(Enu_ChargLeger.G, 1) = FMonteeD
+            MyFreq(Enu_Chargements.G, 0) = FMonteeD
+            MyFreq(Enu_Chargements.G, 1) = FMonteeD
         End If
 
-        ' Rows G+1 through F_ret are first set to the G-only frequency. A live case that is
+        ' Rows G+1 through 5 are first set to the G-only frequency. A live case that is
         ' skipped below therefore keeps that value in its column.
-        For i = Enu_Chargements.G + 1 To Enu_Chargements.F_ret
+        For i = Enu_Chargements.G + 1 To 5
             For j = 0 To 1
                 MyFreq(i, j) = MyFreq(Enu_Chargements.G, 0)
             Next
@@ -483,7 +483,7 @@ Partial Module Mod_NoteDeCalcul
             ' The peak from case 3 is shown only without propping, and only when that case is
             ' defined.
             If bCasDef(3) Then
-                AddLigneNDC("\TW3" & BlocELS("VQC") & " (" & MyBeam.Chargements(Enu_Chargements.F_1_pic).Symbole & ") :" & "\T60" & "v = " & _
+                AddLigneNDC("\TW3" & BlocELS("VQC") & " (" & MyBeam.Chargements(Enu_Chargements.QC).Symbole & ") :" & "\T60" & "v = " & _
                             GetStringInUnit(Pmaxi, Enu_TypeVariable.Millimetres, 4, 2, True) & " (S" & secPmaxi & ")" & _
                             ChaineFlecheSurPortee(MyBeam.PorteeH, Pmaxi))
             End If
@@ -491,7 +491,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' The lAddShrink option is passed both here and to the label builder below, so the printed
         ' text and the computed value stay consistent about including shrinkage.
-        CombinaisonsELSFlechesMixtes(MyBeam, bCasDef, Enu_ChargLeger.VbQF, FlechesCasElem, ValMaxFy2, PhiMin, OptionsLogiciel.lAddShrink, ValMaxFy, secFy)
+        CombinaisonsELSFlechesMixtes(MyBeam, bCasDef, 3, FlechesCasElem, ValMaxFy2, PhiMin, OptionsLogiciel.lAddShrink, ValMaxFy, secFy)
 
         Dim ncombi As Integer
         ncombiOK = New List(Of Integer)
@@ -509,7 +509,7 @@ Partial Module Mod_NoteDeCalcul
                 AddTitre(TITRE3, BlocELS("SLSCOMBICOMP"))
             End If
             For ncombi = 0 To ncombiOK.Count - 1
-                AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELS(ncombiOK(ncombi)), "S" & ncombiOK(ncombi) + 1, Enu_ChargLeger.VbQG _
+                AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELS(ncombiOK(ncombi)), "S" & ncombiOK(ncombi) + 1, 5 _
                                  , bCasDef, MyBeam.Chargements, OptionsLogiciel.lAddShrink))
                 AddLigneNDC(" :" & "\T60" & "v = " & GetStringInUnit(ValMaxFy(ncombiOK(ncombi)), Enu_TypeVariable.Millimetres, 3, 3, True) _
                             & " (S" & secFy(ncombiOK(ncombi)) & ")" & ChaineFlecheSurPortee(MyBeam.PorteeH, ValMaxFy(ncombiOK(ncombi))))
@@ -531,7 +531,7 @@ Partial Module Mod_NoteDeCalcul
                 For ncombi = 0 To ncombiOK.Count - 1
                     ' Construction combinations use a lowercase "s", so they can be told apart
                     ' from the service combinations S1, S2 and so on.
-                    AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELCS(ncombiOK(ncombi)), "s" & ncombiOK(ncombi) + 1, Enu_ChargLeger.VbQG _
+                    AddligneNoRetour("\TW3" & GetChaineCombi(MyBeam.CoefCombELCS(ncombiOK(ncombi)), "s" & ncombiOK(ncombi) + 1, 5 _
                                      , bCasDef, MyBeam.Chargements, False))
                     AddLigneNDC(" :" & "\T60" & "v = " & GetStringInUnit(ValMaxFy(ncombiOK(ncombi)), Enu_TypeVariable.Millimetres, 3, 3, True) _
                                 & " (S" & secFy(ncombiOK(ncombi)) & ")" & ChaineFlecheSurPortee(MyBeam.PorteeH, ValMaxFy(ncombiOK(ncombi))))
@@ -547,9 +547,9 @@ Partial Module Mod_NoteDeCalcul
 
     End Sub
     ''' <summary>
-    ''' Same table as the steel version, but the base deflection is the envelope of the F_exp row,
-    ''' and the G + fraction rows are built on F_exp. The label of the first row still shows the G
-    ''' symbol.
+    ''' Same table as the steel version, but the base deflection is the envelope of deflection row 4
+    ''' (full G on short-term modules), and the G + fraction rows are built on row 4. The label of
+    ''' the first row still shows the G symbol.
     ''' </summary>
     Private Sub EditionFrequencesPropresMixte(ByVal MyBeam As Cls_Beam _
                                             , ByVal FlechesCasElem(,) As Double _
@@ -570,7 +570,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' FlechePPmaxMixte is taken by value, so whatever is recomputed here does not reach the
         ' caller.
-        EnveloppeFlechesSection(FlechesCasElem, Enu_Chargements.F_exp, MyBeam.nSec, FlechePPmaxMixte, nSEC)
+        EnveloppeFlechesSection(FlechesCasElem, 4, MyBeam.nSec, FlechePPmaxMixte, nSEC)
 
         lrg = 0.0!
         For i = 0 To nCols - 1
@@ -599,13 +599,13 @@ Partial Module Mod_NoteDeCalcul
             AddCellule(tabl(0), 5, PositionTexteInCell.Gauche, MyBeam.Chargements(Enu_Chargements.G).Symbole)
             AddCellule(tabl(1), 4, PositionTexteInCell.Centre, GetStringInUnit(FMonteeC, Enu_TypeVariable.Frequence, 3, 2, True))
             AddCellule(tabl(2), 4, PositionTexteInCell.Centre, GetStringInUnit(FMonteeD, Enu_TypeVariable.Frequence, 3, 2, True))
-            MyFreq(Enu_ChargLeger.G, 0) = FMonteeD
-            MyFreq(Enu_ChargLeger.G, 1) = FMonteeD
+            MyFreq(Enu_Chargements.G, 0) = FMonteeD
+            MyFreq(Enu_Chargements.G, 1) = FMonteeD
         End If
 
         ' Sets the same G-only defaults as in the steel version, so skipped live cases keep the
         ' base frequency.
-        For i = Enu_Chargements.G + 1 To Enu_Chargements.F_ret
+        For i = Enu_Chargements.G + 1 To 5
             For j = 0 To 1
                 MyFreq(i, j) = MyFreq(Enu_Chargements.G, 0)
             Next
@@ -615,9 +615,9 @@ Partial Module Mod_NoteDeCalcul
         For nCas = Enu_Chargements.G + 1 To 2
             If lDefinis(nCas) And FlecheMaxQ(FlechesCasElem, MyBeam.nSec, nCas) > 0 Then
 
-                ' Combines F_exp, rather than G, with live case nCas. Each row j-1 of FlecheGQy
+                ' Combines row 4, rather than G, with live case nCas. Each row j-1 of FlecheGQy
                 ' then feeds row j of MyFreq.
-                CombinaisonsGQFleches(MyBeam, FlechesCasElem, Enu_Chargements.F_exp, nCas, FlecheGQy)
+                CombinaisonsGQFleches(MyBeam, FlechesCasElem, 4, nCas, FlecheGQy)
 
                 For j = 1 To 5
                     Coef = j / 10.0

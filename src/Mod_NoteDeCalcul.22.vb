@@ -35,7 +35,7 @@ Partial Module Mod_NoteDeCalcul
         SautePage()
         AddTitre(2, BlocELS("HIVOSSTITLE"))
 
-        lFloor = (MyBeam.Type = TypeElement.Dalle) Or (MyBeam.Type = TypeElement.DalleMixte)
+        lFloor = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte) Or (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 
         ' IndUsage indexes this list directly, so reordering the Add calls changes the printed
         ' usage. An IndUsage above 9 throws ArgumentOutOfRangeException.

@@ -240,7 +240,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' For a composite beam with this connector type, only the title and a notice line are
         ' printed, and the check tables are omitted.
-        If MyBeam.Type = Enu_TypePoutre.Mixte And MyBeam.Dalle().Connecteur.Type = Cls_Connecteur.enu_TypeGoujons.ConnecteurHILTI Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte And MyBeam.Dalle.Connecteur.Type = Cls_Connecteur.enu_TypeGoujons.ConnecteurHILTI Then
             SauteLigne()
             AddLigneNDC("\TW1" & BlocFEU("NOHILTIINFIRE"))
             Exit Sub
@@ -278,7 +278,7 @@ Partial Module Mod_NoteDeCalcul
 
         ' Lateral-torsional buckling is listed only for a steel beam without continuous lateral
         ' restraint, and its title comes from the ULS text block.
-        If MyBeam.Type = Enu_TypePoutre.Metallique And Not MyBeam.MaintienLateral.lContinu Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.HauteurConstante And Not MyBeam.MaintienLateral.lContinu Then
             AddTitre(3, BlocELU("SGLOBAL"))
             Call EnteteTableauResultatsIncendie(LCol, False, lExpert)
             LigneTableauResultatIncendie("\SG\s\-LT\=", MyBeam.VerificationsFeu.Deversement, 0, nCol - 1, LCol, False, True, lExpert)
@@ -316,11 +316,11 @@ Partial Module Mod_NoteDeCalcul
         zeta = Diametre / 2 - TRing + zGPhi
 
         Select Case MyBeam.Type
-            Case Enu_TypePoutre.Metallique, Enu_TypePoutre.CoNoSi, Enu_TypePoutre.Mixte
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 ' Constant-height beams: the tee is measured along the inclined radius, e.g. hTe0
                 ' = 100, D = 400, φ = 30° gives (100 + 200)/0.866 − 200 ≈ 146.4.
                 hPhi = (hTe0 + Diametre / 2) / CosPhi - Diametre / 2
-            Case Enu_TypePoutre.PrédalleTreillis, Enu_TypePoutre.CoFraSi
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente, Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                 ' Variable-height beam types take the inclined tee height from the tapered
                 ' geometry at this opening.
                 hPhi = HauteurTeInclineePoutreHVariable(MyBeam, iOuv, Angle)
@@ -379,7 +379,7 @@ Partial Module Mod_NoteDeCalcul
         MyBeam.HauteurSectionDroite(MyBeam.Ouvertures(iOuv).xPos, hTe0, xTe)
         DemiHsom = hTe0 + xTe
         Select Case MyBeam.Type
-            Case Enu_TypePoutre.CoFraSi
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                 ' The taper angle depends on which line of the beam is kept horizontal.
                 Select Case MyBeam.ConfigurationHV
                     Case Cls_Beam.Enu_ConfigurationHVariable.AxeNeutreHorinzontal
@@ -389,11 +389,11 @@ Partial Module Mod_NoteDeCalcul
                     Case Cls_Beam.Enu_ConfigurationHVariable.SemelleSupHorizontale
                         AngleOuv = -(MyBeam.AlphaSemelleInf - MyBeam.AlphaAxeNeutre)
                 End Select
-                ' CoS decides how openings in the second half see the taper: CoFraSi keeps the
-                ' same sign (1), while PrédalleTreillis mirrors it (−1). For any other beam type
+                ' CoS decides how openings in the second half see the taper: a single slope keeps the
+                ' same sign (1), while a double slope mirrors it (−1). For any other beam type
                 ' both stay 0, so alpha is 0.
                 CoS = 1
-            Case Enu_TypePoutre.PrédalleTreillis
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 AngleOuv = MyBeam.AlphaSemelleSup - MyBeam.AlphaAxeNeutre
 
                 CoS = -1
@@ -504,7 +504,7 @@ Partial Module Mod_NoteDeCalcul
             EDVTabRd() As Double, MpAComp() As Double, OInf As Double, OSup As Double, RapportAv As Double, RapportA As Double
         ' The composite path runs only when both the flag is set and the beam is composite;
         ' otherwise the steel-only split below is used.
-        If lMixte And MyBeam.Type = Enu_TypePoutre.Mixte Then
+        If lMixte And MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             ' The fire safety factor for concrete replaces the normal one when lIncendie is True.
             If lIncendie Then
                 GammaC = MyBeam.Gamma.GammaCFeu

@@ -164,7 +164,7 @@ Partial Module Mod_NoteDeCalcul
         Dim DureeCritique As Double
 
         Select Case MyBeam.Type
-            Case Enu_TypePoutre.AcierSeul, Enu_TypePoutre.MixteEtai
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 If IlYaCombinaisonsIncendiesDefinies(MyBeam) And InfoACB.lExpert Then
 
                     DureeCritique = DureeCritiquePoutre(MyBeam)
@@ -207,7 +207,7 @@ Partial Module Mod_NoteDeCalcul
         ' Lateral-torsional buckling (Deversement) counts only for steel-only beams without
         ' continuous lateral restraint. In every other case its Duree is ignored, even when it is
         ' lower.
-        If MyBeam.Type = Enu_TypePoutre.AcierSeul And Not MyBeam.MaintienLateral.lContinu Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.HauteurConstante And Not MyBeam.MaintienLateral.lContinu Then
             DureeCritique = Math.Min(DureeCritique, MyBeam.VerificationsFeu.Deversement.Duree)
         End If
 
@@ -235,15 +235,15 @@ Partial Module Mod_NoteDeCalcul
         ' empty entry yields an empty list.
         Dim ListeCoefSelonCasCmb(4) As List(Of Double)
 
-        lMixteEtai = (MyBeam.Type = Enu_TypePoutre.MixteEtai)
+        lMixteEtai = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte)
         ' iCase 0 and iSousCombinaison 2 are passed unchanged to every detail editor below.
         iCase = 0
         iSousCombinaison = 2
 
         For i = 0 To 4
             ListeCoefSelonCasCmb(i) = New List(Of Double)
-            For j = 1 To MyBeam.CoefCombFeu.Item(i).Count
-                ListeCoefSelonCasCmb(i).Add(MyBeam.CoefCombFeu.Item(i)(j - 1))
+            For j = 1 To MyBeam.CoefCombFeu(i).Count
+                ListeCoefSelonCasCmb(i).Add(MyBeam.CoefCombFeu(i)(j - 1))
             Next
         Next
         titre = "UF"
@@ -570,7 +570,7 @@ Partial Module Mod_NoteDeCalcul
         Dim dgrSection As Double
         Dim i1 As Integer
         Dim i2 As Integer
-        Dim GeoDalle As Geometrie_dalle
+        Dim GeoDalle(,) As Double
         Dim bEff0() As Double
 
         Dim lPleineCritique As Boolean

@@ -28,7 +28,7 @@ Partial Module Mod_NoteDeCalcul
 		Dim lMixte As Boolean, symbolU As String
 		Select Case iVerif
 			Case 0 'IPE
-				lMixte = (MyBeam.Type = ETypePont.Mixte)
+				lMixte = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 				typeM = 0
 				typeV = 2
 				symbolU = "U"

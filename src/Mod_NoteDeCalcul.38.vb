@@ -548,7 +548,7 @@ Partial Module Mod_NoteDeCalcul
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ''' Résistance connecteur en présence d'effort de corde
         '''
-        If tabPoutres(iPoutreEnCours).Type = Enu_TypePoutre.Mixte Then
+        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
             ' lConnecteRenfort starts True; only this composite-beam check can leave it False.
             EditionConnexionELUMixte(iComb, lConnecteRenfort)
         End If

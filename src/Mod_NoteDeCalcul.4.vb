@@ -23,11 +23,11 @@ Partial Module Mod_NoteDeCalcul
         If MyBeam.Ouvertures.Count > 0 Then
             Select Case MyBeam.Type
                 ' These types get a single Ht/a0 line, taken from the True side of RatioHsurA0.
-                Case Enu_TypeCellularBeam.PoutreCS, Enu_TypeCellularBeam.PoutreAHL, Enu_TypeCellularBeam.PoutreAHT
+                Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                     Ratio = MyBeam.RatioHsurA0(True)
                     RatioStr = ChaineComparaisonHtSurA0(Ratio)
                     AddLigneNDC(TABW2 & Bloc("COERATIO") & " H\-t\= / a\-0\= :\T45H\-t\= / a\-0\= = " & Format(Ratio, "0.00") & RatioStr)
-                Case Enu_TypeCellularBeam.PoutreHV
+                Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                     ' Variable-height types get two Ht/a0 lines, one from the True side and one
                     ' from the False side, each with its own comparison text.
                     Ratio1 = MyBeam.RatioHsurA0(True)
@@ -38,7 +38,7 @@ Partial Module Mod_NoteDeCalcul
                     AddLigneNDC(TABW2 & Bloc("COERATIO") & " H\-t\= / a\-0\= " & Bloc("COEOPENING") & " " & Format(Param2, "0") & " :\T45H\-t\= / a\-0\= = " & Format(Ratio2, "0.00") & RatioStr)
                 ' Same output as the PoutreHV branch; only the Param values filled in later differ
                 ' between the two types.
-                Case Enu_TypeCellularBeam.PoutreHV2
+                Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                     Ratio1 = MyBeam.RatioHsurA0(True)
                     Ratio2 = MyBeam.RatioHsurA0(False)
                     RatioStr = ChaineComparaisonHtSurA0(Ratio1)
@@ -53,19 +53,19 @@ Partial Module Mod_NoteDeCalcul
         D = Math.Min(MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw)
         If MyBeam.Ouvertures.Count > 0 Then
             Select Case MyBeam.Type
-                Case Enu_TypeCellularBeam.PoutreCS, Enu_TypeCellularBeam.PoutreAHL, Enu_TypeCellularBeam.PoutreAHT
+                Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                     ' Opening slenderness is the single diameter over the thinnest web, checked
                     ' against LimitesACB.ValCrit90TW.
                     Ratio = MyBeam.Diametre / D
                     RatioStr = ChaineComparaisonStandart(Ratio, LimitesACB.ValCrit90TW)
                     AddLigneNDC(TABW2 & Bloc("COECELLSLENDER") & " :\T45\Sb\s = a\-0\= / t\-w\= = " & GetStringInUnit(Ratio, Enu_TypeVariable.SansDimension, 4, 2, False) & RatioStr)
 
-                Case Enu_TypeCellularBeam.PoutreHV2
+                Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                     ' For PoutreHV2 the slenderness routine receives the range 1 to the total
                     ' opening count.
                     Param1 = 1 : Param2 = MyBeam.Ouvertures.Count
                     EditionCritereElancementOuverturesPoutreHauteurVariable(MyBeam, Param1, Param2, TABW2, " :\T45")
-                Case Enu_TypeCellularBeam.PoutreHV
+                Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                     ' For PoutreHV only half the openings are passed. CInt rounds half to even, so
                     ' 7 openings give 3.5 → 4 and 5 openings give 2.5 → 2.
                     Param1 = 1 : Param2 = CInt(MyBeam.Ouvertures.Count / 2)
@@ -84,7 +84,7 @@ Partial Module Mod_NoteDeCalcul
         ' Web slenderness hw/tw is computed for every beam type, even when the beam has no
         ' openings.
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreCS, Enu_TypeCellularBeam.PoutreAHL, Enu_TypeCellularBeam.PoutreAHT
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 ' Uniform-height types get one hw/tw line, from the True side of HauteurAme.
                 Ratio1 = MyBeam.HauteurAme(True)
                 Ratio = Ratio1 / D
@@ -92,7 +92,7 @@ Partial Module Mod_NoteDeCalcul
                 AddLigneNDC(TABW2 & Bloc("COEWEBSLENDER") & " :\T45h\-w\= / t\-w\= = " & GetStringInUnit(Ratio, Enu_TypeVariable.SansDimension, 4, 2, False) & RatioStr)
             ' For PoutreHV2 the two web heights are labelled with the "COEWSLEFTE" and
             ' "COEWSRIGHTE" texts.
-            Case Enu_TypeCellularBeam.PoutreHV2
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                 Ratio1 = MyBeam.HauteurAme(True)
                 Ratio2 = MyBeam.HauteurAme(False)
                 Ratio1 = Ratio1 / D
@@ -103,7 +103,7 @@ Partial Module Mod_NoteDeCalcul
                 AddLigneNDC(TABW2 & Bloc("COEWEBSLENDER") & " " & Bloc("COEWSRIGHTE") & " :\T45h\-w\= / t\-w\= = " & GetStringInUnit(Ratio2, Enu_TypeVariable.SansDimension, 4, 2, False) & RatioStr)
             ' For PoutreHV the second web height is labelled with "COEWSMIDSPAN" instead of the
             ' right-end text.
-            Case Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 Ratio1 = MyBeam.HauteurAme(True)
                 Ratio2 = MyBeam.HauteurAme(False)
                 Ratio1 = Ratio1 / D
@@ -154,7 +154,7 @@ Partial Module Mod_NoteDeCalcul
         '' 1= Longueur des ouvertures
         Select Case MyBeam.Type
             ' Variable-height types take alpha from both sides of AlphaOuverture.
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 Alpha1 = MyBeam.AlphaOuverture(True)
                 Alpha2 = MyBeam.AlphaOuverture(False)
                 ' When the two alphas differ by less than 0.01 they are reported as one value.
@@ -192,7 +192,7 @@ Partial Module Mod_NoteDeCalcul
         End Select
         '' 2= Epaisseur minimale du montant
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 ' Both sides of LargeurMontant are read and only the narrower web post is tested.
                 LmontantEND = MyBeam.LargeurMontant(True) 'Calculé pour le Sup
                 LmontantMID = MyBeam.LargeurMontant(False) 'Calculé pour l'Inf
@@ -209,7 +209,7 @@ Partial Module Mod_NoteDeCalcul
         ' Opening slenderness uses the larger of the two opening diameters over the thinnest web.
         ' The limit is 90, widened by 0.1 %.
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 DOP1 = MyBeam.DiametreOuverture(True)
                 DOP2 = MyBeam.DiametreOuverture(False)
                 DOPMAX = Math.Max(DOP2, DOP1)
@@ -229,7 +229,7 @@ Partial Module Mod_NoteDeCalcul
         ' the threshold is about 124 × 0.81 ≈ 100.
         Epsilon = CSng(Math.Sqrt(235 / Math.Max(fy1, fy2)))
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 H1 = MyBeam.HauteurAme(True)
                 H2 = MyBeam.HauteurAme(False)
                 ' The deeper of the two web heights decides the check.
@@ -246,7 +246,7 @@ Partial Module Mod_NoteDeCalcul
         End Select
         '' 5= Alx
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 ' Both Ht/a0 bounds are checked independently, so a beam can get both the too-high
                 ' and the too-low line.
                 b1 = MyBeam.RatioHsurA0(True)
@@ -322,7 +322,7 @@ Partial Module Mod_NoteDeCalcul
         Dim NOSUP As Integer
         Dim OutOfScope As Boolean = False
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 Alpha1 = MyBeam.AlphaOuverture(True)
                 Alpha2 = MyBeam.AlphaOuverture(False)
                 ' Unlike the written report, each alpha is tested against both bounds, and alpha
@@ -334,7 +334,7 @@ Partial Module Mod_NoteDeCalcul
                 If Ratio < 1.07892 Or Ratio > 1.75175 Then OutOfScope = True
         End Select
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 LmontantEND = MyBeam.LargeurMontant(True) 'Calculé pour le Sup
                 LmontantMID = MyBeam.LargeurMontant(False) 'Calculé pour l'Inf
                 ' Both web-post widths must reach 0.05 × 0.999.
@@ -348,7 +348,7 @@ Partial Module Mod_NoteDeCalcul
         ' web-slenderness test.
         TWWEB = Math.Min(MyBeam.SectionInf.Tw, MyBeam.SectionSup.Tw)
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 DOPMAX = MyBeam.DiametreOuverture(True)
                 DOP2 = MyBeam.DiametreOuverture(False)
                 DOP1 = Math.Max(DOP2, DOPMAX)
@@ -361,7 +361,7 @@ Partial Module Mod_NoteDeCalcul
         MyBeam.LimitesFy(fy1, fy2)
         Epsilon = CSng(Math.Sqrt(235 / Math.Max(fy1, fy2)))
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 H1 = MyBeam.HauteurAme(True)
                 H2 = MyBeam.HauteurAme(False)
                 HMAX = Math.Max(H1, H2)
@@ -372,7 +372,7 @@ Partial Module Mod_NoteDeCalcul
         ' The deepest web over the thinnest web is compared with 124 × ε × 1.001.
         If HMAX / TWWEB > 124 * Epsilon * 1.001 Then OutOfScope = True
         Select Case MyBeam.Type
-            Case Enu_TypeCellularBeam.PoutreHV2, Enu_TypeCellularBeam.PoutreHV
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 DOP1 = MyBeam.RatioHsurA0(True) 'Calculé pour le Sup
                 ' Each side's Ht/a0 must stay between 1.25 × 0.999 and 4 × 1.001.
                 If DOP1 < 1.24875 Or DOP1 > 4.004 Then OutOfScope = True

@@ -20,9 +20,9 @@ Partial Module Mod_NoteDeCalcul
         Dim Largeur, Hauteur As Double
         Dim lNotAvailForWeb As Boolean
 
-        ' Lattice beams still print the spacings and the figure but skip the available-width
+        ' Steel LWO beams still print the spacings and the figure but skip the available-width
         ' lines.
-        lNotAvailForWeb = (MyBeam.Type = Enu_Poutre.Lattice)
+        lNotAvailForWeb = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOAcier)
         If lOut Then SautePage()
         AddTitre(2, Bloc("IMPLANTATION"))
         AddLigneNDC("\BAL")
@@ -73,9 +73,9 @@ Partial Module Mod_NoteDeCalcul
         End If
 
 
-        ' The slab-opening block is written only for the LwoMixte and LwoShear types. Or evaluates
+        ' The slab-opening block is written only for the composite types 9 and 5. Or evaluates
         ' both comparisons, which has no effect here.
-        If MyBeam.Type = Enu_Poutre.LwoMixte Or MyBeam.Type = Enu_Poutre.LwoShear Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte Or MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             AddLigneNDC("\BAL")
             SauteLigne()
             ' When the slab has an opening (lTremie), the maximum widths on each side come from

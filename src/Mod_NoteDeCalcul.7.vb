@@ -28,7 +28,7 @@ Partial Module Mod_NoteDeCalcul
         Dim Raidi As Boolean
         Dim Raidi_Double As Boolean
         ' Only this beam type gets the extra subtitle below.
-        Dim lIsCharNOC As Boolean = MyBeam.Type = Cls_Beam.Enu_TypeBeam.AvecCharNOC
+        Dim lIsCharNOC As Boolean = MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
         Dim LineWidth As Integer
         Dim IndO As Integer
         Dim MyStruc_Rd As struc_Raidisseur

@@ -45,6 +45,9 @@ Partial Module Mod_NoteDeCalcul
     Private Const TABW2 As String = "\TW2"
     Const STR_ReductionFactor = "Reduction factor"
     Private Const MAXLIGNEPPAG = 56
+    Private Const TITRE1 As Integer = 1, TITRE2 As Integer = 2, TITRE3 As Integer = 3 ' niveaux de AddTitre
+    Private Const egal As String = "=" ' fin d'indice "\=" dans la note de calcul
+    Private Const OneEpsilon As Double = 0.000001 ' garde contre 1/CZ presque nul
     ''' <summary>
     ''' Moment, pressure and lineic unit factors and labels, recomputed by AAA_EditionNOTEdeCALCUL
     ''' on every edition from the current force and length units.

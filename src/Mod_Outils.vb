@@ -107,7 +107,7 @@ Module Mod_Outils
 
             ' The fields are read from index 1 upward. A remainder that yields nWords = 0 is
             ' skipped without adding an entry.
-            Call Mod_AccesFichiers.DecomposeLine(LigneCourante, SEPARATEURS_1, DecomposeLine, nWords)
+            Call Mod_AccesFichiers.DecomposeLine(LigneCourante, MyConst.SEPARATEURS_1, DecomposeLine, nWords)
 
             If nWords > 0 Then
                 '*** diamètre connecteur
@@ -493,7 +493,7 @@ Module Mod_Outils
 
         ' Only the first comma is changed, and only when SEPDECIMAL is ",". With a "." separator
         ' the text is returned as given.
-        If SEPDECIMAL = "," Then
+        If MyConst.SEPDECIMAL = "," Then
             i = InStr(MaChaine, ",")
             If i > 0 Then Mid(MaChaine, i, 1) = "."
         End If
@@ -508,7 +508,7 @@ Module Mod_Outils
         Moments = TraiteReal(Chaine).Trim
 
         'Recherche de la virgule ou point
-        iv = Moments.IndexOf(SEPDECIMAL)
+        iv = Moments.IndexOf(MyConst.SEPDECIMAL)
         ' The trimmed text is split at SEPDECIMAL, and each side is converted separately.
         If iv > -1 Then
             ' Assigning the String to a Single relies on implicit conversion. The integer part
@@ -537,10 +537,10 @@ Module Mod_Outils
         ' Normalises whichever separator was typed to SEPDECIMAL, so culture-based conversions
         ' such as CSng or CDbl accept it. Only the first occurrence is swapped: with SEPDECIMAL
         ' ",", "1.234.5" becomes "1,234.5".
-        If SEPDECIMAL = "," Then
+        If MyConst.SEPDECIMAL = "," Then
             i = InStr(Chaine, ".")
             If i > 0 Then Mid(Chaine, i, 1) = ","
-        ElseIf SEPDECIMAL = "." Then
+        ElseIf MyConst.SEPDECIMAL = "." Then
             i = InStr(Chaine, ",")
             If i > 0 Then Mid(Chaine, i, 1) = "."
         End If
@@ -1004,7 +1004,7 @@ Module Mod_Outils
     ''' <summary>
     ''' retourne la valeur convertie en unité avec format de décimales significatives
     ''' </summary>
-    Public Function GetStringInUnit(ByVal Valeur As Double, ByVal Type As Enu_TypeVariable, ByVal nbSign As Integer, ByVal nbDigitMax As Integer, ByVal lUnite As Boolean) As String
+    Public Function GetStringInUnit(ByVal Valeur As Double, ByVal Type As Enu_TypeVariable, Optional ByVal nbSign As Integer = 4, Optional ByVal nbDigitMax As Integer = 3, Optional ByVal lUnite As Boolean = True) As String
         ' Selects a divisor and a label for the type, converts, then formats with
         ' GetFormatSignificatif. The number of decimals depends on the value's own magnitude, not
         ' on a fixed unit format.
@@ -2157,7 +2157,7 @@ Module Mod_Outils
             MyLabel = MyLinesOfFile.Lines(iLig).Substring(0, iSep)
             LigneCourante = MyLinesOfFile.Lines(iLig).Substring(iSep + 1)
 
-            Call Mod_AccesFichiers.DecomposeLine(LigneCourante, SEPARATEURS_1, DecomposeLine, nWords)
+            Call Mod_AccesFichiers.DecomposeLine(LigneCourante, MyConst.SEPARATEURS_1, DecomposeLine, nWords)
 
             If nWords > 0 Then
                 ' The file order is b1, b2, height, thickness. The constructor below takes b1, b2,
@@ -2239,7 +2239,7 @@ Module Mod_Outils
                 CleStud = MyLinesOfFile.Lines(iLig).Substring(0, iSep)
                 LigneCourante = MyLinesOfFile.Lines(iLig).Substring(iSep + 1)
 
-                Call Mod_AccesFichiers.DecomposeLine(LigneCourante, SEPARATEURS_1, DecomposeLine, nWords)
+                Call Mod_AccesFichiers.DecomposeLine(LigneCourante, MyConst.SEPARATEURS_1, DecomposeLine, nWords)
 
                 '*** diamètre connecteur
                 MyDiam = TraiteReal(DecomposeLine(1)) * k
@@ -2281,7 +2281,7 @@ Module Mod_Outils
                 CleStud = MyLinesOfFile.Lines(iLig).Substring(0, iSep)
                 Dim LigneCourante As String = MyLinesOfFile.Lines(iLig).Substring(iSep + 1)
 
-                Call Mod_AccesFichiers.DecomposeLine(LigneCourante, SEPARATEURS_1, DecomposeLine, nWords)
+                Call Mod_AccesFichiers.DecomposeLine(LigneCourante, MyConst.SEPARATEURS_1, DecomposeLine, nWords)
 
                 '*** diamètre connecteur
                 HeadDiam = CSng(TraiteReal(DecomposeLine(1))) * Diam
@@ -2565,7 +2565,7 @@ Module Mod_Outils
                 iLine = iLine + 1
                 ' One line holds three fields: the slab kind (0 solid, 1 with deck), the deck
                 ' direction (0 longitudinal, 1 perpendicular) and the propping flag.
-                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
                 NumberOfDes = CInt(TraiteReal(NL(1)))
                 Select Case NumberOfDes
                     Case 0 : MyBeam.Dalle.dType = cls_Dalle.Enu_TypeDalle.DallePleine
@@ -2603,7 +2603,7 @@ Module Mod_Outils
                 If MyBeam.Dalle.Connecteur.Etiquette.IndexOf("HILTI") > -1 Then
                     MyBeam.Dalle.Connecteur.Type = Cls_Connecteur.enu_TypeGoujons.ConnecteurHILTI
                     iLine = iLine + 1 : MyBeam.Dalle.Connecteur.Htot = CDbl(TraiteReal(MyLinesOfFile.Lines(iLine))) / FactPostB
-                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
 
                     ' The four resistance values are multiplied by 10 to reach the program's
                     ' units.
@@ -2633,7 +2633,7 @@ Module Mod_Outils
                     MyBeam.Dalle.Connecteur.Type = Cls_Connecteur.enu_TypeGoujons.GoujonSoude
                     ' Welded stud: diameter and height in centimetres, and two strengths divided
                     ' by 10, before the catalogue lookup overwrites them when the label is found.
-                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
 
                     MyBeam.Dalle.Connecteur.PhiTige = CSng(TraiteReal(NL(1))) / FactPostB
                     MyBeam.Dalle.Connecteur.Htot = CSng(TraiteReal(NL(2))) / FactPostB
@@ -2683,7 +2683,7 @@ Module Mod_Outils
                         LigneCourante = MyLinesOfFile.Lines(iLine).Substring(Dum + 1)
                     End If
 
-                    Call Mod_AccesFichiers.DecomposeLine(LigneCourante, SEPARATEURS_1, NL, Nw)
+                    Call Mod_AccesFichiers.DecomposeLine(LigneCourante, MyConst.SEPARATEURS_1, NL, Nw)
 
                     'ligne \t u_ZoneLengthNzon\t  u_ConnectorSpacingNzon
                     MyBeam.Dalle.ZonLongueur(iZon - 1) = CSng(TraiteReal(NL(1))) / FactPostB
@@ -2694,7 +2694,7 @@ Module Mod_Outils
 
                 If MyBeam.Dalle.dType = cls_Dalle.Enu_TypeDalle.DalleAvecBac Then
                     iLine = iLine + 2 : MyBeam.Dalle.Bac.Etiquette = MyLinesOfFile.Lines(iLine).Trim
-                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, SEPARATEURS_1, NL, Nw)
+                    iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, MyConst.SEPARATEURS_1, NL, Nw)
 
                     ' Deck width, width, thickness and height are read in the file's field order.
                     MyBeam.Dalle.Bac.b1 = CSng(TraiteReal(NL(1))) / FactPostB
@@ -2736,7 +2736,7 @@ Module Mod_Outils
             ' The steel is never imposed on import. lHiStar is True when the code is 0.
             MyBeam.SectionSup.Acier.lHiStar = Dum = 0
 
-            iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+            iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
             ' Fields 1 to 5 are height, flange width, flange thickness, web thickness and root
             ' radius, all in centimetres.
             MyBeam.SectionSup.Ht = CDbl(TraiteReal(NL(1))) / FactPostB
@@ -2773,7 +2773,7 @@ Module Mod_Outils
             iLine = iLine + 1 : Dum = CInt(TraiteReal(MyLinesOfFile.Lines(iLine)))
             MyBeam.SectionInf.Acier.lHiStar = Dum = 0
 
-            iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+            iLine = iLine + 1 : Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
             MyBeam.SectionInf.Ht = CDbl(TraiteReal(NL(1))) / FactPostB
             MyBeam.SectionInf.Bf = CDbl(TraiteReal(NL(2))) / FactPostB
             MyBeam.SectionInf.Tf = CDbl(TraiteReal(NL(3))) / FactPostB
@@ -2895,7 +2895,7 @@ Module Mod_Outils
                     For LD = 1 To nLignes
 
                         iLine = iLine + 1
-                        Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, SEPARATEURS_1, NL, Nw)
+                        Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, MyConst.SEPARATEURS_1, NL, Nw)
                         'hauteurs et charges (distributed loads) : nl(1) et nl(3) sont des longueurs, nl(2), nl(4) sont des forces par unité de longueur
                         xDebut = CSng(TraiteReal(NL(1))) / FactPostB
                         ' Distributed loads take positions in centimetres, with values multiplied
@@ -2919,7 +2919,7 @@ Module Mod_Outils
                     iLine = iLine + 1 : nLignes = CInt(TraiteReal(MyLinesOfFile.Lines(iLine).Trim))
                     For LD = 1 To nLignes
                         iLine = iLine + 1
-                        Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, SEPARATEURS_1, NL, Nw)
+                        Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine).Trim, MyConst.SEPARATEURS_1, NL, Nw)
                         xDebut = CSng(TraiteReal(NL(1))) / FactPostB
                         ValForce = CSng(TraiteReal(NL(2))) * 10
                         ' Point loads are multiplied by 10, kept only when nonzero, and capped at
@@ -2961,7 +2961,7 @@ Module Mod_Outils
             iLine = iLine + 2 : NumberOfDes = CInt(TraiteReal(MyLinesOfFile.Lines(iLine).Trim))
             For iCharge = 1 To NumberOfDes
                 iLine = iLine + 1
-                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
                 ' Only lines whose first field is "−1" define a rule. Other lines are skipped
                 ' without using a slot.
                 If NL(1) = "-1" Then
@@ -3014,7 +3014,7 @@ Module Mod_Outils
             iLine = iLine + 2 : NumberOfDes = CInt(TraiteReal(MyLinesOfFile.Lines(iLine).Trim))
             For iCharge = 1 To NumberOfDes
                 iLine = iLine + 1
-                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), SEPARATEURS_1, NL, Nw)
+                Call Mod_AccesFichiers.DecomposeLine(MyLinesOfFile.Lines(iLine), MyConst.SEPARATEURS_1, NL, Nw)
                 If NL(1) = "-1" Then
                     lRuleComb = True
                 Else
@@ -3241,5 +3241,13 @@ Module Mod_Outils
 
         Return ValMax
 
+    End Function
+    ''' <summary>
+    ''' True for a high-yield grade (HLE): a yield strength of 420 MPa or more in the grade name, e.g.
+    ''' S420, S460, HISTAR 420 or HISTAR 460.
+    ''' </summary>
+    Public Function IsAcierHLE(ByVal Nuance As String) As Boolean
+        Dim Fy As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(If(Nuance, ""), "\d{3,}")
+        Return Fy.Success AndAlso CInt(Fy.Value) >= 420
     End Function
 End Module

@@ -96,13 +96,13 @@ Friend Module Mod_OutilsGraph
         End If
     End Sub
 
-    Public Sub AddRectanglePlein(ByRef MyGr As System.Drawing.Graphics, ByVal Color As System.Drawing.Color, ByVal xo As Double, ByVal yo As Double, ByVal xe As Double, ByVal ye As Double, ByVal ParAff As strAffichage, ByVal lContour As Boolean)
+    Public Sub AddRectanglePlein(ByRef MyGr As System.Drawing.Graphics, ByVal Color As System.Drawing.Color, ByVal xo As Double, ByVal yo As Double, ByVal xe As Double, ByVal ye As Double, ByVal ParAff As strAffichage, Optional ByVal lContour As Boolean = True)
         Dim MyBrush As New System.Drawing.SolidBrush(Color)
         AddRectanglePlein(MyGr, MyBrush, System.Drawing.Pens.Black, xo, yo, xe, ye, ParAff, True, lContour)
         MyBrush.Dispose()
     End Sub
 
-    Public Sub AddRectanglePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal MyPen As System.Drawing.Pen, ByVal xo As Double, ByVal yo As Double, ByVal xe As Double, ByVal ye As Double, ByVal ParAff As strAffichage, ByVal lRemplissage As Boolean, ByVal lContour As Boolean)
+    Public Sub AddRectanglePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal MyPen As System.Drawing.Pen, ByVal xo As Double, ByVal yo As Double, ByVal xe As Double, ByVal ye As Double, ByVal ParAff As strAffichage, Optional ByVal lRemplissage As Boolean = True, Optional ByVal lContour As Boolean = True)
         Dim xmaxEc As Single
         Dim xmin As Single = xEcran(ParAff, xo)
         xmaxEc = xEcran(ParAff, xe)
@@ -144,7 +144,7 @@ Friend Module Mod_OutilsGraph
     ''' <param name="ParAff">Paramètres d'affichage (zoom, décalages)</param>
     ''' <param name="lRemplissage">Indique si le rectangle doit être remplis</param>
     ''' <param name="lContour">Indique si le contour doit être tracé</param>
-    Public Sub AddRectanglePleinTourne(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal MyPen As System.Drawing.Pen, ByVal xC As Double, ByVal yC As Double, ByVal Cote As Double, ByVal Angle As Double, ByVal ParAff As strAffichage, ByVal lRemplissage As Boolean, ByVal lContour As Boolean)
+    Public Sub AddRectanglePleinTourne(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal MyPen As System.Drawing.Pen, ByVal xC As Double, ByVal yC As Double, ByVal Cote As Double, ByVal Angle As Double, ByVal ParAff As strAffichage, Optional ByVal lRemplissage As Boolean = True, Optional ByVal lContour As Boolean = True)
         Dim c1 As Double = Cote * Math.Cos(Angle)
         Dim s1 As Double = Cote * Math.Sin(Angle)
         Dim xG As Double = xC + c1 - s1
@@ -164,7 +164,7 @@ Friend Module Mod_OutilsGraph
         MyBrush.Dispose()
     End Sub
 
-    Public Sub AddQuadrilaterePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double, ByVal x4 As Double, ByVal y4 As Double, ByVal ParAff As strAffichage, ByVal lContour As Boolean)
+    Public Sub AddQuadrilaterePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double, ByVal x4 As Double, ByVal y4 As Double, ByVal ParAff As strAffichage, Optional ByVal lContour As Boolean = True)
         Dim MyPoints(3) As System.Drawing.Point
 
         ' Point 1
@@ -569,7 +569,7 @@ Friend Module Mod_OutilsGraph
     ''' </summary>
     ''' <param name="MyBrush">Brosse du remplissage</param>
     ''' <param name="ParAff">Paramètres d'affichage (zoom, délacement, ...)</param>
-    Public Sub AddCerclePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal xC As Double, ByVal yC As Double, ByVal Diametre As Double, ByVal ParAff As strAffichage, ByVal lContour As Boolean)
+    Public Sub AddCerclePlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal xC As Double, ByVal yC As Double, ByVal Diametre As Double, ByVal ParAff As strAffichage, Optional ByVal lContour As Boolean = True)
         AddCerclePlein(MyGr, MyBrush, xC, yC, Diametre, ParAff, lContour, System.Drawing.Pens.Black)
     End Sub
 
@@ -660,7 +660,7 @@ Friend Module Mod_OutilsGraph
     ''' <param name="yOri">Ordonnée du point d'origine de la cote</param>
     ''' <param name="yExt">Ordonnée du point d'extrémité de la cote</param>
     ''' <param name="yCote">Ordonnée de la ligne de cote (système univers standard)</param>
-    Public Sub AddCotationHFond(ByRef MyGr As System.Drawing.Graphics, ByRef ParAff As strAffichage, ByVal xOri As Single, ByVal xExt As Single, ByVal yOri As Single, ByVal yExt As Single, ByVal yCote As Single, ByVal MyBrushFond As System.Drawing.Brush, ByVal lFond As Boolean)
+    Public Sub AddCotationHFond(ByRef MyGr As System.Drawing.Graphics, ByRef ParAff As strAffichage, ByVal xOri As Single, ByVal xExt As Single, ByVal yOri As Single, ByVal yExt As Single, ByVal yCote As Single, ByVal MyBrushFond As System.Drawing.Brush, Optional ByVal lFond As Boolean = True)
         Dim strCote As String
         strCote = Mod_Outils.GetStringInUnit(Math.Abs(xExt - xOri), Mod_Declarations.Enu_TypeVariable.Longueur, 4, 3, True)
         'Ligne verticale Origine
@@ -976,7 +976,7 @@ Friend Module Mod_OutilsGraph
     ''' <param name="lOrigine">Indique si la pointe de flèche est dessinée au point de départ de l'arc</param>
     ''' <param name="lExtremite">Indique si la pointe de flèche est dessinée au point d'arrivée de l'arc</param>
     ''' <param name="ParAff">Paramètres d'affichage (zoom, décalage)</param>
-    Public Sub AddFlecheArc(ByVal MyGr As System.Drawing.Graphics, ByVal MyPen As System.Drawing.Pen, ByVal xC As Single, ByVal yC As Single, ByVal Rayon As Single, ByVal AlphaO As Single, ByVal AlphaE As Single, ByVal lOrigine As Boolean, ByVal lExtremite As Boolean, ByVal ParAff As strAffichage)
+    Public Sub AddFlecheArc(ByVal MyGr As System.Drawing.Graphics, ByVal MyPen As System.Drawing.Pen, ByVal xC As Single, ByVal yC As Single, ByVal Rayon As Single, ByVal AlphaO As Single, ByVal AlphaE As Single, Optional ByVal lOrigine As Boolean = True, Optional ByVal lExtremite As Boolean = True, Optional ByVal ParAff As strAffichage = Nothing)
         Dim Nb As Integer
         Dim AngleTmp As Single
         Dim DeltaAngle As Single
@@ -1076,7 +1076,7 @@ Friend Module Mod_OutilsGraph
     ''' <param name="ParAff">Paramètres d'affichage (zoom, délacement, ...)</param>
     ''' <param name="lContour">Indique si le contour doit être tracé</param>
     ''' <param name="nDiv">Nombre de divisions de l'angle alpha (minimum 1)</param>
-    Public Sub AddArcPlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal xC As Double, ByVal yC As Double, ByVal AlphaR As Double, ByVal RayonInt As Double, ByVal RayonExt As Double, ByRef ParAff As strAffichage, ByVal lContour As Boolean, ByVal nDiv As Integer)
+    Public Sub AddArcPlein(ByRef MyGr As System.Drawing.Graphics, ByVal MyBrush As System.Drawing.Brush, ByVal xC As Double, ByVal yC As Double, ByVal AlphaR As Double, ByVal RayonInt As Double, ByVal RayonExt As Double, ByRef ParAff As strAffichage, Optional ByVal lContour As Boolean = True, Optional ByVal nDiv As Integer = 20)
         Dim AngleTmp As Double
         Dim MyPoints(2 * nDiv - 1) As System.Drawing.PointF
         Dim i As Integer

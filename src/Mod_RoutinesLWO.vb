@@ -22,15 +22,15 @@ Module Mod_RoutinesLWO
 
         'Evaluation de la largeur minimale autorisée
         Select Case MyBeam.Type
-            ' For IPE_O the minimum band depth is the opening width / 14 and the maximum opening
+            ' For LWOAcier (8) the minimum band depth is the opening width / 14 and the maximum opening
             ' width is 3.5 × its height; for example, a 0.70 m wide opening needs bands of at
             ' least 0.05 m.
-            Case Cls_Beam.Enu_LWO_Type.IPE_O
+            Case Cls_Beam.Enu_TypeBeam.LWOAcier
                 Largeur = MyBeam.Ouvertures(iCell).Largeur / 14
                 Hauteur = 3.5 * MyBeam.Ouvertures(iCell).Hauteur
-            ' HEB_O uses the looser ratios: width / 16 for the minimum band depth and 4.5 × height
+            ' LWOMixte (9) uses the looser ratios: width / 16 for the minimum band depth and 4.5 × height
             ' for the maximum opening width.
-            Case Cls_Beam.Enu_LWO_Type.HEB_O
+            Case Cls_Beam.Enu_TypeBeam.LWOMixte
                 Largeur = MyBeam.Ouvertures(iCell).Largeur / 16
                 Hauteur = 4.5 * MyBeam.Ouvertures(iCell).Hauteur
         End Select

@@ -274,7 +274,7 @@ Module Mod_TablesACB
         ResList.Add(" Critere = " & Crit)
         ' The slab resistance is taken at opening index Ouvertures.Count / 2 rounded by CInt,
         ' which rounds halves to even: 5 openings give CInt(2.5) = 2, 7 give CInt(3.5) = 4.
-        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.BoisBeton Then
+        If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             Dim VDalle As Double = VRdDalleOuvertures(tabPoutres(iPoutreEnCours), CInt(tabPoutres(iPoutreEnCours).Ouvertures.Count / 2), tabPoutres(iPoutreEnCours).Gamma.GammaC)
             Dim TextCodeBeton As String
             If OptionsLogiciel.lTranchantDalleEN Then TextCodeBeton = "According to EN" Else TextCodeBeton = "According to ENV"
@@ -334,7 +334,7 @@ Module Mod_TablesACB
         Dim RatioMaximD As Double
         Dim QMax2E05 As Double
 
-        lIsMixte = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.BoisBeton)
+        lIsMixte = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte)
         q1 = 1
         ' ForceQ1 and ForceQ2 are always set together, so the trial load is uniform along the
         ' span.
@@ -456,7 +456,7 @@ Module Mod_TablesACB
         ' Lateral-torsional buckling counts only for non-composite beams without continuous
         ' lateral restraint.
         Dim lDeversement As Boolean
-        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.BoisBeton Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             lDeversement = False
         Else
             lDeversement = Not (MyBeam.MaintienLateral.lContinu)
@@ -504,7 +504,7 @@ Module Mod_TablesACB
         If MyBeam.Verifications(iVerif).ELUFlexionBrut > RatioMax Then RatioMax = MyBeam.Verifications(iVerif).ELUFlexionBrut : Critere = Enu_Critere.SectionBruteFlexion
         If MyBeam.Verifications(iVerif).ELUCisaillementBrut > RatioMax Then RatioMax = MyBeam.Verifications(iVerif).ELUCisaillementBrut : Critere = Enu_Critere.SectionBruteCisaillement
         If MyBeam.Verifications(iVerif).ELUInteractionBrut > RatioMax Then RatioMax = MyBeam.Verifications(iVerif).ELUInteractionBrut : Critere = Enu_Critere.SectionBruteInteraction
-        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.BoisBeton Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreMixte Then
             lDeversement = False
         Else
             lDeversement = Not (MyBeam.MaintienLateral.lContinu)
@@ -604,7 +604,7 @@ Module Mod_TablesACB
         lChargDefinies(0) = MyBeam.Chargements(0).lEstDefinie
         lChargDefinies(1) = MyBeam.Chargements(1).lEstDefinie
         Select Case MyBeam.Type
-            Case Cls_Beam.Enu_TypeBeam.BoisBeton 'si c'est une poutre mixte
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte 'si c'est une poutre mixte
                 Call CalculFlechesMixte(MyBeam, lChargDefinies, FT, FF, CombiFlechesNonSimulR, nChargesERC, FlecheDalleP, FlecheDallef, CombiOfFlechesDalle, DistanceBordure, CombiFlecheDallef, CoefMultOOkmMP, FlecheElemMixte)
                 FlecheG = FF(0) + FlecheDalleP
                 FlecheQ = FF(1)
@@ -831,8 +831,8 @@ Module Mod_TablesACB
             End If
             Select Case MyBeam.Type
 
-                Case Cls_Beam.Enu_TypeBeam.Acier : Call CalculIncendiePoutreAcierTable(MyBeam, MyTemp, kyTemp, kyTempCl4, kETemp)
-                Case Cls_Beam.Enu_TypeBeam.BoisBeton : Call CalculIncendiePoutreMixteTable(MyBeam, MyTemp, kyTemp, kyTempCl4, kETemp)
+                Case Cls_Beam.Enu_TypeBeam.HauteurConstante : Call CalculIncendiePoutreAcierTable(MyBeam, MyTemp, kyTemp, kyTempCl4, kETemp)
+                Case Cls_Beam.Enu_TypeBeam.PoutreMixte : Call CalculIncendiePoutreMixteTable(MyBeam, MyTemp, kyTemp, kyTempCl4, kETemp)
 
             End Select
         End If

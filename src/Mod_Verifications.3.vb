@@ -253,9 +253,9 @@ Partial Module Mod_Verifications
             End If
 
 
-            ' SQ1 sections use each opening's own height. Other sections use the beam diameter, or
+            ' LWOMixte (9) beams use each opening's own height. Other sections use the beam diameter, or
             ' zero for a closed cell.
-            If MyBeam.Type = enuTypeSection.SQ1 Then
+            If MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
                 'LWO
                 LOuv = MyBeam.Ouvertures(iOuv).Hauteur
             Else
@@ -292,7 +292,7 @@ Partial Module Mod_Verifications
     ''' <summary>
     ''' Fullest variant. It also returns, per opening, the plastic neutral axis position, the steel
     ''' and concrete resistances, the connection resistance and the slab width used, so callers can
-    ''' report intermediate values. lConnexion plays the role of lDegreConnexion. lhEq makes SQ1
+    ''' report intermediate values. lConnexion plays the role of lDegreConnexion. lhEq makes LWOMixte (9)
     ''' sections and open cells use HauteurEquivalente instead of Hauteur.
     ''' </summary>
     Public Sub MomentsPlastiquesOuverturesMixtesNDC(ByVal MyBeam As Cls_Beam, ByVal lConnexion As Boolean, _
@@ -319,9 +319,9 @@ Partial Module Mod_Verifications
         Dim Rs As Double
 
         nOuv = MyBeam.Ouvertures.Count
-        ' The SQ1 test decides below whether each opening gets its own steel resistance or all
+        ' The LWOMixte (9) test decides below whether each opening gets its own steel resistance or all
         ' share one value.
-        lLWO = (MyBeam.Type = enuTypeSection.SQ1)
+        lLWO = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 
         If lIncendie Then
             GammaC = MyBeam.Gamma.GammaCFeu
@@ -361,7 +361,7 @@ Partial Module Mod_Verifications
         hSup = FySup * (1 - RauxSup)
         hInf = FyInf * (1 - RauxInf)
 
-        ' For SQ1 the tee heights depend on each opening's height and eccentricity, so FAcier is
+        ' For LWOMixte (9) the tee heights depend on each opening's height and eccentricity, so FAcier is
         ' computed per opening. Otherwise one value from CalculResistanceAcierOuverture is copied
         ' to every opening.
         If lLWO Then
@@ -390,7 +390,7 @@ Partial Module Mod_Verifications
             FBeton(iOuv) = CalculResistanceBeton(xSec, LDalle(iOuv), MyBeam.Dalle, GammaC)
 
             ' The same precedence and reduction rule as the overload above. The steel side of the
-            ' comparison is the per-opening FAcier, which differs between openings for SQ1.
+            ' comparison is the per-opening FAcier, which differs between openings for LWOMixte (9).
             If lConnexion And ResistanceConnexion > Math.Min(FAcier(iOuv), FBeton(iOuv)) Or Not lConnexion Then
                 EDalle = MyBeam.Dalle.EpaisseurResistante
                 ZextDalle = MyBeam.Dalle.DistanceSemelle
@@ -683,10 +683,10 @@ Partial Module Mod_Verifications
     End Function
 
     ''' <summary>
-    ''' Steel tee resistance at one opening of a two-tee (SQ1) section. The tee heights are measured
+    ''' Steel tee resistance at one opening of an LWOMixte (9) two-tee section. The tee heights are measured
     ''' from mid-height of SectionSup, minus half the opening height and shifted by the opening's
     ''' eccentricity. Example: Ht 0.6, hMont 0.3, e 0.02 gives hSup 0.13 and hInf 0.17. The areas
-    ''' are set only in the SQ1 branch, so for other types they stay 0 and the function returns 0.
+    ''' are set only in the LWOMixte (9) branch, so for other types they stay 0 and the function returns 0.
     ''' </summary>
     Public Function CalculResistanceAcierOuvertureLWO(ByVal MyBeam As Cls_Beam, ByVal iOuv As Integer _
                                                     , ByVal lhEq As Boolean _
@@ -696,7 +696,7 @@ Partial Module Mod_Verifications
         'Cas d'une ouverture de 2 tronçons ,AireSup=AireINF=AireTE,FySup=FyInf=Montant
         Dim AireSup, AireInf, e, FySup, FyInf, hMont, hSup, hInf As Double
         Dim lSection2Trc As Boolean
-        lSection2Trc = MyBeam.Type = enuTypeSection.SQ1
+        lSection2Trc = MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
 
         ' The eccentricity is obtained relative to half the top section height, the same reference
         ' used for hSup and hInf below.
@@ -725,7 +725,7 @@ Partial Module Mod_Verifications
     End Function
 
     ''' <summary>
-    ''' Steel tee resistance for the full beam, independent of any particular opening. For SQ1 each
+    ''' Steel tee resistance for the full beam, independent of any particular opening. For LWOMixte (9) each
     ''' tee is half of SectionSup. Otherwise the upper and lower tees extend from the top and bottom
     ''' of the beam to the opening centre, minus half the diameter. Example: HauteurOri 0.8,
     ''' HMembInfOri 0.4, Diametre 0.5 gives both tees 0.15 high.
@@ -741,10 +741,10 @@ Partial Module Mod_Verifications
         Dim RInf As Double
 
         Dim lSection2Trc As Boolean
-        lSection2Trc = MyBeam.Type = enuTypeSection.SQ1
+        lSection2Trc = MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
 
         MyBeam.LimitesFy(FySup, FyInf)
-        ' For SQ1 the lower tee's yield strength is forced equal to the upper one, since both
+        ' For LWOMixte (9) the lower tee's yield strength is forced equal to the upper one, since both
         ' halves come from the same profile.
         If lSection2Trc Then
             hSup = MyBeam.SectionSup.Ht / 2

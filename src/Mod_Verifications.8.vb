@@ -1031,7 +1031,7 @@ Partial Module Mod_Verifications
         Dim ylNCur As Double, yDalleTot As Double
 
         'initialisation de la séquence en x
-        nSec = MyBeam.nSec()
+        nSec = MyBeam.nSec
 
         If nSec = 0 Then Exit Sub
 

@@ -56,6 +56,7 @@ Partial Module Mod_Verifications
         Dim nOuv As Integer = MyBeam.Ouvertures.Count
         Dim F2 As Double, F1 As Double
         Dim iZ As Integer
+        Dim iO As Integer
         Dim iSO As Integer()
         Dim LDalleSec As Double(,) = Nothing
 

@@ -187,7 +187,7 @@ Partial Module Mod_Verifications
                     ' Constant-height beams take tee areas, shear areas and plastic moduli from
                     ' the first opening flagged as normal, and reuse them for all web posts in the
                     ' stability check.
-                    Case CstPoutreHEB, CstPoutreHEA
+                    Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
 
                         hOuverture = MyBeam.HauteurOri
                         hMembInf = MyBeam.HMembInfOri
@@ -210,7 +210,7 @@ Partial Module Mod_Verifications
                     ' Variable-height beams compute web-post stability from the combined forces
                     ' and steel distribution alone, without the first-normal-opening tee
                     ' properties.
-                    Case CstPoutreICP, CstPoutreCoulee
+                    Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                         Call CritereELUStabiliteMontantHVariable(MyBeam, NoCritere, 0, tabEffortsOuv(NoCritere), tabAciersOuv(NoCritere), fy, fu, lReductionFy, AuxDouble, MyReductionE)
                         Call CritereELUCisaillementMontant(MyBeam, 0, NoCritere, tabEffortsOuv(NoCritere), MRep, VRep, fy, fu, False)
                         Call ParametreELUGorgeMontantHVariable(MyBeam, NoCritere, tabEffortsOuv(NoCritere), tabRepTranchantInf, ZOuverture, Rdy)
@@ -593,12 +593,12 @@ Partial Module Mod_Verifications
 
         If MyBeam.Ouvertures.Count = 0 Then Exit Sub
 
-        ' HEA, HEB and IPE use the constant-height routine, ICP and Coulee the variable-height
+        ' Types 1, 4 and 5 use the constant-height routine, types 2 and 3 the variable-height
         ' one. Any other type leaves tabSectionsOuv unchanged.
         Select Case MyBeam.Type
-            Case CstPoutreHEA, CstPoutreHEB, CstPoutreIPE
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
                 Call InitialiseProprietesOuverturesPoutresHauteurConstante(MyBeam, tabSectionsOuv)
-            Case CstPoutreICP, CstPoutreCoulee
+            Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                 Call InitialiseProprietesOuverturesPoutresHauteurVariable(MyBeam, tabSectionsOuv)
         End Select
 

@@ -997,7 +997,7 @@ Module Mod_VerificationsLWO
         hCoefFer = MyBeam.SectionSup.Ht / 2
         ' The beam type, not the shape of the openings, chooses between the composite and the
         ' steel-only post check.
-        lCircular = (MyBeam.Type = Cls_Beam.TypePoutreAcier.CIRCULAROPENINGS)
+        lCircular = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
 
         ' Pairs (icr, icr + 1) are checked, so the loop stops one short of the last opening; with
         ' fewer than two openings it does nothing.

@@ -125,10 +125,10 @@ Public Class cls_Dalle
         Get
             ' Hilti connectors use a fixed 0.05 m. Welded studs scale with the shank diameter:
             ' PhiTige 0.019 gives 0.0475 m in a solid slab and 0.076 m on a deck.
-            If Connecteur.Type() = Cls_Connecteur.enu_TypeGoujons.ConnecteurHILTI Then
+            If Connecteur.Type = Cls_Connecteur.enu_TypeGoujons.ConnecteurHILTI Then
                 Return 0.05
             Else
-                Dim PhiStud As Double = Connecteur.PhiTige()
+                Dim PhiStud As Double = Connecteur.PhiTige
 
                 If dType = Enu_TypeDalle.DallePleine Then
                     Return 2.5 * PhiStud
@@ -409,7 +409,7 @@ Public Class cls_Dalle
                     Case cls_Bac.Enu_SensPorteur.Longitudinal
                         EspacementFiles = ZonEspacement(iZone)
                     Case cls_Bac.Enu_SensPorteur.Perpendiculaire
-                        EspacementFiles = ZonPasStudBac(iZone) * Bac.e()
+                        EspacementFiles = ZonPasStudBac(iZone) * Bac.e
                 End Select
             Case Enu_TypeDalle.DallePleine
                 EspacementFiles = ZonEspacement(iZone)
@@ -428,7 +428,7 @@ Public Class cls_Dalle
 
         Select Case dType
             Case cls_Dalle.Enu_TypeDalle.DalleAvecBac
-                Select Case Bac.SensPorteur()
+                Select Case Bac.SensPorteur
                     Case cls_Bac.Enu_SensPorteur.Longitudinal
                         lInDeck = True
                     Case cls_Bac.Enu_SensPorteur.Perpendiculaire
@@ -468,12 +468,12 @@ Public Class cls_Dalle
             PosXMinFirst = MilieuPorteeX
             For iZone = 0 To nZones - 1
                 StX = StX + ZonLongueur(iZone)
-                StudSp = Bac.e() * ZonPasStudBac(iZone)
+                StudSp = Bac.e * ZonPasStudBac(iZone)
                 ' iRight is the index, counted from PosXMinFirst, of the last rib axis that is not
                 ' past the zone end StX. Example: PosXMinFirst 0.1, StX 3.2 and pitch 0.2 give
                 ' floor(15.5) = 15, so 16 ribs.
                 iRight = Math.Floor((StX - PosXMinFirst) / Bac.e)
-                PosX = PosXMinFirst + iRight * Bac.e()
+                PosX = PosXMinFirst + iRight * Bac.e
                 ' A step of 1 uses every rib, so the first file goes on the zone's first rib.
                 If ZonPasStudBac(iZone) = 1 Then
                     ZonPosZeroStud(iZone) = PosXMinFirst
@@ -498,7 +498,7 @@ Public Class cls_Dalle
                         ' MyStX is the number of files when starting on the first rib, which is
                         ' the ceiling of iStart over the step: 16 ribs at step 2 give 8.
                         MyStX = Math.Floor((iStart - 1) / ZonPasStudBac(iZone)) + 1
-                        X_Start = PosXMinFirst + ((MyStX - 1) * ZonPasStudBac(iZone)) * Bac.e()
+                        X_Start = PosXMinFirst + ((MyStX - 1) * ZonPasStudBac(iZone)) * Bac.e
 
                         j = 0
                         lContinue = True
@@ -519,8 +519,8 @@ Public Class cls_Dalle
                             ' otherwise it moves to the shifted rib. Example: a start of 0.1
                             ' shifted to 0.3 puts the last file at 0.3 + 14 × 0.2 = 3.1, so a 3.2
                             ' m beam gives BordDroit 0.1 and 0.1 is kept.
-                            PosXMinNew = PosXRef + j * Bac.e()
-                            X_StartNew = PosXMinNew + (MyXMinNew - 1) * ZonPasStudBac(iZone) * Bac.e()
+                            PosXMinNew = PosXRef + j * Bac.e
+                            X_StartNew = PosXMinNew + (MyXMinNew - 1) * ZonPasStudBac(iZone) * Bac.e
                             Dim Epsi As Double = 0.000001, BordDroit As Double
                             BordDroit = Longueur - X_StartNew
                             If PosXRef <= BordDroit + Epsi Then
@@ -535,7 +535,7 @@ Public Class cls_Dalle
                 End If
                 ' The next zone starts on the rib right after this zone's last one: 0.1 + 16 × 0.2
                 ' = 3.3 in the example above.
-                PosXMinFirst = PosXMinFirst + (iRight + 1) * Bac.e()
+                PosXMinFirst = PosXMinFirst + (iRight + 1) * Bac.e
                 MyStX = StX
             Next iZone
         End If
@@ -781,7 +781,7 @@ Public Class cls_Dalle
                                 Dim kt As Double
                                 Dim t As Double, dia As Double
                                 t = Bac.t
-                                dia = Connecteur.PhiTige()
+                                dia = Connecteur.PhiTige
 
                                 ' kp caps kt and depends on the deck and the layout. A pre-punched
                                 ' deck accepts diameters from 19 to 22 mm (with a 1e-5 m

@@ -406,7 +406,7 @@ Partial Public Class Frm_LorlaZo
     ''' instead of the cutting window. Every other type is always allowed.
     ''' </summary>
     Private Function AutoriseDecoupePoutreCourbe(ByVal MyBeam As Cls_Beam) As Boolean
-        If MyBeam.Type = Enu_TypeBeam.PoutreCourbeBordsEgaux Then
+        If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
             Return (MyBeam.RayCourbe >= MyBeam.RayMini) ' autorise a condition que le rayon courbe soit superieur ou egal au ray mini
         Else
             Return True
@@ -474,12 +474,12 @@ Partial Public Class Frm_LorlaZo
             Case btn_Decoupe.Name 'ToolStrip_Decoupe
                 ' poutre à hauteur constante ou variable 
                 Select Case tabPoutres(iPoutreEnCours).Type
-                    Case Enu_TypeBeam.PoutreHVariableLongPair, Enu_TypeBeam.PoutreHVariableLongImpair
+                    Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                         AfficheSousFenetre(Frm_DecoupeHVariable)
                         If Not iComWnd = Enu_Fenetre.Annuler Then
                             MAJ_OngletEnCours()
                         End If
-                    Case Enu_TypeBeam.PoutreCourbeBordsEgaux
+                    Case Cls_Beam.Enu_TypeBeam.PoutreCourbe
                         If AutoriseDecoupePoutreCourbe(tabPoutres(iPoutreEnCours)) Then
                             AfficheSousFenetre(Frm_DecoupeHConstante)
                             If Not iComWnd = Enu_Fenetre.Annuler Then
@@ -624,8 +624,8 @@ Partial Public Class Frm_LorlaZo
     Private Sub MAJ_BarreOutils()
         ' Dalle ?
         Select Case tabPoutres(iPoutreEnCours).Type
-            ' The slab button shows only for single-span and multi-span slabs.
-            Case Enu_TypeBeam.Dalle1Travee, Enu_TypeBeam.DalleMultiTravee
+            ' The slab button shows only for composite beams (cellular and LWO).
+            Case Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOMixte
                 ToolStrip_Dalle.Visible = True
             Case Else
                 ToolStrip_Dalle.Visible = False
@@ -658,8 +658,8 @@ Partial Public Class Frm_LorlaZo
                 ToolStrip_RaidissageLWONEW.Visible = True
                 ToolStrip_Fleches.Visible = True
                 ' For isolated web openings the deflection button ends up visible only for
-                ' multi-span beams and multi-span slabs.
-                ToolStrip_Fleches.Visible = (tabPoutres(iPoutreEnCours).Type = Enu_TypeBeam.PoutreMultiTravee Or tabPoutres(iPoutreEnCours).Type = Enu_TypeBeam.DalleMultiTravee)
+                ' steel and composite LWO beams.
+                ToolStrip_Fleches.Visible = (tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOAcier Or tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
         End Select
 
 
@@ -669,10 +669,10 @@ Partial Public Class Frm_LorlaZo
         'caclul Hivoss dispo
         Dim lHiVossDispo As Boolean = InfoACB.lExpert Or (Not InfoACB.lExpert And OptionsLogiciel.lHiVossDispo)
         ' lHiVossDispo is True in expert mode, or otherwise when OptionsLogiciel.lHiVossDispo is
-        ' set; the button still shows only for the four one-span and multi-span beam and slab
-        ' types.
+        ' set; the button still shows only for straight steel and composite beams, cellular or
+        ' LWO.
         Select Case tabPoutres(iPoutreEnCours).Type
-            Case Enu_TypeBeam.Poutre1Travee, Enu_TypeBeam.Dalle1Travee, Enu_TypeBeam.PoutreMultiTravee, Enu_TypeBeam.DalleMultiTravee
+            Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreMixte, Cls_Beam.Enu_TypeBeam.LWOAcier, Cls_Beam.Enu_TypeBeam.LWOMixte
                 ToolStrip_Hivoss.Visible = lHiVossDispo
             Case Else
                 ToolStrip_Hivoss.Visible = False

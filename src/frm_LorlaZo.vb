@@ -22,7 +22,7 @@ Partial Public Class Frm_LorlaZo
     Dim lDrawConnexion As Boolean = True
     Dim lDrawRaidissage As Boolean = True
 
-    Dim iZoomP As New List(Of Integer)
+    Friend iZoomP As New List(Of Integer)
 
     Dim nTest As Long = 0
 
