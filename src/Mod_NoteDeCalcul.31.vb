@@ -330,7 +330,7 @@ Partial Module Mod_NoteDeCalcul
         str(0) = "\TW3"
         str(1) = BlocREB.Item("MINIREBAR")
         str(2) = "\T40= "
-        str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin, Enu_TypeVariable.AireCM2, 4, 2)
+        str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin, Enu_TypeVariable.AireCM2, 4, 2, False)
         str(4) = " cm\+2\=/m"
         AddLigneNDC(String.Concat(str))
 
@@ -348,7 +348,7 @@ Partial Module Mod_NoteDeCalcul
                 str(0) = "\T25"
                 str(1) = BlocREB.Item("TOPL")
                 str(2) = "  A\-t\=/s\T40= "
-                str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin / 2, Enu_TypeVariable.AireCM2, 4, 2)
+                str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin / 2, Enu_TypeVariable.AireCM2, 4, 2, False)
                 str(4) = " cm\+2\=/m"
                 AddLigneNDC(String.Concat(str))
 
@@ -356,11 +356,11 @@ Partial Module Mod_NoteDeCalcul
                 str(0) = "\T25"
                 str(1) = BlocREB.Item("BOTL")
                 str(2) = "  A\-b\=/s\T40= "
-                str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin / 2, Enu_TypeVariable.AireCM2, 4, 2)
+                str(3) = GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin / 2, Enu_TypeVariable.AireCM2, 4, 2, False)
                 str(4) = " cm\+2\=/m"
                 AddLigneNDC(String.Concat(str))
             Else
-                AddLigneNDC("\T25A\-s\=/s\-f\=\T40= " & GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin, Enu_TypeVariable.AireCM2, 4, 2) & " cm\+2\=/m")
+                AddLigneNDC("\T25A\-s\=/s\-f\=\T40= " & GetStringInUnit(MyBeam.TauLongi.AsfSurSfMin, Enu_TypeVariable.AireCM2, 4, 2, False) & " cm\+2\=/m")
 
             End If
 
@@ -372,7 +372,7 @@ Partial Module Mod_NoteDeCalcul
                 str(0) = "\T25"
                 str(1) = BlocREB.Item("TOPL")
                 str(2) = "  A\-t\=/s\-t\=\T40= "
-                str(3) = GetStringInUnit(MyBeam.TauLongi.RebarTop.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2)
+                str(3) = GetStringInUnit(MyBeam.TauLongi.RebarTop.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2, False)
                 str(4) = " cm\+2\=/m"
                 AddLigneNDC(String.Concat(str))
 
@@ -380,11 +380,11 @@ Partial Module Mod_NoteDeCalcul
                 str(0) = "\T25"
                 str(1) = BlocREB.Item("BOTL")
                 str(2) = "  A\-b\=/s\-b\=\T40= "
-                str(3) = GetStringInUnit(MyBeam.TauLongi.RebarBot.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2)
+                str(3) = GetStringInUnit(MyBeam.TauLongi.RebarBot.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2, False)
                 str(4) = " cm\+2\=/m"
                 AddLigneNDC(String.Concat(str))
             Else
-                AddLigneNDC("\T25A\-s\=/s\-f\=\T40= " & GetStringInUnit(MyBeam.TauLongi.RebarTop.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2) & " cm\+2\=/m")
+                AddLigneNDC("\T25A\-s\=/s\-f\=\T40= " & GetStringInUnit(MyBeam.TauLongi.RebarTop.AsfSurSf, Enu_TypeVariable.AireCM2, 4, 2, False) & " cm\+2\=/m")
 
             End If
 

@@ -308,14 +308,14 @@ Partial Module Mod_NoteDeCalcul
             InitialiseLigne(4, HLIGNE)
             AddCelluleFond(5, 15, PositionTexteInCell.Centre, "1")
             ' The first section is fixed at x = 0 instead of being read from xSections.
-            AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(0, Enu_TypeVariable.LongueurNDC, 4, 3))
+            AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(0, Enu_TypeVariable.LongueurNDC, 4, 3, False))
             AddCellule(20, 15, PositionTexteInCell.Centre, Bloc("MLBOTHFL"))
             AddCellule(15, 15, PositionTexteInCell.Centre, Bloc("MLORIG"))
             'Ligne Milieu
             For i = 1 To MyBeam.MaintienLateral.nbSectMaintenues - 2
                 InitialiseLigne(3, HLIGNE)
                 AddCelluleFond(5, 15, PositionTexteInCell.Centre, CStr(i + 1))
-                AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(MyBeam.MaintienLateral.xSections(i), Enu_TypeVariable.LongueurNDC, 4, 3))
+                AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(MyBeam.MaintienLateral.xSections(i), Enu_TypeVariable.LongueurNDC, 4, 3, False))
                 ' A MaintienSection value outside the three cases leaves the restraint cell empty.
                 Select Case MyBeam.MaintienLateral.MaintienSection(i)
                     Case Cls_MaintienLateral.Enu_MaintienSection.Both
@@ -331,7 +331,7 @@ Partial Module Mod_NoteDeCalcul
             AddCelluleFond(5, 15, PositionTexteInCell.Centre, CStr(MyBeam.MaintienLateral.nbSectMaintenues))
             ' The last row uses the span PorteeH as its abscissa and numbers itself with the
             ' section count.
-            AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(MyBeam.PorteeH, Enu_TypeVariable.LongueurNDC, 4, 3))
+            AddCellule(10, 15, PositionTexteInCell.Centre, GetStringInUnit(MyBeam.PorteeH, Enu_TypeVariable.LongueurNDC, 4, 3, False))
             AddCellule(20, 15, PositionTexteInCell.Centre, Bloc("MLBOTHFL"))
             AddCellule(15, 15, PositionTexteInCell.Centre, Bloc("MLEND"))
             FinTableau()
