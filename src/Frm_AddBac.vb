@@ -419,7 +419,7 @@ Public Class Frm_AddBac
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub EnterVariableBac(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnterVariableBac(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_b1.Enter, txt_b2.Enter, txt_H.Enter, txt_E.Enter
         Select Case sender.name
             Case txt_b1.Name : VariableBac = Cls_Bac.Enu_VariablesBac.b1
             Case txt_b2.Name : VariableBac = Cls_Bac.Enu_VariablesBac.b2
@@ -437,7 +437,7 @@ Public Class Frm_AddBac
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub QuitterVariableBac(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub QuitterVariableBac(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_b1.Leave, txt_b2.Leave, txt_H.Leave, txt_E.Leave
         VariableBac = Cls_Bac.Enu_VariablesBac.Aucune
         Me.img_Bac.Invalidate()
 

@@ -617,7 +617,8 @@ Partial Public Class Frm_Charges
     ''' Giving focus to a symbol or title box makes its case the current one. The mapping is G =
     ''' 0, Q1 = 1, Q2 = 2, Qc = 3.
     ''' </summary>
-    Private Sub Gestion_TextBoxEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Gestion_TextBoxEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_GSymbole.Enter, txt_GTitre.Enter, txt_Q1Symbole.Enter, _
+        txt_Q1Titre.Enter, txt_Q2Symbole.Enter, txt_Q2Titre.Enter, txt_QCSymbole.Enter, txt_QcTitre.Enter
 
         Select Case sender.name
             Case txt_GSymbole.Name, txt_GTitre.Name

@@ -77,7 +77,8 @@ Partial Public Class Frm_DecoupeHConstante
     ''' MyBeam and shows its cutting data, or clears the results and, in expert mode, shows the
     ''' intermediate values that led to the rejection.
     ''' </summary>
-    Private Sub cmd_TesterSolution(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmd_TesterSolution(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_SHMembSup.Leave, _
+        txt_SHMembInf.Leave, txt_SEndLeft.Leave, txt_SEndRight.Leave
         Dim Portee As Single, Diametre As Single, NbOuv As Integer, xDecal As Single
         Dim HtSup As Single, HtInf As Single, Entraxe As Single, wMontantBord As Single, iK As Enu_MontantExtremites
         ' ValideSaisieSolution fills the parsed values by reference; on failure nothing below runs

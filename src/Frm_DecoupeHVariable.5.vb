@@ -405,7 +405,8 @@ Partial Public Class Frm_DecoupeHVariable
     ''' constant or the variable check. A passing layout is built into MyBeam and shown; a failing
     ''' one clears the solution table. Either way the drawing is redrawn.
     ''' </summary>
-    Private Sub TesterSolution(sender As Object, e As EventArgs)
+    Private Sub TesterSolution(sender As Object, e As EventArgs) Handles txt_SDiametre.Leave, txt_SDiametreO.Leave, txt_SDiametreE.Leave,
+            txt_SEndLeft.Leave, txt_SEndRight.Leave, txt_SEntraxe.Leave, txt_SHauteurE.Leave, txt_SHauteurO.Leave
         Dim Dia01 As Single
         Dim Dia0N As Single
         Dim Entraxe As Single

@@ -672,7 +672,7 @@ Public Class Frm_DecoupeSmartBeam
         MAJ_Donnees()
     End Sub
 
-    Private Sub txt_MontantOri_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_MontantOri_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_MontantOri.Enter
         opt_WOrigine.Checked = True
     End Sub
 
@@ -696,7 +696,7 @@ Public Class Frm_DecoupeSmartBeam
         MAJ_Donnees()
     End Sub
 
-    Private Sub txt_MontantFin_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_MontantFin_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_MontantFin.Enter
         opt_WExtremite.Checked = True
     End Sub
 #End Region

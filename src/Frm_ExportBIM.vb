@@ -45,6 +45,10 @@ Public Class Frm_ExportBIM
     ''' Governs whether the JSON copy button and the help button are shown.
     ''' </summary>
     Private lDebug As Boolean = False
+    ''' <summary>
+    ''' Points at LancerExportBIM (Mod_ServicesWeb); GestionExportThread invokes it synchronously.
+    ''' </summary>
+    Private oCallRUN As Action
 
 #Region "Chargement de la fenetre LorlaZo"
 

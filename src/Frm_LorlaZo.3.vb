@@ -149,6 +149,16 @@ Partial Public Class Frm_LorlaZo
                 Frm_Combinaisons.Dispose()
                 Me.ToolStrip_Combinaisons.Checked = False
                 If iComWnd <> Enu_Fenetre.Nulle Then GestionWizard()
+            ' The vibration step follows only where the toolbar offers it for this beam
+            ' (MAJ_BarreOutils); otherwise the chain ends after the combinations.
+            Case Enu_Fenetre.VibrationsHivoss
+                If Me.ToolStrip_Hivoss.Available Then
+                    Me.ToolStrip_Hivoss.Checked = True
+                    Frm_ParametresHiVoss.ShowDialog()
+                    Frm_ParametresHiVoss.Dispose()
+                    Me.ToolStrip_Hivoss.Checked = False
+                    If iComWnd <> Enu_Fenetre.Nulle Then GestionWizard()
+                End If
             ' An iComWnd value with no case here is reported through GestionErreursACB, and the
             ' chain stops.
             Case Else
@@ -254,9 +264,58 @@ Partial Public Class Frm_LorlaZo
         Else
             tabPoutres(iPoutreEnCours).Ouvertures(iIndComp).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE
         End If
+        tabPoutres(iPoutreEnCours).EstModifiee()
+        MAJ_OngletEnCours()
 
         img_Main.Invalidate()
     End Sub
+
+    ''' <summary>
+    ''' Keeps the cursor position and what lies under it in the last drawing (MyParAff): iCompBeam
+    ''' COMPOUVERTURE and iIndComp the index of the opening, or 0 and -1 over no opening.
+    ''' </summary>
+    Private Sub img_Main_MouseMove(sender As Object, e As MouseEventArgs) Handles img_Main.MouseMove
+        xSouris = e.X : ySouris = e.Y
+        iIndComp = IndiceOuvertureSouris(tabPoutres(iPoutreEnCours), MyParAff, xSouris, ySouris)
+        If iIndComp < 0 Then iCompBeam = 0 Else iCompBeam = BeamConst.COMPOUVERTURE
+    End Sub
+
+    ''' <summary>
+    ''' A right click on an opening shows its menu, ticked when the opening is filled.
+    ''' </summary>
+    Private Sub img_Main_MouseDown(sender As Object, e As MouseEventArgs) Handles img_Main.MouseDown
+        img_Main_MouseMove(sender, e)
+        If e.Button = MouseButtons.Right And iCompBeam = BeamConst.COMPOUVERTURE Then
+            MenuStripFilledCell.Checked = (tabPoutres(iPoutreEnCours).Ouvertures(iIndComp).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE)
+            ContextMenuOuvertures.Show(img_Main, e.Location)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Index of the opening drawn under the pixel (xPix, yPix) of a drawing made with ParAff, or -1.
+    ''' Openings lie where Cls_Ouverture.DrawFilled draws them: at (xPos, yPos), or on a curved beam
+    ''' at the angle xPos on the radius yPos; an oblong one runs from xPos to xPos + Entraxe.
+    ''' </summary>
+    Public Shared Function IndiceOuvertureSouris(ByVal MyBeam As Cls_Beam, ByVal ParAff As strAffichage, ByVal xPix As Double, ByVal yPix As Double) As Integer
+        Dim x As Double = xUnivers(ParAff, xPix), y As Double = yUnivers(ParAff, yPix)
+        Dim dx, dy As Double
+        For i As Integer = 0 To MyBeam.Ouvertures.Count - 1
+            With MyBeam.Ouvertures(i)
+                If MyBeam.Type = Cls_Beam.Enu_TypeBeam.PoutreCourbe Then
+                    dx = x - .yPos * Math.Sin(.xPos) : dy = y - .yPos * Math.Cos(.xPos)
+                Else
+                    dx = x - .xPos : dy = y - .yPos
+                End If
+                If .Shape = Cls_Ouverture.Enu_Shape.OUVERTURERECTANGULAIRE Then
+                    If Math.Abs(dx) <= .Largeur / 2 And Math.Abs(dy) <= .Hauteur / 2 Then Return i
+                Else
+                    If .Shape = Cls_Ouverture.Enu_Shape.OUVERTUREOBLONGUE Then dx -= Math.Max(0, Math.Min(dx, .Entraxe))
+                    If dx * dx + dy * dy <= .Diametre * .Diametre / 4 Then Return i
+                End If
+            End With
+        Next
+        Return -1
+    End Function
 
     ''' <summary>
     ''' Shows the 1-based number of the opening, for example iIndComp 4 shows opening 5.
@@ -272,7 +331,7 @@ Partial Public Class Frm_LorlaZo
     ''' The drawing scale is taken from img_Main's client size at paint time, so any size change
     ''' needs a repaint.
     ''' </summary>
-    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As EventArgs) Handles img_Main.SizeChanged
         Call img_Main.Invalidate()
     End Sub
 

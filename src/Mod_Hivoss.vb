@@ -15,6 +15,7 @@ Imports System.Drawing.Drawing2D
 ''' background report F(t) = G·Σ Ki(fs)·t^i for t below the contact time
 ''' ts = 2.6606 - 1.757·fs + 0.3844·fs², for walkers with fs ~ N(1.99; 0.173) Hz over 1.6-2.4 Hz
 ''' and G ~ N(750; 150) N. K8 below 1.75 Hz is taken continuous at 1.75 Hz, as the other Ki are.
+''' These load and walker figures are recalled from the background report, not read off the charts.
 ''' </summary>
 Public Module Mod_Hivoss
 

@@ -127,7 +127,7 @@ Partial Module Mod_NoteDeCalcul
             ChaineOperateur = "="
         End If
 
-        AddLigneNDC(TABW2 & BlocELS("OSRMS") & " :\T45" & "OS-RMS\-90\= " & ChaineOperateur & " " & GetStringInUnit(RmsMax, Enu_TypeVariable.SansDimension, 3, 1, False) & " m/s")
+        AddLigneNDC(TABW2 & BlocELS("OSRMS") & " :\T45" & "OS-RMS\-90\= " & ChaineOperateur & " " & GetStringInUnit(RmsMax, Enu_TypeVariable.SansDimension, 3, 1, False) & " mm/s")
         AddLigneNDC(TABW2 & BlocELS("CPERCEPTION") & " :\T45" & TimoshenkoSym)
         AddLigneNDC(TABW2 & BlocELS("COMFORTASS") & " :\T45" & VPerceptionSym(indComfortAss))
 

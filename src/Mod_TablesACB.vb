@@ -124,6 +124,13 @@ Module Mod_TablesACB
             [iF] = 4 + iC
             PointFile.Add(MyFile.Lines([iF]).Trim)
         Next
+        ' Options of every beam: the two header limits are the span/deflection ratios of the
+        ' variable-load and total deflections, checked at characteristic values; shrinkage follows
+        ' the program option. The file gives no fire temperature, so fire stays off.
+        Dim OptionsELS As str_OptionsELS, OptionsFire As struc_OptionsFIRE
+        OptionsELS.FlecheQ_Maxi = QMAXI : OptionsELS.FlecheT_Maxi = MaxiPordil
+        OptionsELS.lCritereQVar = True : OptionsELS.lELSReel = True
+        OptionsELS.lRetrait = OptionsLogiciel.lAddShrink
         For iC = 1 To nPoints
             ' Input and output share the beam name and differ only in extension: name B1 gives
             ' Folder\B1.acb and Folder\B1.acr.
@@ -131,6 +138,7 @@ Module Mod_TablesACB
             FileOut = Folder & "\" & PointFile(iC - 1) & ".acr"
             ' The progress text counts from 1, so the third of five points shows "Tables 3/5".
             AfficherSplash("Tables " & iC & "/" & nPoints)
+            TraitePoutreInTable(FileIn, FileOut, OptionsELS, OptionsFire)
         Next
         Frm_TableScreen.Close()
         Frm_TableScreen.Dispose()
