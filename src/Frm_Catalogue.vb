@@ -118,7 +118,6 @@ Public Class Frm_Catalogue
                     GetStringNoUnit(P.Tf, Enu_TypeVariable.Dimension), GetStringNoUnit(P.Tw, Enu_TypeVariable.Dimension), _
                     GetStringNoUnit(P.Rc, Enu_TypeVariable.Dimension))
                 Grid_Profiles.Rows(i).Tag = P
-                Grid_Profiles.Rows(i).Height = 16
                 Grid_Profiles.Rows(i).DefaultCellStyle.BackColor = If(P.lSoft, CouleurProGrille(i Mod 2), Color.Gray)
             End If
         Next

@@ -270,7 +270,7 @@ Module Mod_Outils
             ' Every matching code is added to tabAbbrege, but only the five listed codes add a
             ' name to tabLangue. An unknown code therefore puts the two lists out of step by
             ' index.
-            If NomFichier = RacEtRep Then
+            If NomFichier.Replace("\", "/") = RacEtRep.Replace("\", "/") Then
                 tabAbbrege.Add(Abbrege)
                 Select Case Abbrege
                     Case "EN" : tabLangue.Add("English")
@@ -294,7 +294,7 @@ Module Mod_Outils
         lTrouve = False
         iChar = Longueur
         Do While Not lTrouve And iChar > 0
-            If Mid(NomFile, iChar, 1) = "\" Then
+            If Mid(NomFile, iChar, 1) = "\" Or Mid(NomFile, iChar, 1) = "/" Then
                 lTrouve = True
             End If
             iChar = iChar - 1
@@ -353,7 +353,7 @@ Module Mod_Outils
         lTrouve = False
         Do While Not lTrouve And i > 0
             i = i - 1
-            If NomChemin.Substring(i, 1) = "\" Then
+            If NomChemin.Substring(i, 1) = "\" Or NomChemin.Substring(i, 1) = "/" Then
                 lTrouve = True
             End If
         Loop

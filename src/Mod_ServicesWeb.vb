@@ -302,11 +302,11 @@ Public Module Mod_ServicesWeb
             Case "mbeam" : Return Nb(B.MasseAcierPP)
             Case "mubeam" : Return Nb(B.MasseAcierPP / B.LongueurDeveloppee)
             Case "aw" : If B.Verifications IsNot Nothing Then Return Nb(B.Verifications(0).ELUGorgeSoudure)
-            Case "precamber" : Return Nb(Frm_ExportBIM.MyContreF)
+            Case "precamber" : Return Nb(ContreFleche)
             Case "Rcurvature"
                 ' The curved beam gives its radius; a cambered one the radius of the arc through
                 ' its ends and the camber c at mid-span; -1 means a straight beam.
-                c = Frm_ExportBIM.MyContreF
+                c = ContreFleche()
                 If B.Type = 4 Then Return Nb(B.RayCourbe)
                 If c > 0 Then Return Nb((B.PorteeH ^ 2 / 4 + c ^ 2) / (2 * c))
                 Return "-1"
@@ -369,7 +369,18 @@ Public Module Mod_ServicesWeb
         End If
     End Sub
 
+    ''' <summary>
+    ''' The camber validated in the export dialog; 0 while that dialog was never made (the test Is
+    ''' Nothing does not create the default instance).
+    ''' </summary>
+    Private Function ContreFleche() As Double
+        If Frm_ExportBIM Is Nothing Then Return 0
+        Return Frm_ExportBIM.MyContreF
+    End Function
+
     Private Function Nb(ByVal x As Double) As String
+        ' JSON has no NaN nor infinity: an undefined value (e.g. a curved beam without radius) is null.
+        If Double.IsNaN(x) Or Double.IsInfinity(x) Then Return "null"
         Return x.ToString("G7", CultureInfo.InvariantCulture)
     End Function
 

@@ -50,7 +50,12 @@ def r(x):
 def ifc(p, name):
     """IFC2X3: project, site, building, storey; one IfcBeam, an IfcIShapeProfileDef swept along
     the beam axis (global X), depth = first of h, hend, ht,l; top flange sizes if top/bot given."""
-    g = lambda *keys: next(float(p[k]) for k in keys if p.get(k) is not None)
+    def g(*keys):
+        for k in keys:
+            if p.get(k) is not None:
+                return float(p[k])
+        raise KeyError("no " + " / ".join(keys))
+
     h, bf, tf = g("h", "hend", "ht,l"), g("bf", "bf,top"), g("tf", "tf,top")
     tw, rc, L = g("tw", "tw,top"), g("rc", "rc,top"), g("L")
     e = []
@@ -129,7 +134,7 @@ class Handler(BaseHTTPRequestHandler):
                 self.reply(200, ifc(p, name).encode("utf-8"), "application/x-step", name + ".ifc")
             else:
                 self.reply(200, revit(p, name).encode("utf-8"), fname=name + "_revit.txt")
-        except (ValueError, KeyError, StopIteration, TypeError) as ex:
+        except (ValueError, KeyError, TypeError) as ex:
             self.reply(400, ("cannot build the file: %r\n" % ex).encode("utf-8"))
 
     def do_GET(self):
