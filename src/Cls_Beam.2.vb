@@ -484,7 +484,7 @@ Partial Public Class Cls_Beam
             End Select
             result.Add("   Type      = " & sBlockCells)
             ' Nom du connecteur
-            result.Add("   Label     = " & tabPoutres(iPoutreEnCours).Dalle.Connecteur.Etiquette)
+            result.Add("   Label     = " & Me.Dalle.Connecteur.Etiquette)
 
             result.Add("   ")
         End If

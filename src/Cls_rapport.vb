@@ -138,7 +138,7 @@ Public Class Cls_Rapport
     Private Const iEpCadre As Integer = 2
     Private Const iEpTrait As Integer = 1
     Private MyPenCadre, MyPenTrait As Pen
-    Dim LogoACB As Image = Image.FromFile(RepACB.BimTemp & "\ACB Plus.bmp")
+    Dim LogoACB As Image = Image.FromFile(CheminLocal(RepACB.BimTemp & "\ACB Plus.bmp"))
     Public EntetePrincipal As String
     Public EnteteSecond As String
     Private PoliceVersion As Font
@@ -1044,17 +1044,17 @@ Public Class Cls_Rapport
                 ' Les tables "DECOUPEHV?" concernent les mixtes
                 Select Case ImgName
                     Case "TIESTRUT"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\ModeleBiellesTirants.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\ModeleBiellesTirants.jpg"))
                     Case "PLAIN"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\Section_Dalle_Pleine.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Section_Dalle_Pleine.jpg"))
                     Case "PLAINP"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\Section_Dalle_Predalle.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Section_Dalle_Predalle.jpg"))
                     Case "BACL"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\Section_Dalle_BacL.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Section_Dalle_BacL.jpg"))
                     Case "BACPC"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\Section_Dalle_BacPC.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Section_Dalle_BacPC.jpg"))
                     Case "BACPNC"
-                        BitMapImg = Image.FromFile(RepACB.BimTemp & "\Section_Dalle_BacPNC.jpg")
+                        BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Section_Dalle_BacPNC.jpg"))
                 End Select
                 ' A left field of -1 centres the picture across the page; a width field other than
                 ' -1 makes the height follow the width and the bitmap's aspect ratio, while -1
@@ -1079,7 +1079,7 @@ Public Class Cls_Rapport
 
                 ' The last character of the kind name picks which of the three bitmaps is loaded.
                 iNum = CInt(Tab(1).Substring(Tab(1).Length - 1))
-                BitMapImg = Image.FromFile(RepACB.BimTemp & "\DecoupeHV0" & Format(iNum, "0") & ".jpg")
+                BitMapImg = Image.FromFile(CheminLocal(RepACB.BimTemp & "\DecoupeHV0" & Format(iNum, "0") & ".jpg"))
                 HeightEC = WidthEC * BitMapImg.Height / BitMapImg.Width
                 MyGr.DrawImage(BitMapImg, xLeftEC, YPen, WidthEC, HeightEC)
                 BitMapImg.Dispose()
@@ -1157,25 +1157,25 @@ Public Class Cls_Rapport
                                 3, True, True, True, MyParamAffichage, True, 0.01, 0.1)
             Case "SCHDEC"
                 Dim bitMAPDecoupe As Image
-                bitMAPDecoupe = Image.FromFile(RepACB.BimTemp & "\Decoupe2.jpg")
+                bitMAPDecoupe = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Decoupe2.jpg"))
                 HeightEC = WidthEC * bitMAPDecoupe.Height / bitMAPDecoupe.Width
                 MyGr.DrawImage(bitMAPDecoupe, xLeftEC, YPen, WidthEC, HeightEC)
                 bitMAPDecoupe.Dispose()
             Case "INTERB"
                 Dim bitMAPDecoupe As Image
-                bitMAPDecoupe = Image.FromFile(RepACB.BimTemp & "\Frm_Implantation_0.jpg")
+                bitMAPDecoupe = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Frm_Implantation_0.jpg"))
                 HeightEC = WidthEC * bitMAPDecoupe.Height / bitMAPDecoupe.Width
                 MyGr.DrawImage(bitMAPDecoupe, xLeftEC, YPen, WidthEC, HeightEC)
                 bitMAPDecoupe.Dispose()
             Case "EDGEB"
                 Dim bitMAPDecoupe As Image
-                bitMAPDecoupe = Image.FromFile(RepACB.BimTemp & "\Frm_Implantation_1.jpg")
+                bitMAPDecoupe = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Frm_Implantation_1.jpg"))
                 HeightEC = WidthEC * bitMAPDecoupe.Height / bitMAPDecoupe.Width
                 MyGr.DrawImage(bitMAPDecoupe, xLeftEC, YPen, WidthEC, HeightEC)
                 bitMAPDecoupe.Dispose()
             Case "MAXW"
                 Dim bitMAPDecoupe As Image
-                bitMAPDecoupe = Image.FromFile(RepACB.BimTemp & "\Frm_Implantation_2.jpg")
+                bitMAPDecoupe = Image.FromFile(CheminLocal(RepACB.BimTemp & "\Frm_Implantation_2.jpg"))
                 HeightEC = WidthEC * bitMAPDecoupe.Height / bitMAPDecoupe.Width
                 MyGr.DrawImage(bitMAPDecoupe, xLeftEC, YPen, WidthEC, HeightEC)
                 bitMAPDecoupe.Dispose()

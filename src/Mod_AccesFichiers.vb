@@ -315,4 +315,11 @@ Module Mod_AccesFichiers
         Next
         FileGetString = s
     End Function
+    ''' <summary>
+    ''' Chemin écrit avec des "\" rendu au séparateur du système (Image.FromFile le passe tel quel).
+    ''' </summary>
+    Public Function CheminLocal(ByVal Chemin As String) As String
+        Return Chemin.Replace("\"c, IO.Path.DirectorySeparatorChar)
+    End Function
+
 End Module

@@ -804,6 +804,28 @@ Module Mod_Calculs
         Dim NbDec1 As String = "0.000"
 
         Lines.Add("#SYNTHESIS")
+        ' Isolated web openings keep their ratios in VerificationsLWO (Verifications is Nothing).
+        If MyBeam.Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening Then
+            With MyBeam.VerificationsLWO(iVerif)
+                Lines.Add("    GM = " + Format(.ELU_OuvGlobalM.RatioMax, NbDec1))
+                Lines.Add("    GV = " + Format(.ELU_OuvGlobalV.RatioMax, NbDec1))
+                Lines.Add("   GMV = " + Format(.ELU_OuvGlobalMV.RatioMax, NbDec1))
+                Lines.Add("  GNop = " + Format(.ELU_OuvGlobalNBucklingOP.RatioMax, NbDec1))
+                Lines.Add("  GNip = " + Format(.ELU_OuvGlobalNBucklingIP.RatioMax, NbDec1))
+                Lines.Add("   GWB = " + Format(.ELU_OuvFlambWeb.RatioMax, NbDec1))
+                Lines.Add("  GVie = " + Format(.ELU_OuvVierendeel.RatioMax, NbDec1))
+                Lines.Add("    Gb = " + Format(.ELU_MontantBLocal.RatioMax, NbDec1))
+                Lines.Add("   GMw = " + Format(.ELU_MontantMLocal.RatioMax, NbDec1))
+                Lines.Add("   GVw = " + Format(.ELU_MontantVLocal.RatioMax, NbDec1))
+                Lines.Add("   GMg = " + Format(.ELU_BrutM.RatioMax, NbDec1))
+                Lines.Add("   GVg = " + Format(.ELU_BrutV.RatioMax, NbDec1))
+                Lines.Add("  GVbg = " + Format(.ELU_BrutVb.RatioMax, NbDec1))
+                Lines.Add("  GMVg = " + Format(.ELU_BrutMV.RatioMax, NbDec1))
+                Lines.Add(" GMVbg = " + Format(.ELU_BrutMVb.RatioMax, NbDec1))
+                Lines.Add("   GLT = " + Format(.ELU_Deversement.RatioMax, NbDec1))
+            End With
+            Exit Sub
+        End If
         Lines.Add("    GM = " + Format(MyBeam.Verifications(iVerif).ELUOuvFlexion.ValCritere, NbDec1))
         Lines.Add("    GN = " + Format(MyBeam.Verifications(iVerif).ELUOuvNormal.ValCritere, NbDec1))
         Lines.Add("    GV = " + Format(MyBeam.Verifications(iVerif).ELUOuvTranchant.ValCritere, NbDec1))

@@ -563,6 +563,7 @@ Module Mod_Outils
         If iDec = 0 Then
             Entier = CInt(Math.Round(Valeur))
         Else
+            Valeur = Math.Round(Valeur, iDec)
             Entier = CInt(Math.Floor(Valeur))
         End If
         Reponse.Append(Entier.ToString)
