@@ -1,0 +1,49 @@
+Imports LorlaZo
+
+''' <summary>The sample beams through the program's file, calculation, batch and table jobs.</summary>
+Public Class BeamTests
+
+    <Theory>
+    <InlineData("cellular", 1)>
+    <InlineData("composite", 5)>
+    <InlineData("lwo", 8)>
+    <InlineData("tapered", 2)>
+    Public Sub WhatIsSavedIsWhatIsRead(ByVal Nom As String, ByVal TypeAttendu As Short)
+        Dim Beam As Cls_Beam = LitPoutre(Nom)
+        Assert.Equal(TypeAttendu, Beam.Type)
+        Dim Premier As String = Path.Combine(Dossier, Nom & "_1.acb"), Second As String = Path.Combine(Dossier, Nom & "_2.acb")
+        Beam.SaveBeamInFile(Premier)
+        Dim Relue As New Cls_Beam(Nom), lOK As Boolean
+        Relue.ReadBeamInFile(Premier, lOK)
+        Assert.True(lOK)
+        Relue.SaveBeamInFile(Second)
+        Assert.Equal(File.ReadAllLines(Premier), File.ReadAllLines(Second))
+    End Sub
+
+    <Theory>
+    <InlineData("cellular")>
+    <InlineData("composite")>
+    <InlineData("lwo")>
+    <InlineData("tapered")>
+    Public Sub HeavierLoadGivesLargerRatios(ByVal Nom As String)
+        Dim Beam As Cls_Beam = LitPoutre(Nom)
+        Calcul(Beam)
+        Dim Ratio As Double = RatioMax(Beam)
+        Assert.InRange(Ratio, 0.01, 5)
+        Dim q As Cls_ForceRepartie = Beam.Chargements(1).DistributedLoads(0)
+        q.ForceQ1 *= 2 : q.ForceQ2 *= 2
+        Calcul(Beam)
+        Assert.True(RatioMax(Beam) > Ratio * 1.2)
+    End Sub
+
+    <Fact>
+    Public Sub BatchModeWritesTheResult()
+        Dim Fichier As String = CopieSample("cellular")
+        Assert.Equal(0, LanceProgramme("""\BATCH"" " & Fichier))
+        Dim Res As String = File.ReadAllText(Path.ChangeExtension(Fichier, ".res"))
+        Assert.Contains("#SYNTHESIS", Res)
+        Assert.Contains("    GM = ", Res)
+        Assert.Contains("CALCULATION NOTE", Res)
+    End Sub
+
+End Class
