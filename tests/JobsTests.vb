@@ -1,0 +1,94 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LorlaZo
+
+''' <summary>Vibration check, BIM parameters, stud editor and the option pages written for the program.</summary>
+Public Class JobsTests
+
+    <Theory>
+    <InlineData(7.0, 5000.0, "D", 0.8, 3.2, 1)>
+    <InlineData(8.0, 16000.0, "C", 0.2, 0.8, 0)>
+    Public Sub HivossClassAndComfort(f As Double, M As Double, Attendu As String, RmsMin As Double, RmsMax As Double, Confort As Integer)
+        Dim Beam As Cls_Beam = LitPoutre("composite")
+        Beam.HivossParam.IndUsage = 4   ' office
+        Dim T As Dictionary(Of Integer, Mod_Hivoss.strHivossTable) = Nothing
+        Dim C As String = Nothing, Rms As Decimal
+        Mod_Hivoss.ChargerValeursHivoss(T)
+        Mod_Hivoss.CalculMethodHivoss(T, 3D, CDec(f), CDec(M), C, Rms)
+        Assert.Equal(Attendu, C)
+        Assert.InRange(CDbl(Rms), RmsMin, RmsMax)
+        Assert.Equal(Confort, Mod_Hivoss.HivossConfortAssessment(Beam, C))
+    End Sub
+
+    <Fact>
+    Public Sub GenereJsonHoldsTheSheetParameters()
+        Dim Json As String = ""
+        GenereJSON(LitPoutre("cellular"), Json)
+        For Each Attendu As String In {"""Type"": 1", """L"": 6.5", """h"": 0.5", """d"": 0.4", """n0"": 11", """s"": 0.55", """Profiltop"": ""IPE 330""", """Composite"": false", """OpenType"": ""PoutrelleACB"""}
+            Assert.Contains(Attendu, Json)
+        Next
+        Assert.DoesNotContain("""ConcreteClass""", Json)
+        Json = ""
+        GenereJSON(LitPoutre("composite"), Json)
+        Assert.Contains("""Composite"": true", Json)
+    End Sub
+
+    <Fact>
+    Public Sub CustomStudSavedAndReadBack()
+        Demarre()
+        Dim Perso As String = FileACB.StudsPerso
+        FileACB.StudsPerso = Path.Combine(Dossier, "ACB_StudsCustom.dtb")
+        Try
+            Dim Liste As New List(Of Cls_Connecteur), nPerso As Integer
+            Frm_EditGoujons.ChargeBaseGoujons(Liste)
+            Dim nOfficiels As Integer = Liste.Count
+            Liste.Add(New Cls_Connecteur("My stud 22x125", 0.125, 0.022, 0.035, 0.0105, 355, 470) With {.lCustom = True})
+            Frm_EditGoujons.SauveBaseGoujons(FileACB.StudsPerso, Liste, nPerso)
+            Assert.Equal(1, nPerso)
+            Dim Relue As New List(Of Cls_Connecteur)
+            Frm_EditGoujons.ChargeBaseGoujons(Relue)
+            Assert.Equal(nOfficiels + 1, Relue.Count)
+            Dim S As Cls_Connecteur = Relue.Last
+            Assert.True(S.lCustom)
+            Assert.Equal("My stud 22x125", S.Etiquette)
+            Assert.Equal(0.022, S.PhiTige, 6)
+            Assert.Equal(470.0, S.fu, 3)
+            Frm_EditGoujons.SauveBaseGoujons(FileACB.StudsPerso, Relue, nPerso)
+            Assert.True(File.Exists(Path.Combine(Dossier, "Previous_ACB_StudsCustom.dtb")))
+        Finally
+            FileACB.StudsPerso = Perso
+        End Try
+    End Sub
+
+    Private Shared Function Ctl(ByVal Page As Form, ByVal Nom As String) As Object
+        Return Page.GetType.GetProperty(Nom, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Page)
+    End Function
+
+    <Fact>
+    Public Sub CalculationOptionsPageStoresValidEntries()
+        Demarre()
+        Dim Parent As Frm_OptionsCAL = LorlaZo.My.MyProject.Forms.Frm_OptionsCAL
+        Using Page As New Frm_OptionsCAL_Calculs
+            Ctl(Page, "txt_Eta").Text = "1.1"
+            Assert.Equal(1.1, CDbl(Parent.LocalGeo_Eta), 6)
+            Ctl(Page, "txt_Eta").Text = "2"
+            Assert.Equal(1.1, CDbl(Parent.LocalGeo_Eta), 6)
+            Assert.False(CBool(Parent.SaisieOKF8))
+            Ctl(Page, "cmb_ShearOpenDef").SelectedIndex = 1
+            Assert.Equal(Enu_ShearOpenDeflectionMethod.Actual, CType(Parent.LocalOpt_ShearOpenDeflectionMethod, Enu_ShearOpenDeflectionMethod))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FoldersPageStoresStartFolderChoice()
+        Demarre()
+        Dim Parent As Frm_ConfigNEW = LorlaZo.My.MyProject.Forms.Frm_ConfigNEW
+        Using Page As New Frm_ConfigNEW_Repertoires
+            Ctl(Page, "opt_Last").Checked = True
+            Assert.False(Parent.lWorkDefautLocal)
+            Ctl(Page, "opt_Default").Checked = True
+            Assert.True(Parent.lWorkDefautLocal)
+        End Using
+    End Sub
+
+End Class
