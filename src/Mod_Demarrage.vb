@@ -1045,6 +1045,7 @@ Partial Module Mod_Demarrage
         Else
             MyNewFile.Add("WEBDATA = NO")
         End If
+        MyNewFile.Add("URLSERVICES = " & MyConst.URLSERVICESWEB)
 
         ' Saves the data-section number; NomFichierBaseSection can reset it to 0 when the web
         ' section file is missing.
@@ -1333,6 +1334,8 @@ Partial Module Mod_Demarrage
                             Else
                                 InfoACB.Societe = ""
                             End If
+                        Case "URLS"
+                            If lAffect Then MyConst.URLSERVICESWEB = InfoSubject(2)
                         Case "SMAR"
                             ' The value must be an integer; 1 turns the option on, any other
                             ' number turns it off.

@@ -6,7 +6,7 @@ Public Class MyConst
 
     Public Shared REPTRAVAIL As String
 
-    'Adresse des services web (export BIM, mises à jour) ; par défaut cette machine, où répond stubs/services.py
+    'Adresse des services web (export BIM, mises à jour), clé URLSERVICES du fichier INI ; par défaut cette machine, où répond stubs/services.py
     Public Shared URLSERVICESWEB As String = "http://127.0.0.1:8765/"
 
     Public Const NFACCES As Integer = 10
