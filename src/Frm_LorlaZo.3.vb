@@ -256,7 +256,8 @@ Partial Public Class Frm_LorlaZo
     End Sub
     ''' <summary>
     ''' Toggles the selected opening between CELLULEFERMEE and CELLULEOUVERTE; any other filling
-    ''' value also becomes CELLULEFERMEE. A repaint then shows the change.
+    ''' value also becomes CELLULEFERMEE. The beam is then marked modified, and a repaint shows
+    ''' the change.
     ''' </summary>
     Private Sub MenuStripFilledCell_Click(sender As Object, e As EventArgs) Handles MenuStripFilledCell.Click
         If tabPoutres(iPoutreEnCours).Ouvertures(iIndComp).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE Then

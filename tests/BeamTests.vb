@@ -39,11 +39,25 @@ Public Class BeamTests
     <Fact>
     Public Sub BatchModeWritesTheResult()
         Dim Fichier As String = CopieSample("cellular")
-        Assert.Equal(0, LanceProgramme("""\BATCH"" " & Fichier))
+        Assert.Equal(0, LanceProgramme("""\BATCH"" " & Fichier, Dossier))
         Dim Res As String = File.ReadAllText(Path.ChangeExtension(Fichier, ".res"))
         Assert.Contains("#SYNTHESIS", Res)
         Assert.Contains("    GM = ", Res)
         Assert.Contains("CALCULATION NOTE", Res)
+    End Sub
+
+    <Fact>
+    Public Sub TableModeWritesEachResult()
+        For Each Nom As String In {"cellular", "composite", "tapered"}
+            File.Delete(Path.ChangeExtension(CopieSample(Nom), ".acr"))
+        Next
+        File.Copy(Path.Combine(Samples, "table.ins"), Path.Combine(Dossier, "table.ins"), True)
+        Assert.Equal(0, LanceProgramme("""\TABLE"" table.ins", Dossier))
+        For Each Nom As String In {"cellular", "composite", "tapered"}
+            Dim Resultat() As String = File.ReadAllLines(Path.Combine(Dossier, Nom & ".acr"))
+            Assert.Contains(Resultat, Function(L) L.StartsWith(" QMax = "))
+            Assert.Contains(Resultat, Function(L) L.StartsWith(" Critere = "))
+        Next
     End Sub
 
 End Class

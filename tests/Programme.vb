@@ -55,9 +55,10 @@ Public Module Programme
     End Function
 
     ''' <summary>Runs the program itself with the given arguments, in the test configuration.</summary>
-    Public Function LanceProgramme(ByVal Arguments As String) As Integer
+    Public Function LanceProgramme(ByVal Arguments As String, ByVal Repertoire As String) As Integer
         Demarre()
-        Dim Info As New ProcessStartInfo("mono", "LorlaZo.exe " & Arguments) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LorlaZo.exe")
+        Dim Info As New ProcessStartInfo("mono", """" & Exe & """ " & Arguments) With {.UseShellExecute = False, .WorkingDirectory = Repertoire}
         Info.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(Dossier, "config")
         Info.EnvironmentVariables("MONO_IOMAP") = "all"
         Using P As Process = Process.Start(Info)
