@@ -196,6 +196,8 @@ Partial Public Class Frm_SectionsNewBase
         Dim iLigneSelec As Integer
         Dim ColSel As Integer
 
+        ' Mono raises SelectionChanged while the form disposes its grids: nothing to show then.
+        If Me.Disposing Then Exit Sub
         ' Programmatic reselection during a build is ignored.
         If lBuild Then Exit Sub
 
