@@ -17,4 +17,22 @@ Public Class NoteTests
         MyNote.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub VibrationChapterWhenHivossApplies()
+        Dim Beam As Cls_Beam = LitPoutre("composite")
+        Beam.HivossParam.lApplyMethod = True
+        OptionsLogiciel.lHiVossDispo = True
+        Try
+            Calcul(Beam)
+            AAA_EditionNOTEdeCALCUL(False)
+            Dim Lignes As New List(Of String)
+            MyNote.EcrireNote(Lignes)
+            MyNote.Dispose()
+            Assert.Contains(Lignes, Function(l) l.ToUpper.Contains("FLOOR VIBRATIONS"))
+            Assert.Contains(Lignes, Function(l) l.Contains("OS-RMS"))
+        Finally
+            OptionsLogiciel.lHiVossDispo = False
+        End Try
+    End Sub
+
 End Class
