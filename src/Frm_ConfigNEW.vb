@@ -499,6 +499,9 @@ Public Class Frm_ConfigNEW
         MyFormFille.MdiParent = Me
         MyFormFille.StartPosition = FormStartPosition.CenterParent
         MyFormFille.Dock = DockStyle.Fill
+        ' Mono docks the page only after its Load while this window loads, so the page would place
+        ' its panel in its designer size: it gets the docked size first.
+        MyFormFille.Size = MyFormFille.Parent.ClientSize
         MyFormFille.Show()
 
     End Sub
@@ -513,6 +516,8 @@ Public Class Frm_ConfigNEW
         Frm_ConfigNEW_Unites.Hide()
         Frm_ConfigNEW_DataBases.Hide()
         Frm_ConfigNEW_ModeExpert.Hide()
+        ' The editor page too: Mono does not bring a page shown again in front of it.
+        Frm_ConfigNEW_Editor.Hide()
 
     End Sub
 

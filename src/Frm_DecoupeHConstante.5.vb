@@ -66,6 +66,8 @@ Partial Public Class Frm_DecoupeHConstante
     ''' </summary>
     Private Sub Grid_Solutions_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid_Solutions.SelectionChanged
         If lBuild Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If Grid_Solutions.SelectedCells.Count = 0 Then Exit Sub
         Dim IndSol As Integer = Grid_Solutions.SelectedCells(0).RowIndex
         If IndSol >= 0 Then
             PasseSolutionSurEcran(IndSol)

@@ -235,6 +235,8 @@ Partial Public Class Frm_DecoupeHVariable
     Private Sub Grid_Solutions_SelectionChanged(sender As Object, e As EventArgs) Handles Grid_Solutions.SelectionChanged
         Dim IndSol As Integer
         If lBuild Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If Grid_Solutions.SelectedCells.Count = 0 Then Exit Sub
         IndSol = Grid_Solutions.SelectedCells(0).RowIndex
         If IndSol >= 0 Then
             PasseSolutionSurEcran(IndSol)

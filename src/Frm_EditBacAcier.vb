@@ -347,7 +347,8 @@ Public Class Frm_EditBacAcier
     Private Sub MenuSupprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuSupprimer.Click
         ' With full-row selection each selected row contributes one cell per column, so this count
         ' is usually a multiple of the column count.
-        Dim NbrCellSelected As Integer = Grid_Sheets.GetCellCount(DataGridViewElementStates.Selected)
+        ' Mono's GetCellCount leaves out the cells of selected rows; SelectedCells counts them.
+        Dim NbrCellSelected As Integer = Grid_Sheets.SelectedCells.Count
         Dim j, KeySelected, InddRow As Integer
         Dim StrBuild As New System.Text.StringBuilder
         Dim FinalBuild As New System.Text.StringBuilder
@@ -422,7 +423,8 @@ Public Class Frm_EditBacAcier
     '-------------------------------------------------------------------------------------------------
     Private Sub MenuModifier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuModifier.Click, Grid_Sheets.DoubleClick
         ' Shared by the Modify button and a double click on the grid.
-        Dim nbCellSel As Integer = Grid_Sheets.GetCellCount(DataGridViewElementStates.Selected)
+        ' Mono's GetCellCount leaves out the cells of selected rows; SelectedCells counts them.
+        Dim nbCellSel As Integer = Grid_Sheets.SelectedCells.Count
         ' Acts only when exactly one full row is selected, that is, when the selected cell count
         ' equals the column count.
         If nbCellSel = Grid_Sheets.ColumnCount Then
@@ -440,6 +442,8 @@ Public Class Frm_EditBacAcier
         Frm_AddBac.Dispose()
         If iComWnd <> Enu_Fenetre.Annuler Then
             GridRow = Me.Grid_Sheets.SelectedCells.Item(0).RowIndex
+            ' With the newer deck base the hpg column shifts t, M and fy one column right (see AjouteBacDansGrille).
+            Dim iHpg As Integer = If(OptionsLogiciel.lNewBaseBacs, 1, 0)
             '-
             If Listebac(KeyMode).Etiquette <> Grid_Sheets.Item(1, GridRow).Value.ToString Then
                 Grid_Sheets.Item(1, GridRow).Style.ForeColor = ColorModifie.Couleur
@@ -471,22 +475,22 @@ Public Class Frm_EditBacAcier
                 lModif = True
             End If
             chaine = GetStringNoUnit(Listebac(KeyMode).t, Enu_TypeVariable.Dimension)
-            If chaine <> Grid_Sheets.Item(6, GridRow).Value.ToString Then
-                Grid_Sheets.Item(6, GridRow).Style.ForeColor = ColorModifie.Couleur
-                Grid_Sheets.Item(6, GridRow).Value = chaine
+            If chaine <> Grid_Sheets.Item(6 + iHpg, GridRow).Value.ToString Then
+                Grid_Sheets.Item(6 + iHpg, GridRow).Style.ForeColor = ColorModifie.Couleur
+                Grid_Sheets.Item(6 + iHpg, GridRow).Value = chaine
                 lModif = True
             End If
             ' Uses the same two-decimal format as the grid, so an unchanged M compares equal.
             chaine = Format(Listebac(KeyMode).M, "0.00")
-            If chaine <> Grid_Sheets.Item(7, GridRow).Value.ToString Then
-                Grid_Sheets.Item(7, GridRow).Style.ForeColor = ColorModifie.Couleur
-                Grid_Sheets.Item(7, GridRow).Value = chaine
+            If chaine <> Grid_Sheets.Item(7 + iHpg, GridRow).Value.ToString Then
+                Grid_Sheets.Item(7 + iHpg, GridRow).Style.ForeColor = ColorModifie.Couleur
+                Grid_Sheets.Item(7 + iHpg, GridRow).Value = chaine
                 lModif = True
             End If
             chaine = GetStringNoUnit(Listebac(KeyMode).fy, Enu_TypeVariable.Pression)
-            If chaine <> Grid_Sheets.Item(8, GridRow).Value.ToString Then
-                Grid_Sheets.Item(8, GridRow).Style.ForeColor = ColorModifie.Couleur
-                Grid_Sheets.Item(8, GridRow).Value = chaine
+            If chaine <> Grid_Sheets.Item(8 + iHpg, GridRow).Value.ToString Then
+                Grid_Sheets.Item(8 + iHpg, GridRow).Style.ForeColor = ColorModifie.Couleur
+                Grid_Sheets.Item(8 + iHpg, GridRow).Value = chaine
                 lModif = True
             End If
             ' Gestion du menu editer
@@ -545,6 +549,8 @@ Public Class Frm_EditBacAcier
 
         ' quand click entre row, 
         If lBuild Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If Grid_Sheets.SelectedCells.Count = 0 Then Exit Sub
         ' recupere en index et Key     
         IndBac = CInt(Grid_Sheets.Item(Col_Ind.Index, Grid_Sheets.SelectedCells.Item(0).RowIndex).Value)
         KeyBac = CInt(Grid_Sheets.Item(Col_Ind.Index, Grid_Sheets.SelectedCells.Item(0).RowIndex).Value) - 1

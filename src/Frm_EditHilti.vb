@@ -247,7 +247,8 @@ Public Class Frm_EditHilti
     ''' </summary>
     Private Sub MenuModifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuModifier.Click, Grid_Studs.DoubleClick
 
-        Dim NbCellsSelected As Integer = Grid_Studs.GetCellCount(DataGridViewElementStates.Selected)         'Verif ligne entiere
+        ' Mono's GetCellCount leaves out the cells of selected rows; SelectedCells counts them.
+        Dim NbCellsSelected As Integer = Grid_Studs.SelectedCells.Count         'Verif ligne entiere
         ' With full-row selection one selected row gives 8 cells, the column count; two rows give
         ' 16, so only a single whole row proceeds.
         If NbCellsSelected <> Grid_Studs.ColumnCount Then Exit Sub
@@ -316,7 +317,8 @@ Public Class Frm_EditHilti
     End Sub
 
     Private Sub MenuSupprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSupprimer.Click
-        Dim NbCellsSelected As Integer = Grid_Studs.GetCellCount(DataGridViewElementStates.Selected)         'Verif ligne entiere
+        ' Mono's GetCellCount leaves out the cells of selected rows; SelectedCells counts them.
+        Dim NbCellsSelected As Integer = Grid_Studs.SelectedCells.Count         'Verif ligne entiere
 
         If NbCellsSelected <= 0 Then Exit Sub
         ' Selecting everything clears both grid and list; the save button stays disabled, so

@@ -512,6 +512,9 @@ Partial Public Class Frm_OptionsCAL
         MyFormFille.MdiParent = CType(Me, Form)
         MyFormFille.StartPosition = FormStartPosition.CenterParent
         MyFormFille.Dock = DockStyle.Fill
+        ' Mono docks the page only after its Load while this window loads, so the page would place
+        ' its panel in its designer size: it gets the docked size first.
+        MyFormFille.Size = MyFormFille.Parent.ClientSize
         MyFormFille.Show()
     End Sub
 

@@ -201,10 +201,10 @@ Partial Public Class Frm_SectionsNewBase
         ' Programmatic reselection during a build is ignored.
         If lBuild Then Exit Sub
 
-        ' If the selection was lost, a row derived from the remembered index is reselected, so
-        ' that SelectedCells(0) below has a cell.
+        ' Mono raises SelectionChanged in mid-click with nothing selected, then again with the
+        ' clicked row; reselecting the remembered row here would leave two rows selected.
         If Grid_ProfilesSup.SelectedCells.Count = 0 Then
-            Grid_ProfilesSup(0, iLignePro - 1).Selected = True     'a priori pour la grille il numérote à partir de 0
+            Exit Sub
         End If
         ' The row is read from the sender, which is Grid_ProfilesSup since this handler is bound
         ' only to it.
@@ -850,6 +850,8 @@ Partial Public Class Frm_SectionsNewBase
         If lBuild Then Exit Sub
         ' Leaves on an empty grid, since GetAcierFromGrid needs a row to read.
         If GridAciers.Rows.Count = 0 Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If GridAciers.SelectedCells.Count = 0 Then Exit Sub
 
         ' The selected steel is written to the sections before the grade check and final data are
         ' refreshed, because both read it from the sections.
@@ -869,7 +871,7 @@ Partial Public Class Frm_SectionsNewBase
         ' If nothing is selected, a row derived from the remembered index is reselected before the
         ' row is read.
         If GridAciers.SelectedCells.Count = 0 Then
-            GridAciers(0, iLigneAcier - 1).Selected = True
+            GridAciers(0, iLigneAcier).Selected = True
         End If
         iLigne = GridAciers.SelectedCells(0).RowIndex
 

@@ -2362,7 +2362,9 @@ Module Mod_Outils
 
         ' The form is modal and is disposed on return, so the caller cannot show the same instance
         ' again.
-        MyFrm.ShowDialog()
+        ' The main window is named as owner: Mono centres on the parent only with an explicit
+        ' owner (Windows takes the active window, which is the main window for every caller).
+        MyFrm.ShowDialog(Frm_LorlaZo)
         MyFrm.Dispose()
     End Sub
     ''' <summary>
