@@ -212,8 +212,8 @@ Partial Public Class Frm_Dalle
 
     ''' <summary>
     ''' Validates first and leaves the form open if anything is rejected. On success it copies the
-    ''' slab to the beam, picks the next window (Cellules inside the wizard, otherwise none), and
-    ''' remembers the active tab.
+    ''' slab to the beam, picks the next window (Cellules inside the wizard, MaintienLateral there
+    ''' for isolated openings, otherwise none), and remembers the active tab.
     ''' </summary>
     Private Sub cmd_Valider_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Valider.Click
         'Valide la fenêtre
@@ -222,6 +222,8 @@ Partial Public Class Frm_Dalle
         TransfertSaisie()
         If lWizard Then
             iComWnd = Enu_Fenetre.Cellules
+            ' Beams with isolated openings have no cells step (see Frm_DecoupeLWO).
+            If tabPoutres(iPoutreEnCours).Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening Then iComWnd = Enu_Fenetre.MaintienLateral
         Else
             iComWnd = Enu_Fenetre.Nulle
         End If

@@ -43,13 +43,14 @@ Partial Public Class Frm_DecoupeLWO
 
             End If
             ' In wizard mode the next window depends on the beam type: slab beams go to the slab
-            ' window, all others to the cells window.
+            ' window, all others to the restraints window. The cells window is for cellular beams
+            ' (it wants at least 4 unfilled openings and the toolbar hides it for these beams).
             If lWizard Then
                 'Affectation ToolBar
                 If tabPoutres(iPoutreEnCours).Type = Cls_Beam.Enu_TypeBeam.LWOMixte Then
                     iComWnd = Enu_Fenetre.Dalle
                 Else
-                    iComWnd = Enu_Fenetre.Cellules
+                    iComWnd = Enu_Fenetre.MaintienLateral
                 End If
             Else
                 iComWnd = Enu_Fenetre.Nulle

@@ -291,7 +291,16 @@ Public Class Frm_ExportBIM
     Private Sub OpenDirectory()
         ' The /n and /select switches open a new explorer window with the exported file
         ' highlighted.
-        Process.Start("explorer.exe", " /n, /select, " & FileNameBIM)
+        Try
+            Process.Start("explorer.exe", " /n, /select, " & FileNameBIM)
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono outside Windows has no explorer.exe: the desktop's opener shows the folder.
+            Try
+                Process.Start(CheminLocal(Repertoire(FileNameBIM)))
+            Catch ex2 As Exception
+                GestionErreursACB(Me.Name, "OpenDirectory", ex2.Message)
+            End Try
+        End Try
     End Sub
 
     Private Sub BtnCopyJson_Click(sender As Object, e As EventArgs) Handles BtnCopyJson.Click

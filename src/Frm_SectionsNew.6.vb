@@ -22,6 +22,8 @@ Partial Public Class Frm_SectionsNew
     Private Sub GestionProfileChanged(sender As System.Object, e As System.EventArgs) Handles Grid_ProfilesSup.SelectionChanged, Grid_ProfilesInf.SelectionChanged
 
         If lBuild = True Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If sender.SelectedCells.Count = 0 Then Exit Sub
 
         ' This local hides the field of the same name, so the catalogue calls in this method
         ' receive the local, not the form-wide setting.
@@ -84,6 +86,8 @@ Partial Public Class Frm_SectionsNew
     Private Sub Grid_NuancesSup_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles Grid_NuancesSup.SelectionChanged
 
         If lBuild = True Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If sender.SelectedCells.Count = 0 Then Exit Sub
 
         Dim iRow As Integer
         iRow = sender.selectedcells(0).RowIndex
@@ -119,6 +123,8 @@ Partial Public Class Frm_SectionsNew
     Private Sub Grid_NuancesInf_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles Grid_NuancesInf.SelectionChanged
 
         If lBuild = True Then Exit Sub
+        ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
+        If sender.SelectedCells.Count = 0 Then Exit Sub
 
         Dim iRow As Integer
         iRow = sender.selectedcells(0).RowIndex
