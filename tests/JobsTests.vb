@@ -91,4 +91,16 @@ Public Class JobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CatalogueListsSeriesAndProfiles()
+        Demarre()
+        Using F As New Frm_Catalogue
+            F.Show()
+            Assert.Equal({"IPE", "HEA", "HEB"}, F.lst_Series.Items.Cast(Of String).ToArray)
+            F.lst_Series.SelectedItem = "HEB"
+            Assert.Contains(F.Grid_Profiles.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "HE 300 B")
+            F.Close()
+        End Using
+    End Sub
+
 End Class
