@@ -85,15 +85,8 @@ Public Class Frm_EditGoujons
         Grid_Studs.BorderStyle = BorderStyle.FixedSingle
         Col_Ind.DefaultCellStyle.BackColor = Color.GhostWhite
 
-        ChargeBaseGoujons(tabGoujons)
+        GetDataBaseStuds(tabGoujons, False)     'officiels puis personnels (lCustom)
         RemplirGrille()
-    End Sub
-
-    ''' <summary>
-    ''' Official studs first, then the custom ones (lCustom), as GetDataBaseStuds reads them.
-    ''' </summary>
-    Public Shared Sub ChargeBaseGoujons(ByVal Liste As List(Of Cls_Connecteur))
-        GetDataBaseStuds(Liste, False)
     End Sub
 
     ''' <summary>

@@ -40,13 +40,13 @@ Public Class JobsTests
         FileACB.StudsPerso = Path.Combine(Dossier, "ACB_StudsCustom.dtb")
         Try
             Dim Liste As New List(Of Cls_Connecteur), nPerso As Integer
-            Frm_EditGoujons.ChargeBaseGoujons(Liste)
+            GetDataBaseStuds(Liste, False)
             Dim nOfficiels As Integer = Liste.Count
             Liste.Add(New Cls_Connecteur("My stud 22x125", 0.125, 0.022, 0.035, 0.0105, 355, 470) With {.lCustom = True})
             Frm_EditGoujons.SauveBaseGoujons(FileACB.StudsPerso, Liste, nPerso)
             Assert.Equal(1, nPerso)
             Dim Relue As New List(Of Cls_Connecteur)
-            Frm_EditGoujons.ChargeBaseGoujons(Relue)
+            GetDataBaseStuds(Relue, False)
             Assert.Equal(nOfficiels + 1, Relue.Count)
             Dim S As Cls_Connecteur = Relue.Last
             Assert.True(S.lCustom)
