@@ -662,6 +662,7 @@ Partial Module Mod_Demarrage
                 End
             Else
                 InfoACB.Langue = Lngs(0)
+                FileACB.Langue = GetFileLNGNameConfig()
             End If
         Else
             FileACB.Langue = GetFileLNGNameConfig()
