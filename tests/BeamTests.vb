@@ -25,7 +25,7 @@ Public Class BeamTests
     <InlineData("composite")>
     <InlineData("lwo")>
     <InlineData("tapered")>
-    Public Sub HeavierLoadGivesLargerRatios(ByVal Nom As String)
+    Public Sub HeavierLoadsGiveLargerRatios(ByVal Nom As String)
         Dim Beam As Cls_Beam = LitPoutre(Nom)
         Calcul(Beam)
         Dim Ratio As Double = RatioMax(Beam)
@@ -34,6 +34,12 @@ Public Class BeamTests
         q.ForceQ1 *= 2 : q.ForceQ2 *= 2
         Calcul(Beam)
         Assert.True(RatioMax(Beam) > Ratio * 1.2)
+        ' The permanent load follows the self-weight, which the program keeps first in case G.
+        Ratio = RatioMax(Beam)
+        Dim g As Cls_ForceRepartie = Beam.Chargements(0).DistributedLoads(1)
+        g.ForceQ1 *= 3 : g.ForceQ2 *= 3
+        Calcul(Beam)
+        Assert.True(RatioMax(Beam) > Ratio * 1.05)
     End Sub
 
     <Fact>
