@@ -656,7 +656,7 @@ Partial Public Class Frm_DecoupeHConstante
                 ' Rows are added one at a time after Rows.Clear, so j - 1 always equals i and
                 ' indexes both the grid row and the solution.
                 j = Grid_Solutions.Rows.Count
-                Grid_Solutions.Rows(j - 1).Height = 14
+                Grid_Solutions.Rows(j - 1).Height = 19
 
                 With Me.Grid_Solutions
                     Dim icol As Integer = 0

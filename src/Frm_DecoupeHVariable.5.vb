@@ -38,7 +38,7 @@ Partial Public Class Frm_DecoupeHVariable
                     ' After Add, RowCount equals i + 1, so RowCount - 1 indexes both the new row
                     ' and Solutions(i); the shown row number is 1-based.
                     RowCount = Grid_Solutions.Rows.Count
-                    Grid_Solutions.Rows(RowCount - 1).Height = 14
+                    Grid_Solutions.Rows(RowCount - 1).Height = 19
 
                     k = 0
                     Grid_Solutions(k + 0, RowCount - 1).Value = RowCount.ToString
@@ -92,7 +92,7 @@ Partial Public Class Frm_DecoupeHVariable
                 For i = 0 To Solutions.Count - 1
                     Grid_Solutions.Rows.Add()
                     RowCount = Grid_Solutions.Rows.Count
-                    Grid_Solutions.Rows(RowCount - 1).Height = 14
+                    Grid_Solutions.Rows(RowCount - 1).Height = 19
 
                     k = 0
                     Grid_Solutions(k + 0, RowCount - 1).Value = RowCount.ToString

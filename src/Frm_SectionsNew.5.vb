@@ -236,7 +236,7 @@ Partial Public Class Frm_SectionsNew
                 .Rows.Add()
                 ' After Add, Rows.Count − 1 is the index of the row just added.
                 row = .Rows.Count
-                .Rows(row - 1).Height = 14
+                .Rows(row - 1).Height = 19
                 j = 0
                 .Item(j + 0, row - 1).Value = Cls_Acier.ListeNuance(i)
                 .Item(j + 1, row - 1).Value = tabHI(i)
@@ -267,7 +267,7 @@ Partial Public Class Frm_SectionsNew
 
                 .Rows.Add()
                 row += 1
-                .Rows(row - 1).Height = 14
+                .Rows(row - 1).Height = 19
                 .Item(0, row - 1).Value = myKVPair.Value.Etiquette
                 If myKVPair.Value.IndHI = 1 Then
                     .Item(1, row - 1).Value = strHISTAR

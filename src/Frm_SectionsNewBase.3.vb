@@ -107,7 +107,7 @@ Partial Public Class Frm_SectionsNewBase
                 MyGrille.Rows.Add()
 
                 i += 1
-                MyGrille.Rows(i - 1).Height = 14
+                MyGrille.Rows(i - 1).Height = 19
 
                 ' lSoft profiles get alternating light grey and white rows. The others get solid
                 ' grey and a leading "*" on their label. IndColor still advances for grey rows, so
@@ -629,7 +629,7 @@ Partial Public Class Frm_SectionsNewBase
         GridAciers.Rows.Add()
         iRank += 1
         ' The new row is always the last one, at iRank - 1 after the increment.
-        GridAciers.Rows(iRank - 1).Height = 14
+        GridAciers.Rows(iRank - 1).Height = 19
 
         If lNewGrade Then
             GridAciers(0, iRank - 1).Value = MySteel.Nuance
