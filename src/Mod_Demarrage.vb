@@ -1328,10 +1328,11 @@ Partial Module Mod_Demarrage
                             Else
                                 InfoACB.User = ""
                             End If
-                        ' Only the first value token is kept as the company name.
+                        ' The company name, like the user name, runs to the end of the raw line.
                         Case "COMP"
                             If lAffect Then
-                                InfoACB.Societe = InfoSubject(2)
+                                lpos = InStr(FichierNews.Lines(i), InfoSubject(2), CompareMethod.Binary)
+                                InfoACB.Societe = FichierNews.Lines(i).Substring(lpos - 1)
                             Else
                                 InfoACB.Societe = ""
                             End If

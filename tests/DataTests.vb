@@ -1,6 +1,6 @@
 Imports LorlaZo
 
-''' <summary>Language blocks, recent files and the databases the program reads at start-up.</summary>
+''' <summary>Language blocks, recent files, the settings file and the databases the program reads at start-up.</summary>
 Public Class DataTests
 
     Private Shared ReadOnly BlocsInterface() As String = {"#COURANTS", "#MESSAGES", "#FRMABOUT", "#FRMADDHILTI", "#FRMADDSHEET", "#FRMBIMEXPORT", "#FRMCATALOGUE", "#FRMCELLULESLWO", "#FRMCELLULESNEW", "#FRMCHARGES", "#FRMCOMBINAISONS", "#FRMCONFIGLOGO", "#FRMCONFIGURATION", "#FRMDALLE", "#FRMDALLEERREURS", "#FRMDECOUPEHCONSTANTE", "#FRMDECOUPEHVARIABLE", "#FRMDECOUPELWO", "#FRMDECOUPEPARAMETRES", "#FRMDECOUPESMART", "#FRMDRAWDECOUPE", "#FRMEDITGOUJONS", "#FRMEDITHILTI", "#FRMEDITSHEETS", "#FRMERREURLOGICIEL", "#FRMGAMMA", "#FRMGEOMETRIEW", "#FRMHIVOSS", "#FRMIDENTIFICATION", "#FRMIMPLANTATION", "#FRMINFOPP", "#FRMLIMITES", "#FRMLIMITESPHYSIQUES", "#FRMLORLAZO", "#FRMMAINTIENLATERAL", "#FRMMODEEXPERT", "#FRMNORMEACIER", "#FRMNOTECALCUL", "#FRMOPTIONSDATABASE", "#FRMOPTIONSINCENDIE", "#FRMOUVERTUREOBLONGUE", "#FRMRESULTFLECHE", "#FRMSECTIONS", "#FRMSECTIONSNEWBASE", "#FRMTYPEPOUTRE", "#FRMUPDATE", "#OPTCALCALCUL", "#OPTCALCONST", "#OPTCALCULMAIN", "#OPTCALCUTTING", "#OPTCALGAMMA", "#OPTCALPHYSICALLIMITS", "#OPTCALSCOPE", "#OPTCALSCOPELWO", "#OPTIONSCALCULATIONSHEET", "#OPTIONSDATABASES", "#OPTIONSDIR", "#OPTIONSEDITOR", "#OPTIONSEXPERT", "#OPTIONSGENERAL", "#OPTIONSMAIN", "#OPTIONSUNITS"}
@@ -36,6 +36,23 @@ Public Class DataTests
         Assert.Equal("/beams/b5.acb", Relue.MaListe.NomFichier(0))
         Assert.Equal("/beams/b12.acb", Relue.MaListe.NomFichier(1))
         Assert.Equal(1, Relue.MaListe.NomFichier.FindAll(Function(f) f = "/beams/b5.acb").Count)
+    End Sub
+
+    <Fact>
+    Public Sub CompanyNameWithSpaceSurvivesTheSettingsFile()
+        Demarre()
+        Dim Ini() As String = File.ReadAllLines(FileACB.INI)
+        Dim Societe As String = InfoACB.Societe
+        Try
+            InfoACB.Societe = "Acme Steel"
+            GenereFichierINI(FileACB.INI)
+            InfoACB.Societe = ""
+            Appelle("Initialise_LorlaZo")
+            Assert.Equal("Acme Steel", InfoACB.Societe)
+        Finally
+            InfoACB.Societe = Societe
+            File.WriteAllLines(FileACB.INI, Ini)
+        End Try
     End Sub
 
     <Fact>

@@ -13,7 +13,7 @@ Public Module Programme
     Public ReadOnly Samples As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "samples")
     Private lPret As Boolean
 
-    Private Sub Appelle(ByVal Routine As String)
+    Public Sub Appelle(ByVal Routine As String)
         GetType(Cls_Beam).Assembly.GetType("LorlaZo.Mod_Demarrage").GetMethod(Routine, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
     End Sub
 
