@@ -83,6 +83,8 @@ Public Class Frm_ConfigNEW
     Public lWorkDefautLocal As Boolean
     Public lControlWebVersionLocal As Boolean
     Public lControlWebFichierLocal As Boolean
+    Public SocieteLocal As String
+    Public UserLocal As String
     Public NiveauNdCLocal As Integer
     ''' <summary>
     ''' Scratch value used only by TransfertSaisie to turn the integer NiveauNdCLocal back into the
@@ -290,6 +292,8 @@ Public Class Frm_ConfigNEW
         lControlWebVersionLocal = lControlWebVersion
         lControlWebFichierLocal = lControlWebFichier
 
+        SocieteLocal = InfoACB.Societe
+        UserLocal = InfoACB.User
 
         lAddLogoLocal = InfoACB.lAddCustomLogo
         LogoFileNameLocal = FileACB.LogoNdC
@@ -758,6 +762,13 @@ Public Class Frm_ConfigNEW
         If lControlWebVersion <> lControlWebVersionLocal Then lModif = True
         lControlWebVersion = lControlWebVersionLocal
 
+        'Traitement Identification
+        If InfoACB.Societe <> SocieteLocal Then lModif = True
+        InfoACB.Societe = SocieteLocal
+
+        If InfoACB.User <> UserLocal Then lModif = True
+        InfoACB.User = UserLocal
+
         'Traitement Options Unites
         If indUnitDimensions <> UnitIndDimensionsLocal Then lModif = True
         indUnitDimensions = UnitIndDimensionsLocal
@@ -827,6 +838,28 @@ Public Class Frm_ConfigNEW
 
         If OptionsDataBase.lNewBase <> lUseNewDataBaseLocal Then lModif = True
         OptionsDataBase.lNewBase = lUseNewDataBaseLocal
+
+        If OptionsDataBase.lSoftLimited <> lSoftLimitedLocal Then lModif = True
+        OptionsDataBase.lSoftLimited = lSoftLimitedLocal
+
+        If OptionsDataBase.lNoSteelLowThick <> lNoSteelLowThickLocal Then lModif = True
+        OptionsDataBase.lNoSteelLowThick = lNoSteelLowThickLocal
+
+        Dim ChoiceSteelLocal2 As EnuChoiceAcier = OptionsDataBase.ChoiceSteel
+        Select Case ChoiceSteelLocal
+            Case ALLSTEEL
+                ChoiceSteelLocal2 = EnuChoiceAcier.AllSteel
+            Case BASEANDSTANDARD
+                ChoiceSteelLocal2 = EnuChoiceAcier.BaseAndStandardSteels
+            Case BASEIFNOSTD
+                ChoiceSteelLocal2 = EnuChoiceAcier.BaseIfNoStandardSteel
+            Case BASEONLY
+                ChoiceSteelLocal2 = EnuChoiceAcier.BaseSteelOnly
+            Case STANDARDONLY
+                ChoiceSteelLocal2 = EnuChoiceAcier.StandardSteelOnly
+        End Select
+        If OptionsDataBase.ChoiceSteel <> ChoiceSteelLocal2 Then lModif = True
+        OptionsDataBase.ChoiceSteel = ChoiceSteelLocal2
 
 
         If InfoACB.SectionWeb <> lSectionWebLocal Then lModif = True

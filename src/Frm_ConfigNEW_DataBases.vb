@@ -158,11 +158,11 @@ Public Class Frm_ConfigNEW_DataBases
         cmb_ChoixAcier.Items.Clear()
 
         'Remplissage du combo
-        cmb_ChoixAcier.Items.Add(MyBloc.Item("BASEONLY"))
-        cmb_ChoixAcier.Items.Add(MyBloc.Item("STANDARDONLY"))
+        cmb_ChoixAcier.Items.Add(MyBloc.Item("ALLSTEEL"))
         cmb_ChoixAcier.Items.Add(MyBloc.Item("BASEANDSTANDARD"))
         cmb_ChoixAcier.Items.Add(MyBloc.Item("BASEIFNOSTD"))
-        cmb_ChoixAcier.Items.Add(MyBloc.Item("ALLSTEEL"))
+        cmb_ChoixAcier.Items.Add(MyBloc.Item("BASEONLY"))
+        cmb_ChoixAcier.Items.Add(MyBloc.Item("STANDARDONLY"))
 
         'Gestion de l'affichage des combo
         Select Case Frm_ConfigNEW.ChoiceSteelLocal
@@ -246,9 +246,23 @@ Public Class Frm_ConfigNEW_DataBases
     End Sub
 
     ''' <summary>
-    ''' Each of these three boxes writes its state straight to its Frm_ConfigNEW field on every user
+    ''' Each of these five boxes writes its state straight to its Frm_ConfigNEW field on every user
     ''' change.
     ''' </summary>
+    Private Sub chk_HideProfileFilter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_HideProfileFilter.CheckedChanged
+        If lBuild Then Exit Sub
+
+        Frm_ConfigNEW.lSoftLimitedLocal = chk_HideProfileFilter.Checked
+
+    End Sub
+
+    Private Sub chk_AciersNonCompatibleEpaisseur_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AciersNonCompatibleEpaisseur.CheckedChanged
+        If lBuild Then Exit Sub
+
+        Frm_ConfigNEW.lNoSteelLowThickLocal = chk_AciersNonCompatibleEpaisseur.Checked
+
+    End Sub
+
     Private Sub chk_EC3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_EC3.CheckedChanged
         If lBuild Then Exit Sub
 

@@ -174,6 +174,14 @@ Public Class Frm_ConfigNEW_General
         Frm_ConfigNEW.lControlWebVersionLocal = chk_ControlVersion.Checked
     End Sub
 
+    Private Sub TextChangedForIdentification(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Firm.TextChanged, txt_UserName.TextChanged
+
+        If lBuild Then Exit Sub
+
+        Frm_ConfigNEW.SocieteLocal = txt_Firm.Text
+        Frm_ConfigNEW.UserLocal = txt_UserName.Text
+    End Sub
+
     '***********************************************
     '*    Ouvre le formulaire des mise à jour      *
     '***********************************************
