@@ -119,7 +119,7 @@ Partial Class Frm_ConfigNEW_DataBases
         'chk_Sauvegarde
         '
         Me.chk_Sauvegarde.AutoSize = True
-        Me.chk_Sauvegarde.Location = New System.Drawing.Point(42, 349)
+        Me.chk_Sauvegarde.Location = New System.Drawing.Point(219, 313)
         Me.chk_Sauvegarde.Name = "chk_Sauvegarde"
         Me.chk_Sauvegarde.Size = New System.Drawing.Size(108, 17)
         Me.chk_Sauvegarde.TabIndex = 34

@@ -43,6 +43,7 @@ Partial Class Frm_ConfigNEW_Repertoires
         '
         'txt_Travail
         '
+        Me.txt_Travail.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txt_Travail.Location = New System.Drawing.Point(24, 33)
         Me.txt_Travail.Size = New System.Drawing.Size(430, 20)
         Me.txt_Travail.ReadOnly = True
@@ -51,6 +52,7 @@ Partial Class Frm_ConfigNEW_Repertoires
         '
         'cmd_Travail
         '
+        Me.cmd_Travail.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmd_Travail.Location = New System.Drawing.Point(460, 32)
         Me.cmd_Travail.Size = New System.Drawing.Size(30, 22)
         Me.cmd_Travail.Text = "..."
