@@ -61,14 +61,15 @@ Partial Public Class Frm_OptionsCAL
     ''' <summary>
     ''' Working copies of the global settings. InitialiseVariablesLocales fills them once at load
     ''' and TransfertSaisie writes them back on OK, so edits reach the globals only when the dialog
-    ''' is validated. The cutting, scope, geometry and option groups are written back only in expert
-    ''' mode.
+    ''' is validated. The cutting (but for the wizard choice), scope, geometry, option and fire groups
+    ''' are written back only in expert mode.
     ''' </summary>
     Public LocalDecoupeA As Double
     Public LocalDecoupeB As Double
     Public LocalDecoupeC As Double
     Public LocalkRayonElastique As Double
     Public Local_lDecoupeEndPost As Boolean
+    Public Local_lOptimisationAssistant As Boolean
 
     Public LocalWMONTANTMINI As Double
     Public LocalALPHAMINI As Double
@@ -118,8 +119,15 @@ Partial Public Class Frm_OptionsCAL
     Public LocalOpt_ShearOpenDefSimple As Double
     Public LocalOpt_UniformMomentFactor As Double
 
+    Public LocalFire_TempRef As Double
+    Public LocalFire_ConvectionAcier As Double
+    Public LocalFire_FacteurForme As Double
+    Public LocalFire_EmissiviteAcier As Double
+    Public LocalFire_EmissiviteFeu As Double
+    Public LocalFire_kEffetOmbre As Double
+
     ''' <summary>
-    ''' Its fields are written back one by one in TransfertSaisie, GammaGInf through GammaP. A field
+    ''' Its fields are written back one by one in TransfertSaisie, GammaGInf through lDiffGammaV. A field
     ''' added to strucCoefficientsPartiels is not transferred unless a line is added there too.
     ''' </summary>
     Public LocalGamma As strucCoefficientsPartiels
@@ -284,6 +292,7 @@ Partial Public Class Frm_OptionsCAL
         LocalDecoupeB = DecoupeB
         LocalDecoupeC = DecoupeC
         Local_lDecoupeEndPost = lDecoupeEndPost
+        Local_lOptimisationAssistant = lOptimisationAssistant
         LocalkRayonElastique = kRayonElastique
 
         LocalWMONTANTMINI = WMONTANTMINI
@@ -322,6 +331,13 @@ Partial Public Class Frm_OptionsCAL
         LocalOpt_ShearOpenDeflectionMethod = OptionsLogiciel.ShearOpenDeflectionMethod
         LocalOpt_ShearOpenDefSimple = OptionsLogiciel.ShearOpenDefSimple
         LocalOpt_UniformMomentFactor = OptionsLogiciel.UniformMomentFactor
+
+        LocalFire_TempRef = TempRef
+        LocalFire_ConvectionAcier = ConvectionAcier
+        LocalFire_FacteurForme = FireFacteurForme
+        LocalFire_EmissiviteAcier = EmissiviteAcier
+        LocalFire_EmissiviteFeu = EmissiviteFeu
+        LocalFire_kEffetOmbre = kEffetOmbre
 
         LocalGamma = GammaFactors
         LocalPsi0 = Psi0Defaut
@@ -731,6 +747,7 @@ Partial Public Class Frm_OptionsCAL
             GereTransfertValeur(LocalDecoupeB, DecoupeB, lModif)
             GereTransfertValeur(LocalDecoupeC, DecoupeC, lModif)
             GereTransfertValeur(LocalkRayonElastique, kRayonElastique, lModif)
+            GereTransfertValeur(Local_lDecoupeEndPost, lDecoupeEndPost, lModif)
 
             GereTransfertValeur(LocalWMONTANTMINI, WMONTANTMINI, lModif)
             GereTransfertValeur(LocalALPHAMINI, ALPHAMINI, lModif)
@@ -774,10 +791,18 @@ Partial Public Class Frm_OptionsCAL
 
             GereTransfertValeur(LocalOpt_ShearOpenDefSimple, OptionsLogiciel.ShearOpenDefSimple, lModif)
             GereTransfertValeur(LocalOpt_UniformMomentFactor, OptionsLogiciel.UniformMomentFactor, lModif)
+
+            GereTransfertValeur(LocalFire_TempRef, TempRef, lModif)
+            GereTransfertValeur(LocalFire_ConvectionAcier, ConvectionAcier, lModif)
+            GereTransfertValeur(LocalFire_FacteurForme, FireFacteurForme, lModif)
+            GereTransfertValeur(LocalFire_EmissiviteAcier, EmissiviteAcier, lModif)
+            GereTransfertValeur(LocalFire_EmissiviteFeu, EmissiviteFeu, lModif)
+            GereTransfertValeur(LocalFire_kEffetOmbre, kEffetOmbre, lModif)
         End If
 
-        ' The safety factors, psi values and all LWO limits are transferred for every user, expert
-        ' or not.
+        ' The wizard choice, the safety factors, psi values and all LWO limits are transferred for
+        ' every user, expert or not.
+        GereTransfertValeur(Local_lOptimisationAssistant, lOptimisationAssistant, lModif)
         GereTransfertValeur(LocalGamma.GammaGInf, GammaFactors.GammaGInf, lModif)
         GereTransfertValeur(LocalGamma.GammaGSup, GammaFactors.GammaGSup, lModif)
         GereTransfertValeur(LocalGamma.GammaQ, GammaFactors.GammaQ, lModif)
@@ -792,6 +817,7 @@ Partial Public Class Frm_OptionsCAL
         GereTransfertValeur(LocalGamma.GammaCFeu, GammaFactors.GammaCFeu, lModif)
         GereTransfertValeur(LocalGamma.GammaS, GammaFactors.GammaS, lModif)
         GereTransfertValeur(LocalGamma.GammaP, GammaFactors.GammaP, lModif)
+        GereTransfertValeur(LocalGamma.lDiffGammaV, GammaFactors.lDiffGammaV, lModif)
         GereTransfertValeur(LocalPsi0, Psi0Defaut, lModif)
         GereTransfertValeur(LocalPsi1, Psi1Defaut, lModif)
         GereTransfertValeur(LocalPsi2, Psi2Defaut, lModif)

@@ -3,7 +3,8 @@
 ''' then watches the fire fields as they are edited. On Load, label texts come from the language
 ''' block keyed by BALISE, after which InitialiseFenetre fills the boxes and decides which ones are
 ''' editable from InfoACB.lExpert. Every fire-field TextChanged handler checks its own box, then
-''' calls ValideSaisie to re-check all the fire fields. The outcome goes back to the host through
+''' calls ValideSaisie to re-check all the fire fields; a valid value is kept in the host's LocalFire
+''' fields. The outcome goes back to the host through
 ''' Frm_OptionsCAL.SaisieOKF4 and slot 3 of Frm_OptionsCAL.FenetreErreur. Enter in the form or in
 ''' any box calls Frm_OptionsCAL.FermerFenetre, and two picture boxes paint unit strings with
 ''' superscripts.
@@ -365,6 +366,7 @@ Public Class Frm_OptionsCAL_Constantes
 		Else
 			txt_TempReference.ForeColor = ColorOK.Couleur
 			ErrTempRef.SetError(txt_TempReference, "")
+			Frm_OptionsCAL.LocalFire_TempRef = sValeur
 			If ValideSaisie() Then
 				Frm_OptionsCAL.SaisieOKF4 = True
 				Frm_OptionsCAL.FenetreErreur(3) = 0
@@ -407,6 +409,7 @@ Public Class Frm_OptionsCAL_Constantes
 		Else
 			txt_ThermConvection.ForeColor = ColorOK.Couleur
 			ErrConvection.SetError(txt_ThermConvection, "")
+			Frm_OptionsCAL.LocalFire_ConvectionAcier = sValeur
 			If ValideSaisie() Then
 				Frm_OptionsCAL.SaisieOKF4 = True
 				Frm_OptionsCAL.FenetreErreur(3) = 0
@@ -430,12 +433,16 @@ Public Class Frm_OptionsCAL_Constantes
 			Select Case sender.name
 				Case txt_EmissiviteAcier.Name
 					ErrEmissiviteAcier.SetError(txt_EmissiviteAcier, "")
+					Frm_OptionsCAL.LocalFire_EmissiviteAcier = sValeur
 				Case txt_EmissiviteFeu.Name
 					ErrEmissiviteFeu.SetError(txt_EmissiviteFeu, "")
+					Frm_OptionsCAL.LocalFire_EmissiviteFeu = sValeur
 				Case txt_FacteurForme.Name
 					ErrFacteurForme.SetError(txt_FacteurForme, "")
+					Frm_OptionsCAL.LocalFire_FacteurForme = sValeur
 				Case txt_kEffetOmbre.Name
 					ErrEffetOmbre.SetError(txt_kEffetOmbre, "")
+					Frm_OptionsCAL.LocalFire_kEffetOmbre = sValeur
 			End Select
 
 			If ValideSaisie() Then

@@ -139,6 +139,18 @@ Public Class Frm_OptionsCal_Cutting
         PrepareErreurTextBox(Err_kRayon, txt_kRayon, False)
     End Sub
 
+    Private Sub chk_DecoupeMontantExtremite_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_DecoupeMontantExtremite.CheckedChanged
+        If lBuild Then Exit Sub
+
+        Frm_OptionsCAL.Local_lDecoupeEndPost = chk_DecoupeMontantExtremite.Checked
+    End Sub
+
+    Private Sub opt_Optimisation_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles opt_Optimisation.CheckedChanged, opt_NonOptimisation.CheckedChanged
+        If lBuild Then Exit Sub
+
+        Frm_OptionsCAL.Local_lOptimisationAssistant = opt_Optimisation.Checked
+    End Sub
+
     ''' <summary>
     ''' Sets the checkbox back to lDecoupeEndPost. That write raises CheckedChanged again, but the
     ''' value now matches, so the second pass changes nothing.
