@@ -66,6 +66,7 @@ Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windo
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
 Me.Panel1.BackColor = System.Drawing.SystemColors.Window
 Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+Me.Panel1.AutoScroll = True
 Me.Panel1.Controls.Add(Me.img_Expert)
 Me.Panel1.Controls.Add(Me.etq_ParamW)
 Me.Panel1.Controls.Add(Me.opt_NonOptimisation)
