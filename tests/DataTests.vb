@@ -19,6 +19,23 @@ Public Class DataTests
         Next
     End Sub
 
+    <Theory>
+    <InlineData("FR")>
+    <InlineData("DE")>
+    <InlineData("ES")>
+    <InlineData("IT")>
+    Public Sub EveryLanguageHoldsEveryEnglishKey(ByVal Langue As String)
+        Demarre()
+        For Each Paire As String() In {({GetFileLNGNameConfig("EN"), GetFileLNGNameConfig(Langue)}), ({GetNoteLNGFromLangue("EN"), GetNoteLNGFromLangue(Langue)})}
+            For Each Bloc As String In File.ReadAllLines(Paire(0)).Where(Function(l) l.StartsWith("#"))
+                Dim Anglais As Dictionary(Of String, String) = Nothing, Traduit As Dictionary(Of String, String) = Nothing
+                Call New cls_LinesOfFile(Paire(0), Bloc).CreationBloc(Anglais)
+                Call New cls_LinesOfFile(Paire(1), Bloc).CreationBloc(Traduit)
+                Assert.Empty(Anglais.Keys.Except(Traduit.Keys).Select(Function(k) Langue & " " & Bloc & " " & k))
+            Next
+        Next
+    End Sub
+
     <Fact>
     Public Sub RecentFilesKeepTheNewestTenFirst()
         Dim Fichier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".rof")
