@@ -30,7 +30,9 @@ Partial Public Class Cls_Beam
     Public SectionSup As Cls_Section
     Public SectionInf As Cls_Section
     Public lSymetric As Boolean = False
-    Public lNewBase As Boolean = True
+    ' A new beam takes its sections and steel from the database the options choose; a file read
+    ' sets it from its Base line.
+    Public lNewBase As Boolean = OptionsDataBase.lNewBase
     Public Dalle As cls_Dalle
     Public Chargements As New List(Of Cls_Chargement)
     Dim pEntraxe As Double

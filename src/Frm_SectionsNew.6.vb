@@ -21,6 +21,8 @@ Partial Public Class Frm_SectionsNew
     ''' </summary>
     Private Sub GestionProfileChanged(sender As System.Object, e As System.EventArgs) Handles Grid_ProfilesSup.SelectionChanged, Grid_ProfilesInf.SelectionChanged
 
+        ' Mono raises SelectionChanged while the form disposes its grids: nothing to show then.
+        If Me.Disposing Then Exit Sub
         If lBuild = True Then Exit Sub
         ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
         If sender.SelectedCells.Count = 0 Then Exit Sub
@@ -85,6 +87,8 @@ Partial Public Class Frm_SectionsNew
     ''' </summary>
     Private Sub Grid_NuancesSup_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles Grid_NuancesSup.SelectionChanged
 
+        ' Mono raises SelectionChanged while the form disposes its grids: nothing to show then.
+        If Me.Disposing Then Exit Sub
         If lBuild = True Then Exit Sub
         ' Mono raises SelectionChanged in mid-click with nothing selected; the clicked row follows.
         If sender.SelectedCells.Count = 0 Then Exit Sub

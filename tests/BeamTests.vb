@@ -20,6 +20,29 @@ Public Class BeamTests
         Assert.Equal(File.ReadAllLines(Premier), File.ReadAllLines(Second))
     End Sub
 
+    <Fact>
+    Public Sub OldCatalogueSteelIsSavedAndReadBack()
+        Demarre()
+        InitialiseCatalogue(NomFichierBaseSection())
+        OptionsDataBase.lNewBase = False
+        Try
+            ' As the old catalogue's section window and the .clb import set them.
+            Dim Beam As New Cls_Beam("old"), Fichier As String = Path.Combine(Dossier, "old.acb")
+            Beam.SectionSup.Acier.Nuance = "S460"
+            Beam.SectionInf.Acier.Nuance = "S355"
+            Beam.SaveBeamInFile(Fichier)
+            Assert.Contains("   Base      = Old", File.ReadAllLines(Fichier))
+            OptionsDataBase.lNewBase = True
+            Dim Relue As New Cls_Beam("old"), lOK As Boolean
+            Relue.ReadBeamInFile(Fichier, lOK)
+            Assert.True(lOK)
+            Assert.Equal(460, Relue.SectionSup.LimiteFy(Relue.lNewBase), 3)
+            Assert.Equal(355, Relue.SectionInf.LimiteFy(Relue.lNewBase), 3)
+        Finally
+            OptionsDataBase.lNewBase = True
+        End Try
+    End Sub
+
     <Theory>
     <InlineData("cellular")>
     <InlineData("composite")>
