@@ -117,8 +117,8 @@ Public Class Frm_DecoupeSmartBeam
             etq_NombreOuv.Text = dicBloc.Item("NUMBER")
             grp_MontantExtremites.Text = dicBloc.Item("GRPPOST")
             opt_WIndentiques.Text = dicBloc.Item("SYMENDWPOST")
-            opt_WExtremite.Text = dicBloc.Item("LEFTWPOST")
-            opt_WOrigine.Text = dicBloc.Item("RIGHTWPOST")
+            opt_WOrigine.Text = dicBloc.Item("LEFTWPOST")
+            opt_WExtremite.Text = dicBloc.Item("RIGHTWPOST")
         Catch ex As Exception
             strErrorLecture = "Problème dans la lecture des champs langue"
             GestionErreursACB(Me.Name, "Gestion Langue", strErrorLecture)

@@ -116,6 +116,5 @@ Public Class Frm_DrawDecoupe
         Call DrawMain(G, MonLayOut.Width, MonLayOut.Height)
         My.Computer.Clipboard.SetImage(image)
         G.Dispose()
-        image.Dispose()
     End Sub
 End Class

@@ -640,7 +640,7 @@ Public Class Frm_EditBacAcier
                 Call PositionneDansChaine(LigData, Tabparam(2), FrmReel(ListeBac(i).e * Coeflgr, 1))
                 Call PositionneDansChaine(LigData, Tabparam(3), FrmReel(ListeBac(i).h * Coeflgr, 1))
                 Call PositionneDansChaine(LigData, Tabparam(4), FrmReel(ListeBac(i).hrs * Coeflgr, 1))
-                Call PositionneDansChaine(LigData, Tabparam(5), FrmReel(ListeBac(i).t * Coeflgr, 1))
+                Call PositionneDansChaine(LigData, Tabparam(5), FrmReel(ListeBac(i).t * Coeflgr, 2))
                 ' M is written as stored with two decimals and fy with one, without the length
                 ' factor.
                 Call PositionneDansChaine(LigData, Tabparam(6), FrmReel(ListeBac(i).M, 2))

@@ -55,6 +55,7 @@ Public Class Frm_ExportBIM
     Private Sub Frm_ExportBIM_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Must run first: RemplirComboFormat adds strRevit and strIFC, which are only set here.
         GestionLangues()
+        InitialiseDebug()
         InitialiseFenetre()
 
     End Sub
@@ -296,7 +297,7 @@ Public Class Frm_ExportBIM
         Catch ex As System.ComponentModel.Win32Exception
             ' Mono outside Windows has no explorer.exe: the desktop's opener shows the folder.
             Try
-                Process.Start(CheminLocal(Repertoire(FileNameBIM)))
+                Process.Start("xdg-open", """" & CheminLocal(Repertoire(FileNameBIM)) & """")
             Catch ex2 As Exception
                 GestionErreursACB(Me.Name, "OpenDirectory", ex2.Message)
             End Try

@@ -225,7 +225,7 @@ Partial Public Class Frm_LorlaZo
                     ' is never removed, just as MAJ_MenuContextuelOnglets never lets the last beam
                     ' be closed.
                     TabControl1.TabPages.RemoveAt(l)
-                    TabControl1.TabPages(l - 1).Select()
+                    TabControl1.SelectedIndex = l - 1
                 End If
             Next
 

@@ -210,7 +210,6 @@ Partial Public Class Frm_LorlaZo
         DrawPoutreMain(g, TailleImg.Width, TailleImg.Height)
         My.Computer.Clipboard.SetImage(imgBMP)
         g.Dispose()
-        imgBMP.Dispose()
 
     End Sub
     Private Sub Btn_ExportBIM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ExportBIM.Click

@@ -17,7 +17,7 @@ Partial Public Class Frm_LorlaZo
 
         SaveFileDialogMain.InitialDirectory = RepACB.WorkData
         SaveFileDialogMain.Filter = "Files *.acb|*.acb"
-        SaveFileDialogMain.FileName = DefaultFileName(tabPoutres(iPoutreEnCours))
+        SaveFileDialogMain.FileName = DefaultFileName(tabPoutres(Indice))
         Dim result As DialogResult = SaveFileDialogMain.ShowDialog()
 
         ' Nothing is written unless the dialog returns OK with a non-empty name; closing or

@@ -402,9 +402,7 @@ Partial Public Class Frm_LorlaZo
             FileN = NomFichierSeul(FileN)
             Name = FileN.Substring(0, FileN.Length - 4)
         Else
-            ' With no file name, the BeamID of the beam at iPoutreEnCours is used, not the BeamID
-            ' of MyBeam.
-            Name = tabPoutres(iPoutreEnCours).BeamID
+            Name = MyBeam.BeamID
         End If
 
         Return Name
