@@ -1320,10 +1320,10 @@ Partial Module Mod_Demarrage
                                 End Select
                             End If
                         ' InStr is 1-based, hence lpos - 1; the user name runs from its first
-                        ' token to the end of the raw line, spaces included.
+                        ' token after the key to the end of the raw line, spaces included.
                         Case "USER"
                             If lAffect Then
-                                lpos = InStr(FichierNews.Lines(i), InfoSubject(2), CompareMethod.Binary)
+                                lpos = InStr(InStr(FichierNews.Lines(i), InfoSubject(1)) + InfoSubject(1).Length, FichierNews.Lines(i), InfoSubject(2), CompareMethod.Binary)
                                 InfoACB.User = FichierNews.Lines(i).Substring(lpos - 1)
                             Else
                                 InfoACB.User = ""
@@ -1331,7 +1331,7 @@ Partial Module Mod_Demarrage
                         ' The company name, like the user name, runs to the end of the raw line.
                         Case "COMP"
                             If lAffect Then
-                                lpos = InStr(FichierNews.Lines(i), InfoSubject(2), CompareMethod.Binary)
+                                lpos = InStr(InStr(FichierNews.Lines(i), InfoSubject(1)) + InfoSubject(1).Length, FichierNews.Lines(i), InfoSubject(2), CompareMethod.Binary)
                                 InfoACB.Societe = FichierNews.Lines(i).Substring(lpos - 1)
                             Else
                                 InfoACB.Societe = ""

@@ -59,15 +59,21 @@ Public Class DataTests
     Public Sub CompanyNameWithSpaceSurvivesTheSettingsFile()
         Demarre()
         Dim Ini() As String = File.ReadAllLines(FileACB.INI)
-        Dim Societe As String = InfoACB.Societe
+        Dim Societe As String = InfoACB.Societe, Utilisateur As String = InfoACB.User
         Try
-            InfoACB.Societe = "Acme Steel"
-            GenereFichierINI(FileACB.INI)
-            InfoACB.Societe = ""
-            Appelle("Initialise_LorlaZo")
-            Assert.Equal("Acme Steel", InfoACB.Societe)
+            For Each Nom As String In {"Acme Steel", "A Steel"}
+                InfoACB.Societe = Nom
+                InfoACB.User = "E Martin"
+                GenereFichierINI(FileACB.INI)
+                InfoACB.Societe = ""
+                InfoACB.User = ""
+                Appelle("Initialise_LorlaZo")
+                Assert.Equal(Nom, InfoACB.Societe)
+                Assert.Equal("E Martin", InfoACB.User)
+            Next
         Finally
             InfoACB.Societe = Societe
+            InfoACB.User = Utilisateur
             File.WriteAllLines(FileACB.INI, Ini)
         End Try
     End Sub
