@@ -42,7 +42,10 @@ SERIES = [("IPE", [("IPE %d" % p[0], p) for p in IPE]),
 STANDARDS = [(1, "EN 10025")]
 SOFTS = ["ACB+"]                           # OptionsDataBase.FiltreSoft
 LANGUES = ["EN"]
-DELIVERY = []                              # one list of texts (one per language) a condition
+DELIVERY = [["Standard mill lengths 12 m and 15 m"],  # one list of texts (one per language) a condition
+            ["Length cut to order, tolerance +/- 50 mm"]]
+DELIVERED = {"IPE 200": (1, 1), "IPE 300": (1, 1), "IPE 400": (1, 0),   # flags per condition;
+             "HE 200 A": (0, 1), "HE 300 B": (1, 1)}                   # other profiles none
 
 # Steels: grade, quality, reduction curve, iBase, standard id, EpMax mm, ranges (from t mm, fy, fu).
 # EC3 = EN 1993-1-1 table 3.1 (t <= 40, 40 < t <= 80); EN10025 = the product standard:
@@ -91,7 +94,7 @@ def profiles():
         out += txt(name) + i16(len(rows))
         for label, (h, b, tw, tf, r, _) in rows:
             out += txt(label) + b"".join(f32(v) for v in (h, b, tf, tw, r))
-            out += i16(1) * len(STANDARDS) + i16(0) * len(DELIVERY) + i16(1) * len(SOFTS)
+            out += i16(1) * len(STANDARDS) + b"".join(i16(f) for f in DELIVERED.get(label, (0,) * len(DELIVERY))) + i16(1) * len(SOFTS)
     return out
 
 
