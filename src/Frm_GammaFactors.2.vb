@@ -7,10 +7,13 @@ Partial Public Class Frm_GammaFactors
     ''' <param name="sender">Objet ayant provoqué l'évènement</param>
     ''' <param name="e">Arguments de l'appel</param>
     Private Sub Frm_GammaFactors_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Initialisation de la fenêtre : fixe lWizard et lDefaut, dont GestionLangue a besoin
+        InitialisationFenetre()
         ' Lecture du fichier de langue pour la fenêtre
         GestionLangue()
-        ' Initialisation de la fenêtre
-        InitialisationFenetre()
+        ' Fills the categories A to G (strCategory comes from GestionLangue) and selects the
+        ' first, so btn_Apply always has a category to read.
+        If lDefaut Then RemplirCmbCategory()
     End Sub
 
     ''' <summary>

@@ -13,7 +13,6 @@ Partial Public Class Frm_GammaFactors
     ''' on the two flags computed here.
     ''' </summary>
     Private Sub InitialisationFenetre()
-        Me.Height = 367
         Me.Icon = Frm_LorlaZo.Icon
 
         ''-----------  Defaut windows?  ---------------------
@@ -147,10 +146,6 @@ Partial Public Class Frm_GammaFactors
             ' and Left of 6 give Top = 104.
             Me.pan_Apply.Top = Me.grp_Accompagnement.ClientRectangle.Height - Me.pan_Apply.Height - pan_Apply.Left
             Me.pan_Apply.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-
-            ' Fills the categories A to G and selects the first, so btn_Apply always has a
-            ' category to read.
-            RemplirCmbCategory()
 
         Else
             ' In beam mode both rows show the beam's own psi values with two decimals.
