@@ -1898,11 +1898,15 @@ Public Class Cls_Section
     ''' <summary>
     ''' Picks a steel for the section from the binary steel base. ExtraireAciersCompatibles lists
     ''' every compatible grade, quality and reduction curve; the scan looks first for GRADEDEFAULT
-    ''' and otherwise takes the first entry. On success AcierNew receives the names, EpMax, iBase,
-    ''' iStandart, iTabStandart and the thickness ranges of that curve. If nothing is found,
-    ''' AcierNew is left as it was.
+    ''' and otherwise takes the first entry; with lImposedGrade it looks for MyGrade only. On
+    ''' success AcierNew receives the names, EpMax, iBase, iStandart, iTabStandart and the
+    ''' thickness ranges of that curve. If nothing is found, AcierNew is left as it was.
     ''' </summary>
-    Public Sub AssocieAcierCompatible(ByVal FileSteels As String, ByVal FileProfiles As String, ByRef lTrouve As Boolean)
+    Public Sub AssocieAcierCompatible(ByVal FileSteels As String, _
+                                      ByVal FileProfiles As String, _
+                                      ByVal lImposedGrade As Boolean, _
+                                      ByVal MyGrade As String, _
+                                      ByRef lTrouve As Boolean)
         'Done - 06/03/2015
         'Procédure pour associer un acier compatible au profil
 
@@ -1918,12 +1922,12 @@ Public Class Cls_Section
         Dim MySteels As strucBaseAciers
         ExtraireAciersCompatibles(FileSteels, FileProfiles, ListAciers, MySteels)
 
-        'On teste d'abord la nuance par défaut
+        'On teste d'abord la nuance imposée, sinon la nuance par défaut
         Dim iAcier As Integer
-        AnalyseAciersListe(ListAciers, True, GRADEDEFAULT, lTrouve, iAcier)
+        AnalyseAciersListe(ListAciers, True, If(lImposedGrade, MyGrade, GRADEDEFAULT), lTrouve, iAcier)
 
-        'On recherche un profil sur TOUTE la base des nuances d'acier
-        If Not lTrouve Then
+        'On recherche un profil sur TOUTE la base des nuances d'acier (pas de nuance imposée)
+        If Not lTrouve And Not lImposedGrade Then
             AnalyseAciersListe(ListAciers, False, "", lTrouve, iAcier)
         End If
 
@@ -2108,11 +2112,11 @@ Public Class Cls_Section
         Next
     End Sub
 
-    Private Sub AssocieAcierCompatible(ByVal FileSteels As String, _
-                                       ByVal FileProfiles As String, _
-                                       ByVal lImposedGrade As Boolean, _
-                                       ByVal MyGrade As String, _
-                                       ByRef lTrouve As Boolean)
+    ''' <summary>
+    ''' No grade imposed: the default grade if compatible, otherwise the first compatible steel.
+    ''' </summary>
+    Public Sub AssocieAcierCompatible(ByVal FileSteels As String, ByVal FileProfiles As String, ByRef lTrouve As Boolean)
+        AssocieAcierCompatible(FileSteels, FileProfiles, False, "", lTrouve)
     End Sub
 
 End Class

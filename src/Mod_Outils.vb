@@ -3126,15 +3126,15 @@ Module Mod_Outils
     End Sub
 
     ''' <summary>
-    ''' Checks both profiles against Catalogue. Unmatched ones are turned into user sections, and
-    ''' one warning covers the case.
+    ''' Checks both profiles against Catalogue, or the new profile database for a beam that uses it.
+    ''' Unmatched ones are turned into user sections, and one warning covers the case.
     ''' </summary>
     Private Sub TraitementSections(ByRef MyBeam As Cls_Beam)
         Dim lImportOk1, lImportOk2 As Boolean
         Dim MessageProfil As String
 
-        TraitementUneSection(MyBeam.SectionSup, lImportOk1)
-        TraitementUneSection(MyBeam.SectionInf, lImportOk2)
+        TraitementUneSection(MyBeam.SectionSup, MyBeam.lNewBase, lImportOk1)
+        TraitementUneSection(MyBeam.SectionInf, MyBeam.lNewBase, lImportOk2)
 
         ' When both fail with the same label, a single-profile message is used. When both fail
         ' with different labels, a two-profile message is used. When one fails, only its label is
@@ -3175,15 +3175,26 @@ Module Mod_Outils
     ''' <summary>
     ''' lOK stays True for user sections, which are never looked up.
     ''' </summary>
-    Private Sub TraitementUneSection(ByVal MySection As Cls_Section, ByRef lOK As Boolean)
+    Private Sub TraitementUneSection(ByVal MySection As Cls_Section, ByVal lNewBase As Boolean, ByRef lOK As Boolean)
         Dim GammeCible, EtiquetteCible As String
+        Dim lAcierOK As Boolean
 
         lOK = True
         If Not MySection.lUser Then
             GammeCible = MySection.Gamme : EtiquetteCible = MySection.Etiquette
-            ' A found entry copies indCMD and IndHI. A missing range or label makes the section a
-            ' user section, keeping its imported dimensions.
-            If Catalogue.ContainsKey(GammeCible) Then
+            ' A found entry copies indCMD and IndHI from Catalogue. A missing range or label makes
+            ' the section a user section, keeping its imported dimensions.
+            If lNewBase Then
+                ' A beam of the new database is saved and calculated with it: the profile is read
+                ' there and takes the file's grade among the steels compatible with it. A grade
+                ' not found there leaves AcierNew as it was.
+                MySection.TransfertFromNewBase(FileACB.SectionsNew, GammeCible, EtiquetteCible, lOK)
+                If lOK Then
+                    MySection.AssocieAcierCompatible(FileACB.SteelsNew, FileACB.SectionsNew, True, MySection.Acier.Nuance, lAcierOK)
+                Else
+                    MySection.lUser = True
+                End If
+            ElseIf Catalogue.ContainsKey(GammeCible) Then
                 If Catalogue(GammeCible).ContainsKey(EtiquetteCible) Then
                     MySection.indCMD = Catalogue(GammeCible)(EtiquetteCible).indCMD
                     MySection.IndHI = Catalogue(GammeCible)(EtiquetteCible).IndHI

@@ -43,6 +43,45 @@ Public Class BeamTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ImportedGradeIsSavedInTheNewDatabase()
+        Demarre()
+        Assert.True(OptionsDataBase.lNewBase)
+        ' An old .clb beam (version 2.5, lines in the importer's fixed order, lengths in cm, no
+        ' loads) with IPE 330 chords in S460, which is not the default grade.
+        Dim Lignes As New List(Of String) From {"PriroNor Cellular Beams - v2.50", "-", "-", "-", "new", "-", "-", "-",
+            "1.35", "1.5", "1.0", "1.0", "-", "1.5", "-", "1.25", "650", "100", "100", "40", "15", "30", "50", "11", "0"}
+        Lignes.AddRange(Enumerable.Repeat("0", 11))
+        Lignes.AddRange({"12.5", "1.5", "1"})
+        For i As Integer = 1 To 2 : Lignes.AddRange({"-", "IPE", "IPE 330", "S460", "1", "33 16 1.15 0.75 1.8 0"}) : Next
+        Lignes.AddRange({"-", "0", "2", "-", "-", "-"})
+        For i As Integer = 1 To 3 : Lignes.AddRange({"-", "0", "0", "0", "0", "0", "0", "0"}) : Next
+        Lignes.AddRange({"-", "0", "-", "0"})
+        Dim Fichier As String = Path.Combine(Dossier, "new.clb")
+        File.WriteAllLines(Fichier, Lignes)
+        Dim Beam As New Cls_Beam("new"), lOK As Boolean
+        Dim T As New System.Windows.Forms.Timer With {.Interval = 500}    ' closes the import's message boxes
+        AddHandler T.Tick, Sub()
+                               For Each Fo As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                   If Fo.Modal Then Fo.Close()
+                               Next
+                           End Sub
+        T.Start()
+        ImportBeamCLB(Beam, Fichier, lOK)
+        T.Stop()
+        Assert.True(lOK)
+        Beam.SaveBeamInFile(Beam.FileName)
+        Dim Lues() As String = File.ReadAllLines(Beam.FileName)
+        Assert.Contains("   Base      = New", Lues)
+        Assert.Equal(2, Lues.Count(Function(l) l = "   Grade     = S460"))
+        Dim Relue As New Cls_Beam("new")
+        Relue.ReadBeamInFile(Beam.FileName, lOK)
+        Assert.True(lOK)
+        Assert.False(Relue.SectionSup.lUser Or Relue.SectionInf.lUser)
+        Assert.Equal(460, Relue.SectionSup.LimiteFy(Relue.lNewBase), 3)
+        Assert.Equal(460, Relue.SectionInf.LimiteFy(Relue.lNewBase), 3)
+    End Sub
+
     <Theory>
     <InlineData("cellular")>
     <InlineData("composite")>
