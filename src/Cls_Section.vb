@@ -1961,6 +1961,7 @@ Public Class Cls_Section
             ' the position EstDispoSuivantNorm reads in iStandard. IndexOf gives -1 when the index
             ' is absent.
             AcierNew.iTabStandart = pp
+            If pp > -1 Then AcierNew.NormeProduit = MySteels.NormeStd(pp)
 
             'Construction des Plages Acier associées
             AcierNew.Plages.Clear()

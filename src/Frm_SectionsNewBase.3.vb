@@ -545,7 +545,7 @@ Partial Public Class Frm_SectionsNewBase
                         GridAciers(2, iRank - 1).Value.ToString.Trim = MySection.AcierNew.Reduction
             Loop
             If lFound Then
-                GridAciers(0, iRank - 1).Selected = True
+                GridAciers.CurrentCell = GridAciers(0, iRank - 1)
                 lOK = False
             Else
                 'On a pas trouver l'acier requis, impératif de choisir S355J0
@@ -567,10 +567,10 @@ Partial Public Class Frm_SectionsNewBase
             Loop
 
             If lFound Then
-                GridAciers(0, iRank - 1).Selected = True
+                GridAciers.CurrentCell = GridAciers(0, iRank - 1)
             Else
                 If GridAciers.Rows.Count > 0 Then
-                    GridAciers(0, 0).Selected = True
+                    GridAciers.CurrentCell = GridAciers(0, 0)
                 End If
             End If
         End If
@@ -757,7 +757,7 @@ Partial Public Class Frm_SectionsNewBase
                 Loop
 
                 If lFound Then
-                    Grid_ProfilesSup(0, iLigne - 1).Selected = True
+                    Grid_ProfilesSup.CurrentCell = Grid_ProfilesSup(0, iLigne - 1)
                 End If
                 ' Remembers the selected profile row, so a later loss of selection can be
                 ' recovered in GestionChangeProfile.
@@ -782,7 +782,7 @@ Partial Public Class Frm_SectionsNewBase
                 Loop
 
                 If lAcier Then
-                    GridAciers(0, iLigne - 1).Selected = True
+                    GridAciers.CurrentCell = GridAciers(0, iLigne - 1)
                 End If
 
             End If

@@ -3187,12 +3187,14 @@ Module Mod_Outils
             If lNewBase Then
                 ' A beam of the new database is saved and calculated with it: the profile is read
                 ' there and takes the file's grade among the steels compatible with it. A grade
-                ' not found there leaves AcierNew as it was.
+                ' not found there leaves AcierNew as it was; a missing profile gets the file
+                ' grade's strengths as a user steel.
                 MySection.TransfertFromNewBase(FileACB.SectionsNew, GammeCible, EtiquetteCible, lOK)
                 If lOK Then
                     MySection.AssocieAcierCompatible(FileACB.SteelsNew, FileACB.SectionsNew, True, MySection.Acier.Nuance, lAcierOK)
                 Else
                     MySection.lUser = True
+                    MySection.AcierNew.ImposeFyFu(MySection.LimiteFy(False), MySection.LimiteFuOld())
                 End If
             ElseIf Catalogue.ContainsKey(GammeCible) Then
                 If Catalogue(GammeCible).ContainsKey(EtiquetteCible) Then

@@ -48,12 +48,13 @@ Public Class BeamTests
         Demarre()
         Assert.True(OptionsDataBase.lNewBase)
         ' An old .clb beam (version 2.5, lines in the importer's fixed order, lengths in cm, no
-        ' loads) with IPE 330 chords in S460, which is not the default grade.
+        ' loads) with chords in S460, which is not the default grade: IPE 330 above, and below
+        ' IPE 333, which the profile database lacks, so it becomes a user section.
         Dim Lignes As New List(Of String) From {"PriroNor Cellular Beams - v2.50", "-", "-", "-", "new", "-", "-", "-",
             "1.35", "1.5", "1.0", "1.0", "-", "1.5", "-", "1.25", "650", "100", "100", "40", "15", "30", "50", "11", "0"}
         Lignes.AddRange(Enumerable.Repeat("0", 11))
         Lignes.AddRange({"12.5", "1.5", "1"})
-        For i As Integer = 1 To 2 : Lignes.AddRange({"-", "IPE", "IPE 330", "S460", "1", "33 16 1.15 0.75 1.8 0"}) : Next
+        For Each Profil As String In {"IPE 330", "IPE 333"} : Lignes.AddRange({"-", "IPE", Profil, "S460", "1", "33 16 1.15 0.75 1.8 0"}) : Next
         Lignes.AddRange({"-", "0", "2", "-", "-", "-"})
         For i As Integer = 1 To 3 : Lignes.AddRange({"-", "0", "0", "0", "0", "0", "0", "0"}) : Next
         Lignes.AddRange({"-", "0", "-", "0"})
@@ -70,14 +71,17 @@ Public Class BeamTests
         ImportBeamCLB(Beam, Fichier, lOK)
         T.Stop()
         Assert.True(lOK)
+        Assert.Equal(460, Beam.SectionInf.LimiteFy(True), 3)
+        Assert.Equal("EN 10025", Beam.SectionSup.AcierNew.NormeProduit)
         Beam.SaveBeamInFile(Beam.FileName)
         Dim Lues() As String = File.ReadAllLines(Beam.FileName)
         Assert.Contains("   Base      = New", Lues)
-        Assert.Equal(2, Lues.Count(Function(l) l = "   Grade     = S460"))
+        Assert.Equal(1, Lues.Count(Function(l) l = "   Grade     = S460"))
         Dim Relue As New Cls_Beam("new")
         Relue.ReadBeamInFile(Beam.FileName, lOK)
         Assert.True(lOK)
-        Assert.False(Relue.SectionSup.lUser Or Relue.SectionInf.lUser)
+        Assert.False(Relue.SectionSup.lUser)
+        Assert.True(Relue.SectionInf.lUser)
         Assert.Equal(460, Relue.SectionSup.LimiteFy(Relue.lNewBase), 3)
         Assert.Equal(460, Relue.SectionInf.LimiteFy(Relue.lNewBase), 3)
     End Sub
