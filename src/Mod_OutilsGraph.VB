@@ -291,8 +291,6 @@ Friend Module Mod_OutilsGraph
         Dim x0, y0 As Single
         x0 = xEcran(ParAff, xo)
         y0 = yEcran(ParAff, yo)
-        Dim MyStringFormat As New System.Drawing.StringFormat()
-        MyStringFormat.FormatFlags = System.Drawing.StringFormatFlags.DirectionVertical
         Dim MyStringSize As System.Drawing.SizeF = MyGr.MeasureString(Chaine, MyFont)
 
         Dim W2 As Single = 0
@@ -314,7 +312,11 @@ Friend Module Mod_OutilsGraph
                 H2 = MyStringSize.Height
         End Select
 
-        MyGr.DrawString(Chaine, MyFont, MyPenBrush, x0 - H2, y0 - W2, MyStringFormat)
+        Dim Etat As System.Drawing.Drawing2D.GraphicsState = MyGr.Save()
+        MyGr.TranslateTransform(x0 - H2 + MyStringSize.Height, y0 - W2)
+        MyGr.RotateTransform(90)
+        MyGr.DrawString(Chaine, MyFont, MyPenBrush, 0, 0)
+        MyGr.Restore(Etat)
     End Sub
 
     ''' <summary>

@@ -35,4 +35,25 @@ Public Class NoteTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub VerticalTextIsDrawnInsideItsBox()
+        Using Bmp As New System.Drawing.Bitmap(200, 200), Gr As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Bmp), MyFont As New System.Drawing.Font("Arial", 10)
+            Gr.Clear(System.Drawing.Color.White)
+            Dim ParAff As New strAffichage With {.CRed = 1}
+            Mod_OutilsGraph.AddTexteVertical(Gr, System.Drawing.Brushes.Black, "123.4 mm", MyFont, 100, -100, ParAff, System.Windows.Forms.HorizontalAlignment.Center, VerticalAlignement.Middle)
+            Dim Taille As System.Drawing.SizeF = Gr.MeasureString("123.4 mm", MyFont)
+            Dim Boite As New System.Drawing.RectangleF(100 - Taille.Height / 2, 100 - Taille.Width / 2, Taille.Height, Taille.Width)
+            Dim Dedans As Integer = 0, Dehors As Integer = 0
+            For x As Integer = 0 To 199
+                For y As Integer = 0 To 199
+                    If Bmp.GetPixel(x, y).GetBrightness < 0.5 Then
+                        If Boite.Contains(x + 0.5F, y + 0.5F) Then Dedans += 1 Else Dehors += 1
+                    End If
+                Next
+            Next
+            Assert.True(Dedans > 20)
+            Assert.Equal(0, Dehors)
+        End Using
+    End Sub
+
 End Class
