@@ -742,7 +742,7 @@ Partial Public Class Cls_Beam
             AddFleche(MyGr, MyPenCotation, HautL, -ExtremH, ExtremDessSupDroit, -ExtremL, MyParAff, True, True)
             ' RayCourbe·(AlphaPou/2 - xPos) - Diametre/2: the arc from the last opening's right
             ' edge to the beam end.
-            ContS = GetStringNoUnit(RayCourbe * (AlphaPou / 2 - Ouvertures.Item(iOuvF - 1).xPos + SmallAngleL / 2), Enu_TypeVariable.Dimension)
+            ContS = GetStringNoUnit(RayCourbe * (AlphaPou / 2 - Ouvertures.Item(iOuvF - 1).xPos - SmallAngleL / 2), Enu_TypeVariable.Dimension)
             AngTexte = (Ouvertures.Item(iOuvF - 1).xPos + SmallAngleL / 2 + AlphaPou / 2) / 2
             ExtremL = h * Sin(AngTexte)
             ExtremDessSupDroit = h * Cos(AngTexte)

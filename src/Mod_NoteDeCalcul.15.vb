@@ -223,14 +223,14 @@ Partial Module Mod_NoteDeCalcul
                     ProprietesPlastiquesSectionTePhi(hMembSup, MyBeam.SectionSup.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionSup.Tw, MyBeam.SectionSup.Rc _
                                 , LargeurDuRaid, EpDuRaid, VPhiGsup, VPhiGsup, 0.0, A, V)
                     ' In LigneSimpleTableauSectionInclinee, A fills the zANP parameter and V /
-                    ' VPhiGsup fills the Wpl parameter. These last two cells are printed only when
-                    ' NbColonnes is 9.
+                    ' VPhiGsup / 1000000.0 (MplRd carries the factor 1000000) fills the Wpl
+                    ' parameter. These last two cells are printed only when NbColonnes is 9.
                     LigneSimpleTableauSectionInclinee(LargeurCell, LargeurCumulee, 1.05, NbColonnes, False, True, Nothing, _
                                 StructureIntermediaire(Indice).hMembSup - MyBeam.Ouvertures(Indice).Diametre / 2, _
                                 StructureIntermediaire(Indice).APhiSup(iZeroSup), StructureIntermediaire(Indice).AvPhiSup(iZeroSup), _
                                 StructureIntermediaire(Indice).dGPhiSup(iZeroSup) - MyBeam.Ouvertures(Indice).Diametre / 2 + EpDuRaid, _
                                 StructureIntermediaire(Indice).InertieYSup(iZeroSup), _
-                                StructureIntermediaire(Indice).FFormeSup(iZeroSup), A, V / VPhiGsup)
+                                StructureIntermediaire(Indice).FFormeSup(iZeroSup), A, V / VPhiGsup / 1000000.0)
                 ElseIf Not HauteurVariable Then
                     '=== Récupère l'indice de l'ouverture "zéro" pour coordonnées inf
                     iZeroInf = StructureIntermediaire(Indice).iZeroInf
@@ -326,7 +326,7 @@ Partial Module Mod_NoteDeCalcul
                             LigneSimpleTableauSectionInclinee(LargeurCell, LargeurCumulee, 1.05, NbColonnes, False, (kTe = NbTeStep(jTe)), Decalageh, _
                                 StructureIntermediaire(Indice).hPhiSup(iTe), StructureIntermediaire(Indice).APhiSup(iTe), StructureIntermediaire(Indice).AvPhiSup(iTe), _
                                 StructureIntermediaire(Indice).dGPhiSup(iTe) - MyBeam.Ouvertures(Indice).Diametre / 2 + EpDuRaid, StructureIntermediaire(Indice).InertieYSup(iTe), _
-                                StructureIntermediaire(Indice).FFormeSup(iTe), A, V / VPhiGsup)
+                                StructureIntermediaire(Indice).FFormeSup(iTe), A, V / VPhiGsup / 1000000.0)
                         Next
                     Next
                 ElseIf Not (HauteurVariable) Then

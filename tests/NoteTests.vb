@@ -56,4 +56,17 @@ Public Class NoteTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub InclinedTeePlasticModulusInCm3()
+        Calcul(LitPoutre("cellular"))
+        AAA_EditionNOTEdeCALCUL(False)
+        Dim Lignes As New List(Of String)
+        MyNote.EcrireNote(Lignes)
+        MyNote.Dispose()
+        Dim Debut As Integer = Lignes.FindIndex(Function(l) l.ToUpper.Contains("INCLINED TEE SECTIONS"))
+        Dim Cellules() As String = Lignes.Skip(Debut).First(Function(l) l.Trim.StartsWith("|0 ")).Split("|"c)
+        Dim Wpl As Double = CDbl(Cellules(Cellules.Length - 2))
+        Assert.InRange(Wpl, 13.0, 14.0)
+    End Sub
+
 End Class
