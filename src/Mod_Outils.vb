@@ -1444,7 +1444,7 @@ Module Mod_Outils
                 MyBeam.lSymetric = True
 
                 ' Run after the openings and radius are set, since it reads the finished curved
-                ' geometry.
+                ' geometry; a new-database beam runs it again once its steels are set, below.
                 MyBeam.MAJ_RayonMinimalCourbure()
 
             Case 5
@@ -1531,6 +1531,8 @@ Module Mod_Outils
             If Not lImportOK1 Then MyBeam.SectionSup.AcierNew.ImposeFyFu(235, 400)
             MyBeam.SectionInf.AssocieAcierCompatible(FileACB.SteelsNew, FileACB.SectionsNew, lImportOK2)
             If Not lImportOK2 Then MyBeam.SectionInf.AcierNew.ImposeFyFu(235, 400)
+            ' The minimum radius of a curved beam reads the fy of these steels.
+            If MyBeam.Type = 4 Then MyBeam.MAJ_RayonMinimalCourbure()
         End If
     End Sub
 

@@ -44,6 +44,15 @@ Public Class BeamTests
     End Sub
 
     <Fact>
+    Public Sub NewCurvedBeamHasAMinimumRadius()
+        Demarre()
+        ' As File > New makes a curved beam with the defaults (IPE 330, S460, R = 28 m).
+        Dim Beam As New Cls_Beam("curved")
+        InitialisePoutre(Beam, 4, Cls_Beam.Enu_Supports.BiAppuyee, Cls_Beam.Enu_ConfigurationHVariable.AxeNeutreHorinzontal, Cls_Beam.Enu_TypeDecoupe.PoutrelleACB, False)
+        Assert.InRange(Beam.RayMini, 20.0, Beam.RayCourbe)
+    End Sub
+
+    <Fact>
     Public Sub ImportedGradeIsSavedInTheNewDatabase()
         Demarre()
         Assert.True(OptionsDataBase.lNewBase)
