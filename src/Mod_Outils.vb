@@ -1532,7 +1532,7 @@ Module Mod_Outils
             MyBeam.SectionInf.AssocieAcierCompatible(FileACB.SteelsNew, FileACB.SectionsNew, lImportOK2)
             If Not lImportOK2 Then MyBeam.SectionInf.AcierNew.ImposeFyFu(235, 400)
             ' The minimum radius of a curved beam reads the fy of these steels.
-            If MyBeam.Type = 4 Then MyBeam.MAJ_RayonMinimalCourbure()
+            MyBeam.MAJ_RayonMinimalCourbure()
         End If
     End Sub
 

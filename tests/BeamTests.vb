@@ -46,7 +46,7 @@ Public Class BeamTests
     <Fact>
     Public Sub NewCurvedBeamHasAMinimumRadius()
         Demarre()
-        ' As File > New makes a curved beam with the defaults (IPE 330, S460, R = 28 m).
+        ' As File > New makes a curved beam with the defaults (IPE 330, R = 28 m).
         Dim Beam As New Cls_Beam("curved")
         InitialisePoutre(Beam, 4, Cls_Beam.Enu_Supports.BiAppuyee, Cls_Beam.Enu_ConfigurationHVariable.AxeNeutreHorinzontal, Cls_Beam.Enu_TypeDecoupe.PoutrelleACB, False)
         Assert.InRange(Beam.RayMini, 20.0, Beam.RayCourbe)
