@@ -136,6 +136,7 @@ Partial Public Class Cls_Beam
         If iOuvF = Nbetriers Then
             'Ligne principles
             AddLigne(MyGr, MyPen, 0, -PorteeH, hPoutre, -PorteeH, MyParAff)
+            xFir = xE
             ' Same test as at the start, mirrored. Distance1 is the web between the last opening's
             ' edge and PorteeH, and the phantom centre is one spacing after the last opening,
             ' clipped at PorteeH.
