@@ -150,10 +150,10 @@ Partial Public Class Cls_Beam
 
         ecart = sngHTxt / 2 * SinPi4 / ParAff.CRed
 
-        ' Only keys 0 and 1 are compared, so the dictionary must hold both or the lookup throws.
+        ' Only keys 0 and 1 are compared; with a single opening the diameters count as equal.
         ' When they match, the diameter arrows are drawn only on the range's first opening;
         ' otherwise they are drawn on every opening in the range.
-        bDiamEgaux = (Ouvertures(0).Diametre = Ouvertures(1).Diametre)
+        bDiamEgaux = Ouvertures.Count < 2 OrElse (Ouvertures(0).Diametre = Ouvertures(1).Diametre)
         If bDiamEgaux Then
             iOuvertureFin = iOuvD
         Else
