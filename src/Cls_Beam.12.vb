@@ -122,7 +122,7 @@ Partial Public Class Cls_Beam
             AddFleche(MyGr, MyPenCotation, yE, -xE - dRef, yE + hminfO, -xE - dRef, ParAff, True, True)
             AddFleche(MyGr, MyPenCotation, yE + hOri, -xE - dRef, yE + hminfO, -xE - dRef, ParAff, True, True)
             AddTexte(MyGr, Brushes.Black, GetStringNoUnit(hminfO, Enu_TypeVariable.Dimension), MyFont, yE + hminfO / 2, -xE - dRef, ParAff, HorizontalAlignment.Center, VerticalAlignement.Bottom)
-            AddTexte(MyGr, Brushes.Black, GetStringNoUnit(hOri - hminfe, Enu_TypeVariable.Dimension), MyFont, yE + hOri - (hOri - hminfO) / 2, -xE - dRef, ParAff, HorizontalAlignment.Center, VerticalAlignement.Bottom)
+            AddTexte(MyGr, Brushes.Black, GetStringNoUnit(hOri - hminfO, Enu_TypeVariable.Dimension), MyFont, yE + hOri - (hOri - hminfO) / 2, -xE - dRef, ParAff, HorizontalAlignment.Center, VerticalAlignement.Bottom)
         Else
             ' When the slice stops before the support, the separator is split into two parts. A
             ' long part runs from -5.5 dRef up above the beam, and a short stub from -8.5 to -7.5
@@ -221,7 +221,7 @@ Partial Public Class Cls_Beam
 
         ' When openings 0 and 1 have the same diameter, only the slice's first opening is
         ' dimensioned. Otherwise every opening from iOuvD to iOuvF gets its own diameter.
-        b = Ouvertures(0).Diametre = Ouvertures(1).Diametre
+        b = Ouvertures.Count < 2 OrElse (Ouvertures(0).Diametre = Ouvertures(1).Diametre)
         idebMon = iOuvD
         If b Then
             iFinOuv = iOuvD
