@@ -515,7 +515,7 @@ Partial Public Class Cls_Beam
                     AddSection((Ouvertures(iOuv).xPos + Ouvertures(iOuv + 1).xPos) / 2, Enu_TypeSection.Montant)
                 End If
             Next
-            If LongueurDeveloppee() - (Ouvertures(iDerniere).xPos + Espacement / 2) > tolerance Then
+            If rayon * (angle / 2 - Ouvertures(iDerniere).xPos) - Espacement / 2 > tolerance Then
                 AddSection(Ouvertures(iDerniere).xPos + Espacement / (2 * rayon), Enu_TypeSection.Autre)
             End If
         End If
@@ -779,11 +779,11 @@ Partial Public Class Cls_Beam
                         If .Hauteur - 0.000001 > LimitesLWO.RatioMaxAsurHRectangulaire * SectionSup.Ht Then
                             lCoherent = False
                         End If
-                        distance = SectionSup.Ht - (.yPos + .Diametre / 2)
+                        distance = SectionSup.Ht - (.yPos + .Hauteur / 2)
                         If distance + 0.000001 < .Largeur / LimitesLWO.RatioHTeSurARectMin Then
                             lCoherent = False
                         End If
-                        distance = .yPos - .Diametre / 2
+                        distance = .yPos - .Hauteur / 2
                         If distance + 0.000001 < .Largeur / LimitesLWO.RatioHTeSurARectMin Then
                             lCoherent = False
                         End If
