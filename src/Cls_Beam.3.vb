@@ -104,8 +104,8 @@ Partial Public Class Cls_Beam
 
         Next k
 
-        ' lOK starts True. Only a missing section or an exception clears it; the steel and
-        ' connector warnings below leave it unchanged.
+        ' lOK starts True. Only a bad TABL line, a missing section or an exception clears it; the
+        ' steel and connector warnings below leave it unchanged.
         lOK = True
 
         ' lLoadsByTables becomes True only when an INTE block is met. It then suppresses the
@@ -298,16 +298,17 @@ Partial Public Class Cls_Beam
                                 j = TabMVinterne.Count - 1
 
                                 ' With fewer than four tokens the method returns at once. lOK
-                                ' stays True, and none of the catalogue lookups or default load
+                                ' is set to False, and none of the catalogue lookups or default load
                                 ' cases below run.
                                 If NbItems < 4 Then
                                     MsgBox("ACB+ - ReadBeamInFile - " & "Wrong definition of MV tables - Instruction TABLe")
+                                    lOK = False
                                     Exit Sub
                                 End If
 
                                 ' lELU takes the result of testing the second token, in uppercase,
-                                ' against ULS or ELS.
-                                lMotCle = buffer(2).ToUpper = "ULS" Or buffer(2).ToUpper = "ELS"
+                                ' against ULS.
+                                lMotCle = buffer(2).ToUpper = "ULS"
                                 ' The last token gives the number of points. A count of zero
                                 ' leaves the arrays unsized, so every later POIN line fails the
                                 ' range check and only shows a message.
@@ -1709,12 +1710,11 @@ Partial Public Class Cls_Beam
                 ' rajouter le chargement g dans Charement si poutre mixte
                 If EstPoutreMixte Then
                     ' The self-weight case "g" receives a zero distributed load over the whole
-                    ' span. Index 4 is that new case only when four cases precede it, which the
-                    ' step above ensures for files holding three or four cases.
+                    ' span. It is the last case in the list, just added.
                     Chargements.Add(New Cls_Chargement("g", BlocCourant("SELFWEIGHT"), Color.MediumTurquoise))
 
                     ' Pas de portee possible car des maintiens avec des valeurs peuvent exister 
-                    Chargements(4).DistributedLoads.Add(New Cls_ForceRepartie(0, 0, 0, PorteeH))
+                    Chargements(Chargements.Count - 1).DistributedLoads.Add(New Cls_ForceRepartie(0, 0, 0, PorteeH))
                 End If
 
 
