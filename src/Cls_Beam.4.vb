@@ -88,14 +88,14 @@ Partial Public Class Cls_Beam
         If Acier.lFyImpose Then
             lnuanceok = False
             indiceok = -1
-            ' Linear scan stopping at the first grade whose parsed strength is at least Acier.Fy;
+            ' Linear scan stopping at the first grade whose parsed strength exceeds Acier.Fy;
             ' if none qualifies, indiceok ends on the last index and lnuanceok stays False.
             Do While indiceok < (Cls_Acier.ListeNuance.GetLength(0) - 1) And Not (lnuanceok)
                 indiceok += 1
                 ' The strength is read from the three characters that follow the first character
                 ' of the grade name.
                 fy = CSng(Cls_Acier.ListeNuance(indiceok).Substring(1, 3))
-                If fy >= Acier.Fy Then lnuanceok = True
+                If fy > Acier.Fy Then lnuanceok = True
             Loop
             Acier.lFyImpose = False
             If lnuanceok Then
@@ -852,7 +852,9 @@ Partial Public Class Cls_Beam
                         yOuvr = Ouvertures(iOuv).yPos + h / 2
                         ' Rectangles are filled white with a corner radius of 0.025, so the flange
                         ' and axis lines drawn earlier are hidden inside the opening.
-                        AddRectanglePleinRayon(myGr, New SolidBrush(Color.White), MyPen, xOuvs, yOuvs, LOuvs, yOuvr, 0.025, ParAff, False, True)
+                        Using BrushOuv As New SolidBrush(Color.White)
+                            AddRectanglePleinRayon(myGr, BrushOuv, MyPen, xOuvs, yOuvs, LOuvs, yOuvr, 0.025, ParAff, False, True)
+                        End Using
                         AddTexte(myGr, Brushes.Black, CStr(iOuv + 1), MyFontNormal, Ouvertures(iOuv).xPos, yEch - Ouvertures(iOuv).Hauteur / 4, ParAff, HorizontalAlignment.Center, VerticalAlignement.Middle)
                 End Select
 
