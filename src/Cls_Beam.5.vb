@@ -215,7 +215,7 @@ Partial Public Class Cls_Beam
         AddLigne(myGr, STrPoutre, x, HauteurOri - SectionSup.Tf - SectionSup.Rc, x / 2, y, ParAff)
         AddQuadrilaterePlein(myGr, myBrushInf, 0, 0, 0, HMembInfOri, x / 2, Pente * x / 2 + HMembInfOri, x / 2, Pente * x / 2 + HMembInfOri - HMembInfExt, ParAff, True)
         AddQuadrilaterePlein(myGr, myBrushInf, x / 2, Pente * x / 2 + HMembInfOri, x / 2, Pente * x / 2 + HMembInfOri - HMembInfExt, x, 0, x, HMembInfOri, ParAff, True)
-        y = SectionInf.Tf
+        y = Pente * x / 2 + HMembInfOri - HMembInfExt + SectionInf.Tf
         AddLigne(myGr, 0, SectionInf.Tf, x / 2, y, ParAff)
         AddLigne(myGr, x, SectionInf.Tf, x / 2, y, ParAff)
         y += SectionInf.Rc
