@@ -182,6 +182,7 @@ Partial Public Class Cls_Beam
                     'l'epaisseur rs du standard est perpendiculaire à la paroi et fait un angle de 45 degrés 
                     MyBrush = New Drawing2D.LinearGradientBrush(New PointF(xEcran(MyLocalParaff, bg1), yEcran(MyLocalParaff, hg1)), New PointF(xEcran(MyLocalParaff, bd1), yEcran(MyLocalParaff, hd1)), CouleurG, CouleurD)
                     Mod_OutilsGraph.AddRectanglePlein(MyGr, MyBrush, MyPen, bg1, hg1, bd1, hd1, MyLocalParaff, True, True)
+                    MyBrush.Dispose()
 
                     ' Right vertical plate, the mirror of the left one: from the right edge of
                     ' lop2 outward by tS.
@@ -192,6 +193,7 @@ Partial Public Class Cls_Beam
                     'l'epaisseur rs du standard est perpendiculaire à la paroi et fait un angle de 45 degrés 
                     MyBrush = New Drawing2D.LinearGradientBrush(New PointF(xEcran(MyLocalParaff, bg1), yEcran(MyLocalParaff, hg1)), New PointF(xEcran(MyLocalParaff, bd1), yEcran(MyLocalParaff, hd1)), CouleurG, CouleurD)
                     Mod_OutilsGraph.AddRectanglePlein(MyGr, MyBrush, MyPen, bg1, hg1, bd1, hd1, MyLocalParaff, True, True)
+                    MyBrush.Dispose()
 
                 End If
 
@@ -204,6 +206,7 @@ Partial Public Class Cls_Beam
                 'l'epaisseur rs du standard est perpendiculaire à la paroi et fait un angle de 45 degrés 
                 MyBrush = New Drawing2D.LinearGradientBrush(New PointF(xEcran(MyLocalParaff, bg), yEcran(MyLocalParaff, hg)), New PointF(xEcran(MyLocalParaff, bd), yEcran(MyLocalParaff, hd)), CouleurG, CouleurD)
                 Mod_OutilsGraph.AddRectanglePlein(MyGr, MyBrush, MyPen, bg, hg, bd, hd, MyLocalParaff, True, True)
+                MyBrush.Dispose()
 
                 bg = xOc - bsF / 2
                 hg = yOc - Hop2 / 2
@@ -214,6 +217,7 @@ Partial Public Class Cls_Beam
                 'l'epaisseur rs du standard est perpendiculaire à la paroi et fait un angle de 45 degrés 
                 MyBrush = New Drawing2D.LinearGradientBrush(New PointF(xEcran(MyLocalParaff, bg), yEcran(MyLocalParaff, hg)), New PointF(xEcran(MyLocalParaff, bd), yEcran(MyLocalParaff, hd)), CouleurG, CouleurD)
                 Mod_OutilsGraph.AddRectanglePlein(MyGr, MyBrush, MyPen, bg, hg, bd, hd, MyLocalParaff, True, True)
+                MyBrush.Dispose()
 
                 ' Only DoubleSided and SingleSided set the letter. Any other stiffened type keeps
                 ' the letter set for a previous opening, or the initial empty string for the
@@ -272,7 +276,7 @@ Partial Public Class Cls_Beam
 
         'un dessin pour la premiere partie HA sans ouv et HD avec ouv 
 
-        DrawNdC_Droite4LWO(MyGr, MyParAff, MyPen, MyPenDot, MyPenSep, MyPenCotation, MyFont, xBeamD, xBeamF, hPoutre, 0, dCoteUnitaire, lNumOuv, lSupport)
+        DrawNdC_Droite4LWO(MyGr, MyParAff, MyPen, MyPenDot, MyPenSep, MyPenCotation, MyFont, xBeamD, xBeamF, hPoutre, If(Type = 9, Dalle.Epaisseur, 0), dCoteUnitaire, lNumOuv, lSupport)
         Dim lOuvD As Boolean
         Dim lOuvF As Boolean
         'tester si an support
