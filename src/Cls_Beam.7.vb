@@ -57,9 +57,10 @@ ByVal dRef As Double, ByVal iOuvD As Integer, ByVal iOuvF As Integer, ByVal Alph
 
             ha = min(ha, xSec(i + 1) - xSec(i))
         Next i
-        ' Turns the smallest gap into drawing units with a 1.1 margin, e.g. gap 0.5 with CRed 100
-        ' gives about 45.5; if the widest label is 60, labels are staggered.
-        hb = MyParAff.CRed * ha / 1.1F
+        ' Turns the smallest angle gap into an arc length at radius hr, then into drawing units
+        ' with a 1.1 margin, e.g. arc length 0.5 with CRed 100 gives about 45.5; if the widest
+        ' label is 60, labels are staggered.
+        hb = MyParAff.CRed * ha * hr / 1.1F
         If hb < WTMax Then iVertical = 1
 
         ' The title sits at the start angle AlphaO, 10 dRef inside the arc, before the radius
