@@ -125,23 +125,26 @@ Partial Public Class Cls_Beam
                                 ' xPrev - e + bSup/2, its whole top is drawn and then its
                                 ' start-side slope, full or cut at xO.
                                 If xO < xPrev - e + bSup / 2 Then
-                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
+                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xPrev + e - bSup / 2, ParAff)
                                     'droite oblique
                                     If xO < xPrev - e + bInf / 2 Then
                                         Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre, -xPrev + e - bInf / 2, ParAff)
                                     Else
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre + h * (xO - xPrev + e - bInf / 2) * 2 / (bInf - bSup), -xPrev + e - bInf / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre + h * (xO - xPrev + e - bInf / 2) * 2 / (bSup - bInf), -xO, ParAff)
                                     End If
                                 Else
                                     ' Otherwise the top runs only from the corner by xPrev back to
                                     ' xO; in the example, from 3.05 to 3.0.
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xO, ParAff)
+                                    If xO < xPrev - e + bInf / 2 Then
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h * (xPrev - e + bInf / 2 - xO) * 2 / (bInf - bSup), -xO, hPoutre, -xPrev + e - bInf / 2, ParAff)
+                                    End If
                                 End If
                                 'droite oblique
                                 If xO < xPrev - bInf / 2 Then
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre, -xPrev + bInf / 2, ParAff)
                                 Else
-                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h - h * (xO - xPrev + bInf / 2) * 2 / (bSup - bInf), -xO, ParAff)
+                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h * (xO - xPrev + bInf / 2) * 2 / (bInf - bSup), -xO, ParAff)
                                 End If
                             End If
                         End If
@@ -170,12 +173,12 @@ Partial Public Class Cls_Beam
                                     If xE > xPrev + e - bInf / 2 Then
                                         Call AddLigne(MyGr, MyPen, hPoutre, -xPrev - e + bInf / 2, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
                                     Else
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h - h * (xE - xPrev - e + bSup / 2) * 2 / (bInf - bSup), -xE, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h - h * (xE - xPrev - e + bSup / 2) * 2 / (bSup - bInf), -xE, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
                                     End If
                                 Else
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev - bSup / 2, hPoutre + h, -xE, ParAff)
                                     If xE > xPrev + e - bInf / 2 Then
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h * (xPrev + e - bSup / 2 - xE) * 2 / (bInf - bSup), -xE, hPoutre, -xPrev - e + bInf / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h * (xE - xPrev - e + bInf / 2) * 2 / (bInf - bSup), -xE, hPoutre, -xPrev - e + bInf / 2, ParAff)
                                     End If
                                 End If
                                 'droite oblique
@@ -276,12 +279,12 @@ Partial Public Class Cls_Beam
                             xPrev = dep + (iInt - 1) * e
                             If xO < xPrev - bSup / 2 Then
                                 If xO < xPrev - e + bSup / 2 Then
-                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
+                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xPrev + e - bSup / 2, ParAff)
                                     'droite oblique
                                     If xO < xPrev - e + bInf / 2 Then
                                         Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre, -xPrev + e - bInf / 2, ParAff)
                                     Else
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre + h * (xO - xPrev + e - bInf / 2) * 2 / (bInf - bSup), -xPrev + e - bInf / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + e - bSup / 2, hPoutre + h * (xO - xPrev + e - bInf / 2) * 2 / (bSup - bInf), -xO, ParAff)
                                     End If
                                 Else
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h, -xO, ParAff)
@@ -290,7 +293,7 @@ Partial Public Class Cls_Beam
                                 If xO < xPrev - bInf / 2 Then
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre, -xPrev + bInf / 2, ParAff)
                                 Else
-                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h - h * (xO - xPrev + bInf / 2) * 2 / (bSup - bInf), -xO, ParAff)
+                                    Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev + bSup / 2, hPoutre + h * (xO - xPrev + bInf / 2) * 2 / (bInf - bSup), -xO, ParAff)
                                 End If
                             End If
                         End If
@@ -309,12 +312,12 @@ Partial Public Class Cls_Beam
                                     If xE > xPrev + e - bInf / 2 Then
                                         Call AddLigne(MyGr, MyPen, hPoutre, -xPrev - e + bInf / 2, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
                                     Else
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h - h * (xE - xPrev - e + bSup / 2) * 2 / (bInf - bSup), -xE, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h - h * (xE - xPrev - e + bSup / 2) * 2 / (bSup - bInf), -xE, hPoutre + h, -xPrev - e + bSup / 2, ParAff)
                                     End If
                                 Else
                                     Call AddLigne(MyGr, MyPen, hPoutre + h, -xPrev - bSup / 2, hPoutre + h, -xE, ParAff)
                                     If xE > xPrev + e - bInf / 2 Then
-                                        Call AddLigne(MyGr, MyPen, hPoutre + h * (xPrev + e - bSup / 2 - xE) * 2 / (bInf - bSup), -xE, hPoutre, -xPrev - e + bInf / 2, ParAff)
+                                        Call AddLigne(MyGr, MyPen, hPoutre + h * (xE - xPrev - e + bInf / 2) * 2 / (bInf - bSup), -xE, hPoutre, -xPrev - e + bInf / 2, ParAff)
                                     End If
                                 End If
                                 'droite oblique
