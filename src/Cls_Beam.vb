@@ -477,7 +477,8 @@ Partial Public Class Cls_Beam
             Do While lContinue
                 ' The walk skips a position only when both the current opening and the next one
                 ' are filled.
-                If Ouvertures(iRef).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE And
+                If Ouvertures(iRef).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE AndAlso
+                    Ouvertures.ContainsKey(iRef + iStep) AndAlso
                     Ouvertures(iRef + iStep).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE Then
                     iRef += iStep
                     ' The loop stops before iRef + iStep would go past iStop, so the neighbour
@@ -485,7 +486,7 @@ Partial Public Class Cls_Beam
                     lContinue = (iStep * (iRef + iStep - iStop) <= 0)
                 Else
                     lContinue = False
-                    lTrouvee = True
+                    lTrouvee = (Type = Enu_TypeBeam.PoutreCourbe OrElse Ouvertures.ContainsKey(iRef + iStep))
                 End If
             Loop
         End If
