@@ -251,6 +251,13 @@ Public Class Cls_BeamModulesFleche
         Dim nFin As Integer
 
 
+        ModuleP.Clear()
+        ModulePm.Clear()
+        ModuleC.Clear()
+        ModuleCm.Clear()
+        ModuleX.Clear()
+        ModuleXm.Clear()
+
         'Dépot des modules Géométriques
         bDal = MyBeam.Dalle.EpaisseurResistante()
         ' CEQ and bDal are computed once and passed to every module.
