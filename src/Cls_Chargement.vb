@@ -107,13 +107,13 @@ Public Class Cls_Chargement
     End Property
     ''' <summary>
     ''' Appends one text block to the caller's list and never removes lines. Positions and scalar
-    ''' loads use four decimals. Point and distributed forces use FormatForceRepartie, which has no
-    ''' digits after the point, so they are rounded to whole units (12.6 is written as 13). The
+    ''' loads use four decimals. Point and distributed forces use FormatForceRepartie, which also
+    ''' keeps four decimals (12.6 is written as 12.6000). The
     ''' block opens with "BLOCK", the bloc name and the symbol.
     ''' </summary>
     Sub SaveInLines(ByRef Lines As List(Of String), ByVal lPsi12 As Boolean, ByVal BlocName As String)
         Dim FormatF As String = "0.0000"
-        Dim FormatForceRepartie As String = "0."
+        Dim FormatForceRepartie As String = "0.0000"
         Dim Orientation As String = ""
         Dim i As Integer
 
@@ -149,7 +149,7 @@ Public Class Cls_Chargement
         End Select
         Lines.Add("   NormalEnd N = " & Format(Me.EndNormal, FormatF) & Orientation)
         Lines.Add("   MomentEnd M = " & Format(Me.EndMoments(0), FormatF) & " " & Format(Me.EndMoments(1), FormatF))
-        ' Each point load gives one line with its position, its rounded force and " - Normal" or "
+        ' Each point load gives one line with its position, its force and " - Normal" or "
         ' - Vertical".
         For i = 0 To Me.PonctualLoads.Count - 1
             Select Case Me.PonctualLoads(i).Type
@@ -438,7 +438,7 @@ Public Class Cls_Chargement
                 ReactionsChargeLineiqueFromResultante(Support, Me.DistributedLoads(ILoad).Type, QRes, xQRes, CosA, CosB, CosAmoinsB, SinB, Portee, RvG, RhG, RvD, MeG)
             ElseIf xO >= Portee / 2 - 0.00001 Then
                 ResultanteChargeLineique(qO, qE, xO, xE, CosB, Me.DistributedLoads(ILoad).Type, QRes, xQRes)
-                ReactionsChargeLineiqueFromResultante(Support, Me.DistributedLoads(ILoad).Type, QRes, xQRes, CosA, CosB, CosAmoinsB, SinB, Portee, RvG, RhG, RvD, MeG)
+                ReactionsChargeLineiqueFromResultante(Support, Me.DistributedLoads(ILoad).Type, QRes, xQRes, CosA, CosB, CosAmoinsB, -SinB, Portee, RvG, RhG, RvD, MeG)
             Else
                 xI = Portee / 2 : qI = qO + (qE - qO) / (xE - xO) * (xI - xO)
                 ResultanteChargeLineique(qO, qI, xO, xI, CosB, Me.DistributedLoads(ILoad).Type, QResG, xQResG)
