@@ -72,8 +72,8 @@ Public Class Cls_Connecteur
         Me.HTete = 0.02
         Me.PhiTete = 0.018
         Me.PhiTige = 0.012
-        Me.fu = 330
-        Me.fy = 400
+        Me.fu = 400
+        Me.fy = 330
         Me.Type = Cls_Connecteur.enu_TypeGoujons.GoujonSoude
     End Sub
 
