@@ -182,7 +182,7 @@ Public Class Cls_Ouverture
 
                 'Gradient
                 If lSelected Then
-                    Pt1 = New PointF(xEcran(ParAff, xPos - Diametre / 2), yEcran(ParAff, yOuv + Diametre / 2))
+                    Pt1 = New PointF(xEcran(ParAff, xOuv - Diametre / 2), yEcran(ParAff, yOuv + Diametre / 2))
                     Pt2 = New PointF(xEcran(ParAff, xOuv + Entraxe + Diametre / 2), yEcran(ParAff, yOuv - Diametre / 2))
                     MyBrush = New Drawing2D.LinearGradientBrush(Pt1, Pt2, System.Drawing.Color.Yellow, ColorSelectedCell.Couleur)
                 Else
@@ -198,7 +198,7 @@ Public Class Cls_Ouverture
                     AddTexte(MyGr, System.Drawing.Brushes.Black, CStr(Number + 1), MyFont, xOuv + Entraxe, yOuv - Diametre / 4, ParAff, HorizontalAlignment.Center, VerticalAlignement.Middle)
                 End If
         End Select
-        MyBrush.Dispose()
+        If MyBrush IsNot Nothing Then MyBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -402,5 +402,8 @@ Public Class Cls_Ouverture
         Diametre = MyOuv.Diametre
         Largeur = MyOuv.Largeur
         Hauteur = MyOuv.Hauteur
+        Entraxe = MyOuv.Entraxe
+        tRing = MyOuv.tRing
+        bRing = MyOuv.bRing
     End Sub
 End Class
