@@ -298,6 +298,8 @@ Public Class Cls_Section
         Decaly = Decaly - H1 * 1.1
         If Acier.lFyImpose = False Then
             sTxt = Acier.Nuance
+        Else
+            sTxt = "fy = " & Format(Acier.Fy, "0.") & " MPa"
         End If
         Mod_OutilsGraph.AddTexte(MyGr, Brushes.Black, sTxt, MyFont, Decalx, Decaly, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
@@ -329,7 +331,7 @@ Public Class Cls_Section
         Dim ecartBorde# = Me.Rc * 1.25
         ' ecartBorde sets the arrow lengths and offsets of the Tw, Bf and Tf dimensions, so the
         ' annotation scales with the section; with Rc = 20 it is 25.
-        If Me.Rc > 0.25 * Me.Rc Then
+        If Me.Rc > 0.25 * Me.Tf Then
             ecartBorde# = Me.Rc * 1.25
         Else
             ecartBorde# = Me.Tf * 0.75
@@ -910,12 +912,15 @@ Public Class Cls_Section
             Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, "tf : " & GetStringInUnit(Tf, Enu_TypeVariable.DimensionNDC, 4, 1, True), myfont1, xRc + 2 * sDecalF + W1, 0, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
             Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, "tw : " & GetStringInUnit(Tw, Enu_TypeVariable.DimensionNDC, 4, 1, True), myfont1, xRc + 2 * sDecalF + W1, 0 - H1, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
             Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, "rc : " & GetStringInUnit(Rc, Enu_TypeVariable.DimensionNDC, 4, 1, True), myfont1, xRc + 2 * sDecalF + W1, 0 - 2 * H1, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+            myfont1.Dispose()
         End If
 
         MyPen.Dispose()
         MyBrush.Dispose()
         MyFont.Dispose()
         MyBrushN.Dispose()
+        MyPenRed.Dispose()
+        MyBrushRed.Dispose()
 
     End Sub
 
@@ -1028,6 +1033,7 @@ Public Class Cls_Section
                     GestionErreursACB("Cls_Section", "DiametreMax", _
                                       "Delta < 0 - découpe impossible - " & _
                                       "Modifier les paramètres de découpe")
+                    If Delta < 0 Then Return 0
                 End If
                 DiamMaxi = Math.Max( _
                                 (-B_Ctreillis - Math.Sqrt(Delta)) / (2 * a_Ctreillis), _
@@ -1042,6 +1048,7 @@ Public Class Cls_Section
                     C_Ctreillis = 4 * DecoupeB_Ctreillis ^ 2 - (4 * MaxDecoupeA_Ctreillis - 2 * Ht) ^ 2
                     C_Ctreillis = C_Ctreillis - WMONTANTMINI ^ 2
                     Delta = B_Ctreillis ^ 2 - 4 * a_Ctreillis * C_Ctreillis
+                    If Delta < 0 Then Return 0
                     DiamMaxi = Math.Max( _
                                     (-B_Ctreillis - Math.Sqrt(Delta)) / (2 * a_Ctreillis), _
                                     (-B_Ctreillis + Math.Sqrt(Delta)) / (2 * a_Ctreillis))
@@ -1087,6 +1094,7 @@ Public Class Cls_Section
                 DiamMini = Math.Min( _
                                 (-B_Ctreillis - Math.Sqrt(Delta)) / (2 * a_Ctreillis), _
                                 (-B_Ctreillis + Math.Sqrt(Delta)) / (2 * a_Ctreillis))
+                If Delta < 0 Then DiamMini = 0
                 ' A smaller root below Ht minus twice the flange offset is set to 0, so it cannot
                 ' raise the limit. With Ht = 400 and an offset of 45 that threshold is 310.
                 Dim DiamLimite As Double = Ht - 2 * MaxDecoupeA_Ctreillis
@@ -1623,12 +1631,12 @@ Public Class Cls_Section
             Mply = Fyi(0) * (ZZGG - Zi(0)) + (section_Dyn) * FyW * Me.Rc * (1 - Math.Cos(phiMinus0)) / 2 + (Nacier - section_Dyn) * FyW * Me.Rc * Math.Cos(phiMinus0) / 2 + Fyi(2) * (Zi(2) - ZZGG) + Fyi(3) * (Zi(3) - ZZGG)
         ElseIf Fyi(0) + Fyi(1) + Fyi(2) > Fyi(3) Then
             'L'axe est dans l'âme
-            ZZGG = (Fyi(0) + Fyi(1) - Fyi(2) - Fyi(3)) / (2 * Me.Tw * FyW)
+            ZZGG = Me.Tf + Me.Rc + (Fyi(2) + Fyi(3) - Fyi(0) - Fyi(1)) / (2 * Me.Tw * FyW)
             Mply = Fyi(0) * (ZZGG - Zi(0)) + _
                     Fyi(1) * (ZZGG - Zi(1)) + _
                     (ZZGG - Me.Tf - Me.Rc) * Me.Tw * FyW * (ZZGG - Me.Tf - Me.Rc) / 2 + _
-                    (hMembrure - ZZGG) * Me.Tw * FyW * (hMembrure - ZZGG) + _
-                    Fyi(2) * (Zi(3) - ZZGG)
+                    (hMembrure - ZZGG) * Me.Tw * FyW * (hMembrure - ZZGG) / 2 + _
+                    Fyi(3) * (Zi(3) - ZZGG)
         Else
             'L'axe est dans le plat
             Dim deltaYG#
@@ -1641,7 +1649,7 @@ Public Class Cls_Section
                     Fyi(1) * (ZZGG - Zi(1)) + _
                     Fyi(2) * (ZZGG - Zi(2)) + _
                     (ZZGG - hMembrure) * bR * FyR * (ZZGG - hMembrure) / 2 + _
-                    (hMembrure + tR - ZZGG) * bR * FyR * (hMembrure + tR - ZZGG)
+                    (hMembrure + tR - ZZGG) * bR * FyR * (hMembrure + tR - ZZGG) / 2
         End If
         Return Mply * 10 ^ 6
     End Function
@@ -1788,7 +1796,7 @@ Public Class Cls_Section
                                0.8584073464102069 * Me.Rc ^ 2 / 2, _
                                 (Me.Ht / 2 - Me.Tf) * Me.Tw}
             Dim Zi() As Double = {Me.Ht / 2 - Me.Tf / 2, _
-                                    Me.Ht / 2 - Me.Tf / 2 - Mod_Declarations.COEFZGCONGES * Me.Rc, _
+                                    Me.Ht / 2 - Me.Tf - Mod_Declarations.COEFZGCONGES * Me.Rc, _
                                     (Me.Ht / 2 - Me.Tf) / 2}
             Dim Sum1 As Double = 0
             For i As Integer = 0 To 2
