@@ -206,8 +206,8 @@ Public Class Cls_Rapport
 
     End Sub
     ''' <summary>
-    ''' Releases only the objects built by InitialisationAffichage, so it does nothing for those
-    ''' objects if the report was never prepared for display.
+    ''' Releases the logo and the current font, and the objects built by InitialisationAffichage
+    ''' only if the report was prepared for display.
     ''' </summary>
     Sub Dispose() Implements IDisposable.Dispose
         If lInitEdition Then
@@ -221,8 +221,11 @@ Public Class Cls_Rapport
             BrushTitre(1).Dispose()
             BrushTitre(2).Dispose()
             PenTitre(0).Dispose()
-            LogoACB.Dispose()
+            PoliceVersion.Dispose()
+            PoliceLegende.Dispose()
         End If
+        LogoACB.Dispose()
+        If PoliceEnCours IsNot Nothing Then PoliceEnCours.Dispose()
     End Sub
 
     ''' <summary>
@@ -479,7 +482,7 @@ Public Class Cls_Rapport
         ' on commence par traiter la position de la cellule
         Dim LargeurTexte As Integer
 
-        LargeurTexte = Contenu.Length
+        LargeurTexte = CleanCellule(Contenu).Length
         Select Case TabCol(4)
             Case ClePos(PositionTexteInCell.Centre)
                 x = XPen + (PosCell - LargeurTexte) / 2
@@ -497,8 +500,8 @@ Public Class Cls_Rapport
             Ligne = " "
         End If
 
-        ' Tags are removed before output, while the padding count below uses the length of the raw
-        ' content with its tags.
+        ' Tags are removed before output, and the padding count below uses the length of the
+        ' content without its tags.
         Ligne &= CleanCellule(Contenu)
 
         ' Pads up to the cell width; when the content is as long as the cell or longer, the loop
@@ -641,7 +644,8 @@ Public Class Cls_Rapport
                         sTampCol = "   "
                         EcrireLigne(sTampCol, lNewLine, Lines)
                         lNewLine = False
-                    Case "C"
+                    Case "C", "Z"
+                        PosBalises = 3
                     Case "L"
                         lOK = False
                 End Select
@@ -808,16 +812,20 @@ Public Class Cls_Rapport
                 ' The stream is closed only after DrawImage, because an Image built from a stream
                 ' needs that stream while it is in use.
                 FStream = New IO.FileStream(FileACB.LogoNdC, IO.FileMode.Open)
-                LogoCl = Image.FromStream(FStream)
-                ' Fits the logo in a box TailleLogo.Width - 2hch wide and TailleEntete - 2hch high
-                ' while keeping its aspect ratio. Example: a 100 × 60 box and a 400 × 200 logo
-                ' give width min(120, 100) = 100 and height min(60, 50) = 50.
-                wSizeP = Math.Min(TailleEntete - 2 * hch, LogoCl.Height / LogoCl.Width * (TailleLogo.Width - 2 * hch))
-                wSizeL = Math.Min(LogoCl.Width / LogoCl.Height * (TailleEntete - 2 * hch), TailleLogo.Width - 2 * hch)
-                XBaseL = kECH * (sWi - BORDURE - (TailleLogo.Width + wSizeL) / 2 - hch)
-                YBaseL = kECH * (BORDURE + YTop + (TailleEntete - wSizeP) / 2)
-                MyGr.DrawImage(LogoCl, XBaseL, YBaseL, kECH * wSizeL, kECH * wSizeP)
-                FStream.Close()
+                Using FStream
+                    LogoCl = Image.FromStream(FStream)
+                    Using LogoCl
+                        ' Fits the logo in a box TailleLogo.Width - 2hch wide and TailleEntete - 2hch high
+                        ' while keeping its aspect ratio. Example: a 100 × 60 box and a 400 × 200 logo
+                        ' give width min(120, 100) = 100 and height min(60, 50) = 50.
+                        wSizeP = Math.Min(TailleEntete - 2 * hch, LogoCl.Height / LogoCl.Width * (TailleLogo.Width - 2 * hch))
+                        wSizeL = Math.Min(LogoCl.Width / LogoCl.Height * (TailleEntete - 2 * hch), TailleLogo.Width - 2 * hch)
+                        XBaseL = kECH * (sWi - BORDURE - (TailleLogo.Width + wSizeL) / 2 - hch)
+                        YBaseL = kECH * (BORDURE + YTop + (TailleEntete - wSizeP) / 2)
+                        MyGr.DrawImage(LogoCl, XBaseL, YBaseL, kECH * wSizeL, kECH * wSizeP)
+                    End Using
+                    FStream.Close()
+                End Using
             End If
 
         Else
@@ -931,7 +939,9 @@ Public Class Cls_Rapport
                 sCalcul = 0
         End Select
 
+        Dim PoliceAncienne As Font = PoliceEnCours
         PoliceEnCours = New Font(PoliceEnCoursName, kFont * kECH * (TaillePolice - sCalcul), StyleEnCours)
+        If PoliceAncienne IsNot Nothing Then PoliceAncienne.Dispose()
 
         HLigne = Math.Max(HLigne, PoliceEnCours.GetHeight)
 
@@ -1231,7 +1241,9 @@ Public Class Cls_Rapport
                         For Col = 6 To nbCol
                             Select Case TabCol(Col).ToUpper.Substring(0, 4)
                                 Case "FOND"
-                                    MyGr.FillRectangle(New SolidBrush(ColorCellFond), PosX, YPen, sCur, hLigneTab)
+                                    Using BrushFond As New SolidBrush(ColorCellFond)
+                                        MyGr.FillRectangle(BrushFond, PosX, YPen, sCur, hLigneTab)
+                                    End Using
                                 Case "BSUP"
                                     MyGr.DrawLine(Pens.Black, PosX, YPen, PosX + sCur, YPen)
                                 Case "BINF"
@@ -1273,7 +1285,9 @@ Public Class Cls_Rapport
 
         LargeurCol = Val(TabCol(2)) * sWi / 100
         If TabCol(1).ToUpper = "CELF" Then
-            MyGr.FillRectangle(New SolidBrush(ColorCellFond), XPen, YPen, LargeurCol, hCell)
+            Using BrushFond As New SolidBrush(ColorCellFond)
+                MyGr.FillRectangle(BrushFond, XPen, YPen, LargeurCol, hCell)
+            End Using
         End If
 
         LargeurCell = CInt(TabCol(3))
@@ -1288,9 +1302,14 @@ Public Class Cls_Rapport
             Pos = MyPages(iPageEnCours)(iLigne).Trim.IndexOf(":")
             Contenu = MyPages(iPageEnCours)(iLigne).Trim.Substring(Pos + 1).Trim
             ' The width is measured with LongueurCellule so tags take no space; that call applies
-            ' the content's style tags, so they are already in effect when EcrireCellule starts
-            ' drawing.
+            ' the content's style tags, so the style flags are saved before it and restored after
+            ' it, and EcrireCellule starts drawing in the same style as the measure.
+            Dim lGrasCell As Boolean = lGras
+            Dim lItalicCell As Boolean = lItalic
+            Dim lSymbolCell As Boolean = lSymbol
+            Dim StatutCell As Enu_StatutPolice = StatutPolice
             LargeurTexte = LongueurCellule(MyGr, Contenu)
+            lGras = lGrasCell : lItalic = lItalicCell : lSymbol = lSymbolCell : StatutPolice = StatutCell
             Dim HauteurChar As Single
 
             HauteurChar = MyGr.MeasureString("X", PoliceEnCours).Height
@@ -1742,7 +1761,7 @@ Public Class Cls_Rapport
                         NiveauTitre(nbTitres - 1) = Val(MyPages(iPage)(iLigne).Trim.Substring(Niveau - 1, 1))
                         PageTitre(nbTitres - 1) = iPage
                     End If
-                    If MyPages(iPage)(iLigne).Trim.Substring(0, 3) = "\W0" Then
+                    If MyPages(iPage)(iLigne).Trim.StartsWith("\W0", StringComparison.Ordinal) Then
 
                     End If
                 End If
@@ -1762,7 +1781,7 @@ Public Class Cls_Rapport
 
         IsTitle = -1
 
-        LongueurLigne = Ligne.Length
+        LongueurLigne = Ligne.Trim.Length
         iCar = Math.Min(3, LongueurLigne)
         ' on supprime les espaces de début de ligne
         If Ligne.Trim.Substring(0, iCar) = "\W0" Then IsTitle = 4
@@ -2043,6 +2062,8 @@ Public Class Cls_Rapport
                 MyBeam.Dalle.DrawInSection(MyGr, MyStrucSec(iOuvSec), MyPenPointille, hSupInf, MyBeam.SectionSup.Bf * 1.5)
             End If
         Next
+        MyBrushSup.Dispose()
+        MyPenPointille.Dispose()
     End Sub
 
     ''' <summary>
@@ -2164,6 +2185,11 @@ Public Class Cls_Rapport
             AddFleche(MyGr, MyPenPointille, hDalle * b0W_s / 2, hInf, hDalle * (b0W_s / 2 + MyRaid.bSl), hInf, MyParAff, True, True)
             AddTexte(MyGr, Brushes.Black, GetStringNoUnit(MyRaid.bSl, Enu_TypeVariable.Dimension), MyFont1, hDalle * (b0W_s / 2 + MyRaid.bSl / 2), hInf, MyParAff, HorizontalAlignment.Center, VerticalAlignement.Bottom)
         End If
+
+        MyFont.Dispose()
+        MyFont1.Dispose()
+        MyPenBlack.Dispose()
+        MyPenPointille.Dispose()
 
     End Sub
 
