@@ -324,7 +324,7 @@ Public Class Frm_AddHilti
     ''' <summary>
     ''' Disposes the fonts that the paint handler created in InitialisationFenetre.
     ''' </summary>
-    Private Sub Frm_AddHilti_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave
+    Private Sub Frm_AddHilti_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         FontNormal.Dispose()
         FontIndice.Dispose()
     End Sub
@@ -430,6 +430,8 @@ Public Class Frm_AddHilti
         ' field.
         DrawSymbol(e.Graphics, Brushes.Black, "P", "Rd" & iNum, L_horiTri, X_BaseLettre, InterCar, _
                  False, Enu_Alignement.Droite, FontNormal, FontNormal, FontIndice, 1)
+
+        p.Dispose()
 
     End Sub
 
