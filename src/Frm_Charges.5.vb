@@ -345,6 +345,7 @@ Partial Public Class Frm_Charges
             For i = 0 To nbPoints - 1
                 tabPoutres(iPoutreEnCours).DrawPointSingulier(MyGr, MyPenCSing, xPoints(i), MyParAff, lg)
             Next
+            MyPenCSing.Dispose()
         End If
 
 
@@ -432,6 +433,7 @@ Partial Public Class Frm_Charges
         lMAJSphere = False
         MyPen.Dispose()
         MyBrush.Dispose()
+        MySoftPen.Dispose()
 
     End Sub
 
