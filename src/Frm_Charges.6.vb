@@ -81,8 +81,8 @@ Partial Public Class Frm_Charges
 
             dCosB = Cos(xSection(i))
             dSinB = Sin(xSection(i))
-            dM1 = RCourbure + dFact * tabValeur(i - 1, 0)
-            dM2 = RCourbure + dFact * tabValeur(i, 1)
+            dM1 = RCourbure + dFact * tabValeur(i - 1, 1)
+            dM2 = RCourbure + dFact * tabValeur(i, 0)
 
             AddLigne(MyGr, Pointill, dM1 * dSinO, dM1 * dCosO, dM2 * dSinB, dM2 * dCosB, MyParAff)
             dCosO = dCosB
@@ -179,7 +179,7 @@ Partial Public Class Frm_Charges
 
         ' Baseline height is yCarac + dPente·(x - xCarac); example: yCarac = 0.5, dPente = 0.1 and
         ' x = 2 give 0.7.
-        Dim dPente As Double = Alpha
+        Dim dPente As Double = Tan(Alpha)
         Dim xCarac As Double = 0.0#
         Dim yCarac As Double = hMIO
         Dim Signe As Double = 1.0#
@@ -389,13 +389,14 @@ Partial Public Class Frm_Charges
         Dim dirg As Double = 1.0#
         Dim dird As Double = 1.0#
 
-        ' Puts the points in increasing x order, swapping positions and scaled lengths through an
-        ' Object temporary; qQ1 and qQ2 themselves are left unswapped.
+        ' Puts the points in increasing x order, swapping positions, scaled lengths and intensities
+        ' through an Object temporary.
         If xQ2 < xQ1 Then
             Dim t As Object
             t = xQ2 : xQ2 = xQ1 : xQ1 = t
             t = yQ2 : yQ2 = yQ1 : yQ1 = t
             t = q2 : q2 = q1 : q1 = t
+            t = qQ2 : qQ2 = qQ1 : qQ1 = t
         End If
 
         ' Type 3 beams change slope at midspan, so a load crossing Portee/2 is drawn in two pieces
@@ -464,7 +465,7 @@ Partial Public Class Frm_Charges
                 For i = 1 To NbFleche
                     XO = xQ1 + i * dXM
                     YO = yQ1 + i * dYM
-                    XP = XO + (q1 + i * dlFl) * SinA
+                    XP = XO - (q1 + i * dlFl) * SinA
                     YP = YO + (q1 + i * dlFl) * CosA
                     AddFleche(MyGr, MyPen, XO, YO, XP, YP, MyParAff, True, False)
                 Next
