@@ -1160,6 +1160,7 @@ Partial Public Class Frm_Charges
                 MyCharges(iCas).DistributedLoads(iIndF).xPos2 = Valeur * kUnitLongueur(CInt(indUnitLongueur))
             End If
             MAJ_Reactions()
+            GenereSections()
             MAJ_MVNInternes()
             lMAJSphere = True
             img_Dessin.Invalidate() 'rafraichissement du dessin
