@@ -128,6 +128,7 @@ Partial Public Class Frm_Charges
                 MyCharges(iCas).PonctualLoads(i).xPos = MaVal * kUnitLongueur(indUnitLongueur)
             End If
             MAJ_Reactions()
+            GenereSections()
             MAJ_MVNInternes()
             ' Raised only after a position change, so the drawing code knows the force layout
             ' has moved.
@@ -791,14 +792,15 @@ Partial Public Class Frm_Charges
         Frm_InfoPoidsPoutre.Dispose()
 
         ' Afterwards the self-weight line load is recomputed and load 0 is shown again.
-        ' Reactions and internal forces are then refreshed, but this handler does not
-        ' invalidate the drawing.
+        ' Reactions and internal forces are then refreshed, and the drawing is
+        ' invalidated.
         MAJ_ChargeLineicPP()
 
         AfficherChargeLineiqueI(0)
 
         MAJ_Reactions()
         MAJ_MVNInternes()
+        img_Dessin.Invalidate()
 
     End Sub
 
