@@ -66,9 +66,14 @@ Public Class Frm_ConfigLogo
     Private Sub MAJ_Picture()
         If IO.File.Exists(FileLocal) Then
             Dim fsImage As System.IO.FileStream
-            fsImage = New System.IO.FileStream(FileLocal, IO.FileMode.Open)
-            img_Logo.Image = Drawing.Image.FromStream(fsImage)
-            fsImage.Close()
+            fsImage = New System.IO.FileStream(FileLocal, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Try
+                Using imgTemp As Drawing.Image = Drawing.Image.FromStream(fsImage)
+                    img_Logo.Image = New Drawing.Bitmap(imgTemp)
+                End Using
+            Finally
+                fsImage.Close()
+            End Try
             img_Logo.Invalidate()
         Else
             ' A missing or empty path clears the preview instead of keeping the previous image.
@@ -102,6 +107,7 @@ Public Class Frm_ConfigLogo
         ' becomes RepACB.Config\CustomLogo.png.
         If lConfigDirect Then
             Frm_Configuration.lAddLogoLocal = chk_ShowLogo.Checked
+            If String.IsNullOrEmpty(FileLocal) Then Exit Sub
             strExt = Path.GetExtension(FileLocal)
             strFile = Path.GetFileNameWithoutExtension(FileLocal)
             strRep = Path.GetDirectoryName(FileLocal)
@@ -140,6 +146,7 @@ Public Class Frm_ConfigLogo
 
         dlgImport.InitialDirectory = RepACB.WorkDataDefault
         objDirInfo = New DirectoryInfo(RepACB.WorkDataDefault)
+        Dim strAncienFichier As String = FileLocal
         Try
             ' Cancelling, or an empty file name, leaves FileLocal and the preview unchanged.
             If dlgImport.ShowDialog() = Windows.Forms.DialogResult.OK And dlgImport.FileName <> String.Empty Then
@@ -148,6 +155,8 @@ Public Class Frm_ConfigLogo
                 MAJ_Picture()
             End If
         Catch ex As Exception
+            FileLocal = strAncienFichier
+            GestionErreursACB(Me.Name, "Btn_Logo_Click", "Probleme dans la lecture de l'image")
         End Try
         dlgImport.Dispose()
     End Sub
