@@ -113,9 +113,11 @@ Public Class Frm_ConfigNEW_CalculationSheet
         ' An empty or missing path takes the Else branch, which clears the preview and hides the
         ' remove button.
         If System.IO.File.Exists(Frm_ConfigNEW.LogoFileNameLocal) Then
-            Dim fs As New FileStream(Frm_ConfigNEW.LogoFileNameLocal, FileMode.Open)
-            img_Logo.Image = System.Drawing.Image.FromStream(fs)
-            fs.Close()
+            Using fs As New FileStream(Frm_ConfigNEW.LogoFileNameLocal, FileMode.Open, FileAccess.Read)
+                Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+                    img_Logo.Image = New System.Drawing.Bitmap(img)
+                End Using
+            End Using
             img_Logo.Invalidate()
             Btn_Close.Visible = True
         Else
@@ -173,16 +175,18 @@ Public Class Frm_ConfigNEW_CalculationSheet
         m_FileDial.Filter = strImages & " | *.jpg; *.bmp; *.png"
         m_FileDial.InitialDirectory = RepACB.WorkDataDefault
         Dim MyDir As New DirectoryInfo(RepACB.WorkDataDefault)
+        Dim OldLogo As String = Frm_ConfigNEW.LogoFileNameLocal
 
         Try
             If m_FileDial.ShowDialog() = Windows.Forms.DialogResult.OK And m_FileDial.FileName <> String.Empty Then
-                ' The path is stored before the picture loads, so a load failure that ends in the
-                ' Catch leaves the new path in place.
+                ' The path is stored before the picture loads; a load failure that ends in the
+                ' Catch puts the previous path back.
                 Frm_ConfigNEW.LogoFileNameLocal = m_FileDial.FileName
                 MAJ_Picture()
             End If
         Catch ex As Exception
-
+            Frm_ConfigNEW.LogoFileNameLocal = OldLogo
+            MessageBox.Show(ex.Message)
         End Try
         ' Runs after the Try, so the dialog is disposed whether the load succeeded or failed.
         m_FileDial.Dispose()
