@@ -597,7 +597,11 @@ Public Class Frm_Configuration
             ' *****************************************************************************
             ' Gestion de la langue générale de l'application
             ' *****************************************************************************
-            ValeurString = tabAbbrege.Item(lst_Langue.Items.IndexOf(lst_Langue.Text))
+            If lst_Langue.Items.IndexOf(lst_Langue.Text) >= 0 Then
+                ValeurString = tabAbbrege.Item(lst_Langue.Items.IndexOf(lst_Langue.Text))
+            Else
+                ValeurString = InfoACB.Langue
+            End If
             ' The list text is turned back into an index, which then picks the abbreviation in
             ' tabAbbrege. The global language, the main form's Tag and the language file change
             ' only when the code differs.
@@ -658,11 +662,13 @@ Public Class Frm_Configuration
             ' Gestion des répertoires
             ' *****************************************************************************
             ' Répertoire de travail vers le fichier initial lui-même
-            If RepTravail <> RepACB.WorkData Then lModifieIni = True
-            ' The change test compares against WorkData, while RepTravail started from
-            ' WorkDataDefault; both globals then receive the edited folder.
-            RepACB.WorkDataDefault = RepTravail
-            RepACB.WorkData = RepTravail
+            ' The change test compares against WorkDataDefault, from which RepTravail started;
+            ' both globals receive the edited folder only when it changed.
+            If RepTravail <> RepACB.WorkDataDefault Then
+                lModifieIni = True
+                RepACB.WorkDataDefault = RepTravail
+                RepACB.WorkData = RepTravail
+            End If
 
             ' Type de répertoire : Defaut ou last
             ValeurBool = opt_Default.Checked
@@ -804,6 +810,7 @@ Public Class Frm_Configuration
 
         While (f2 > sWI)
             pos1 = Repertoire.IndexOf(sPath, pos1 + 1)
+            If pos1 = -1 Then Exit While
             MotAffiche = Repertoire.Substring(0, posX) & sPath & "..." & sPath & Repertoire.Substring(pos1 + 1)
             f2 = MyGr.MeasureString(MotAffiche, NomFONTLocal).Width
         End While
