@@ -165,8 +165,8 @@ Partial Public Class Frm_Dalle
             tabTxt_ZonLongueur(i).Visible = True
             tabTxt_ZonLongueur(i).Text = GetStringNoUnit(MyDalle.ZonLongueur(i), Enu_TypeVariable.Longueur)
             tabCmb_NbRows(i).Visible = True
-            ' A stored count n selects index n - 1, since the list starts at 1.
-            tabCmb_NbRows(i).SelectedIndex = MyDalle.ZonNbRows(i) - 1
+            ' A stored count n selects index n - 1, since the list starts at 1, capped to the list.
+            tabCmb_NbRows(i).SelectedIndex = System.Math.Min(MyDalle.ZonNbRows(i), tabCmb_NbRows(i).Items.Count) - 1
 
             ' A perpendicular deck shows the rib-pitch combo; every other case shows the spacing
             ' textbox in the same place.
@@ -448,9 +448,9 @@ Partial Public Class Frm_Dalle
             Next iZone
         End If
 
-        ' Spacing textboxes exist only for a solid slab. ZONESPACINGMAX is divided by
+        ' Spacing textboxes are used unless the deck runs perpendicular. ZONESPACINGMAX is divided by
         ' kUnitLongueur for the current dimension unit before it is compared with the typed text.
-        If opt_DallePleine.Checked Then
+        If Not (MyDalle.dType = cls_Dalle.Enu_TypeDalle.DalleAvecBac And MyDalle.Bac.SensPorteur = Cls_Bac.Enu_SensPorteur.Perpendiculaire) Then
             For iZone = 0 To MyDalle.nZones - 1
                 iWrk = ValideSaisieTextBox(tabTxt_ZonSpacing(iZone), True, 0, True, ZONESPACINGMAX / kUnitLongueur(indUnitDimensions), rValeur)
                 If iWrk <> 0 Then
@@ -461,7 +461,7 @@ Partial Public Class Frm_Dalle
         End If
 
         ' The maximum-spacing check runs only when everything else passed, and is measured against
-        ' MyDalle.Epaisseur. On a deck, the spacing is the rib pitch e times the chosen rib count.
+        ' MyDalle.Epaisseur. On a perpendicular deck, the spacing is the rib pitch e times the chosen rib count.
         ' For example, with e = 0.2 and 4 ribs the spacing is 0.8; with a 0.12 slab the limit is 6
         ' × 0.12 = 0.72, so the zone fails.
         If lGlbErreur Then
@@ -471,7 +471,7 @@ Partial Public Class Frm_Dalle
             lBacBumsp = False
 
             For iZone = 0 To MyDalle.nZones - 1
-                If opt_DallePleine.Checked Then
+                If Not (MyDalle.dType = cls_Dalle.Enu_TypeDalle.DalleAvecBac And MyDalle.Bac.SensPorteur = Cls_Bac.Enu_SensPorteur.Perpendiculaire) Then
                     rTmpE = MyDalle.ZonEspacement(iZone)
                 Else
                     rTmpE = MyDalle.Bac.e * (tabCmb_PasRib(iZone).SelectedIndex + 1)
