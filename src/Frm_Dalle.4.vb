@@ -801,6 +801,7 @@ Partial Public Class Frm_Dalle
         BrushBeamSup.Dispose()
         HachureDalle.Dispose()
         BrushConnector.Dispose()
+        PenCotation.Dispose()
 
 #End Region
 
