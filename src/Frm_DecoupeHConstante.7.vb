@@ -87,9 +87,9 @@ Partial Public Class Frm_DecoupeHConstante
 
     Private Sub txt_WRayon_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_WRayon.TextChanged
         If lBuild Then Exit Sub
-        ' The lower bound is one internal length unit in display units; this box uses
-        ' indUnitLongueur while the others use indUnitDimensions.
-        Dim minimum As Double = 1 / kUnitLongueur(indUnitLongueur)
+        ' The lower bound is the larger of one internal length unit and half the span, in display
+        ' units; this box uses indUnitLongueur while the others use indUnitDimensions.
+        Dim minimum As Double = Math.Max(1, MyBeam.PorteeH / 2) / kUnitLongueur(indUnitLongueur)
         Dim maximum As Double = 0
 
         Dim Valeurtemp As Double
