@@ -304,8 +304,8 @@ Partial Public Class Frm_DecoupeHVariable
             TabControl1.SelectedTab = Tab_Solution
             PreparationErrorProvidersSolution()
         End If
-        ' Whichever branch ran above, the wizard tab's error providers are prepared last.
-        PreparationErrorProvidersAssistance()
+        ' The wizard tab's error providers are prepared again only when the wizard tab was selected above.
+        If TabControl1.SelectedTab Is Tab_Assistance Then PreparationErrorProvidersAssistance()
         AffichagePoutreDefinie()
         MAJ_OptSLargeurMontant()
         ' The tab index remembered from the last close, saved by every button, is applied after
