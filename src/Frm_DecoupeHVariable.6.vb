@@ -29,8 +29,8 @@ Partial Public Class Frm_DecoupeHVariable
         EnveloppeEntraxeHV(opt_SDiametreConstant.Checked, lMonoPente, MyBeam.PorteeH, MyBeam.SectionSup, MyBeam.HauteurOri, MyBeam.HauteurExt, DecoupeK, EpsilonW, kFinesse, EntraxeMin, EntraxeMax, lOK)
         ' Union of the two ranges, e.g. absolute 300..500 and general 250..450 gives 250..500 on
         ' the absolute label.
-        If EntraxeMin > EntraxeTMin Then EntraxeMin = EntraxeTMin
-        If EntraxeMax < EntraxeTMax Then EntraxeMax = EntraxeTMax
+        If lOKEntraxeT AndAlso EntraxeMin > EntraxeTMin Then EntraxeMin = EntraxeTMin
+        If lOKEntraxeT AndAlso EntraxeMax < EntraxeTMax Then EntraxeMax = EntraxeTMax
         ' If only the general range exists, the absolute label takes it instead of reporting no
         ' solution.
         If Not lOK And lOKEntraxeT Then
@@ -72,8 +72,8 @@ Partial Public Class Frm_DecoupeHVariable
         EnveloppeDiaConstantHV(lMonoPente, MyBeam.PorteeH, MyBeam.SectionSup, MyBeam.HauteurOri, MyBeam.HauteurExt, DecoupeK, EpsilonW, kFinesse, DiametreMin, DiametreMax, lOK)
         ' Same widening as for the spacing: the absolute diameter range is made to contain the
         ' general one, and replaces it when only the general one exists.
-        If DiametreMin > DiametreTMin Then DiametreMin = DiametreTMin
-        If DiametreMax < DiametreTMax Then DiametreMax = DiametreTMax
+        If lOKDiametreT AndAlso DiametreMin > DiametreTMin Then DiametreMin = DiametreTMin
+        If lOKDiametreT AndAlso DiametreMax < DiametreTMax Then DiametreMax = DiametreTMax
         If Not lOK And lOKDiametreT Then
             lOK = True
             DiametreMin = DiametreTMin
