@@ -129,7 +129,7 @@ Partial Public Class Frm_DecoupeHVariable
     Private Function GetMasseCellulaire(ByVal MassePleine As Double, ByVal nbRef As Integer, ByVal Dia01 As Double, ByVal Dia0N As Double, ByVal Tw As Double) As Double
         Dim i As Integer, Diai As Single, masseOuv As Single = CSng(0)
         For i = 1 To nbRef
-            Diai = CSng(((i - 1) * Dia0N + (nbRef - i) * Dia01) / (nbRef - 1))
+            Diai = CSng(If(nbRef > 1, ((i - 1) * Dia0N + (nbRef - i) * Dia01) / (nbRef - 1), Dia01))
             masseOuv += PI * Diai ^ 2 / 4 * Tw
         Next i
         ' nbRef covers only one half of a two-slope beam, so the removed mass is doubled to cover
@@ -167,7 +167,11 @@ Partial Public Class Frm_DecoupeHVariable
         Me.MassePleine = Me.GetMassePleine
         ' Assumes Ouvertures holds at least nbRef entries. The first and last reference openings
         ' set the range of interpolated diameters.
-        masse = Me.GetMasseCellulaire(Me.MassePleine, nbRef, Me.MyBeam.Ouvertures(0).Diametre, Me.MyBeam.Ouvertures(nbRef - 1).Diametre, Me.MyBeam.SectionSup.Tw)
+        If nbRef > 0 Then
+            masse = Me.GetMasseCellulaire(Me.MassePleine, nbRef, Me.MyBeam.Ouvertures(0).Diametre, Me.MyBeam.Ouvertures(nbRef - 1).Diametre, Me.MyBeam.SectionSup.Tw)
+        Else
+            masse = Me.MassePleine
+        End If
 
 
         Me.txt_SMasse.Text = Format(masse, "0.")
