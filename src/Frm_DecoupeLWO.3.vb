@@ -294,6 +294,7 @@ Partial Public Class Frm_DecoupeLWO
 
                 If MyOuv(i).xPos > MyOuv(j).xPos Then
 
+                    lSel1 = SelectedCells.Contains(i)
                     lSel2 = SelectedCells.Contains(j)
 
                     'Sens Modifié
@@ -375,7 +376,7 @@ Partial Public Class Frm_DecoupeLWO
 
         '----- Traitement Largeur
         If Not lCircular Then
-            EnveloppeValeursPan(txt_Largeur.Name, lCircular, ValMin, ValMax, False, 0)
+            EnveloppeValeursPan(txt_Largeur.Name, lCircular, ValMin, ValMax, False, IndiceSaisieEnCoursPan())
             iSaisie = ValideSaisieTextBox(txt_Largeur, True, ValMin / kUnitLongueur(indUnitLocal), True, ValMax / kUnitLongueur(indUnitLocal), ValRead)
             If iSaisie Then
                 NotifieErreurSaisie(iSaisie, txt_Largeur, Err_PanLargeur, ValMin, ValMax)
@@ -505,10 +506,8 @@ Partial Public Class Frm_DecoupeLWO
                 '-------- Traitement hauteur/diamètre 
             Case txt_HauteurDiametre.Name
                 If lCircular Then
-                    ' CInt rounds the eccentricity to the nearest integer, halves to even, before
-                    ' the diameter limits are computed; for example, 12.5 becomes 12 and 13.5
-                    ' becomes 14.
-                    EnveloppesDiametre(CInt(tempExcentrement), ValMin, ValMax)
+                    ' Same limits as those shown on entering the box.
+                    EnveloppesDiametre(tempExcentrement, tempXPos, ValMin, ValMax)
                 Else
                     EnveloppesHauteur(tempExcentrement, MyBeam.SectionSup, 0, ValMin, ValMax)
                 End If
@@ -581,15 +580,15 @@ Partial Public Class Frm_DecoupeLWO
 
 
     ''' <summary>
-    ''' When editing, returns the selected slot; when creating, returns nbOuv+1, and callers add one
-    ''' more to form the displayed number.
+    ''' When editing, returns the selected slot; when creating, returns nbOuv, the new slot, and
+    ''' callers add one to form the displayed number.
     ''' </summary>
     Private Function IndiceSaisieEnCoursPan() As Integer
 
         If lModify Then
             IndiceSaisieEnCoursPan = SelectedCells(0)
         Else
-            IndiceSaisieEnCoursPan = nbOuv + 1
+            IndiceSaisieEnCoursPan = nbOuv
         End If
 
     End Function
@@ -598,8 +597,7 @@ Partial Public Class Frm_DecoupeLWO
     ''' <summary>
     ''' Sends the box name to the matching limit routine, builds the caption with the 1-based
     ''' opening number, and shows it only when lNotify is set. The width case reads the stiffening
-    ''' of MyBeam.Ouvertures(Indice), the beam's saved openings rather than MyOuv, so Indice must
-    ''' exist in that collection.
+    ''' of MyOuv(Indice) when that slot exists; a new opening has no double-sided stiffening.
     ''' </summary>
     Private Sub EnveloppeValeursPan(ByVal TxtName As String, _
                                     ByVal lCircular As Boolean, _
@@ -636,7 +634,7 @@ Partial Public Class Frm_DecoupeLWO
 
                 '----Traitement largeur
             Case txt_Largeur.Name
-                lRaidLongi = (MyBeam.Ouvertures(Indice).RaidissageLongi = Cls_Ouverture.Enu_RaidissageLongi.DoubleSided)
+                lRaidLongi = (Indice < nbOuv AndAlso MyOuv(Indice).RaidissageLongi = Cls_Ouverture.Enu_RaidissageLongi.DoubleSided)
                 EnveloppesLargeur(tempHauteur, tempExcentrement, tempXPos, lRaidLongi, ValMin, ValMax)
                 Chaine = RemplaceDollar(str_OuvLargeur, CStr(Indice + 1))
 
@@ -818,6 +816,7 @@ Partial Public Class Frm_DecoupeLWO
                 AddLigne(MyGr, MyPen, xPoints(i), yFB - DeltaH / 2, xPoints(i), yFB + DeltaH / 2, MyParAff)
 
             Next
+            MyPen.Dispose()
         End If
 
     End Sub
@@ -936,6 +935,8 @@ Partial Public Class Frm_DecoupeLWO
             ' everything else, so they stay on top.
             DrawOuvertureSouris(MyGr, False, MyOuv(SelectedCells(i)), XAffichageOuverture(SelectedCells(i)), SelectedCells(i) + 1, 0, True, MyFont, MyParAff)
         Next
+
+        MyPen.Dispose()
 
     End Sub
 
