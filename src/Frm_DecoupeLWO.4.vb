@@ -508,7 +508,7 @@ Partial Public Class Frm_DecoupeLWO
             Dim lReDraw As Boolean
             ' The threshold is one hundredth of the span, so PorteeH 8000 gives 80. Beyond that, a
             ' selection that does not contain the dragged opening is dropped.
-            lReDraw = Math.Abs(xNew - xInitial) > MyBeam.PorteeH / 100
+            lReDraw = Math.Abs(xNew - Me.MyOuv(Me.iCellMouseMove).xPos) > MyBeam.PorteeH / 100
             If lReDraw And Me.SelectedCells.Count > 0 Then
                 If Not Me.SelectedCells.Contains(Me.iCellMouseMove) Then
                     Me.SelectedCells.Clear()
@@ -927,6 +927,7 @@ Partial Public Class Frm_DecoupeLWO
                     Else
                         SelectedCells.Clear()
                         SelectedCells.Add(iCellMouseMove)
+                        MAJ_ZonesDupplication()
                     End If
                 End If
 
