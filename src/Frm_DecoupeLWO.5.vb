@@ -84,6 +84,8 @@ Partial Public Class Frm_DecoupeLWO
 		' After the removals the stored indices no longer name the same openings, so the
 		' selection is emptied.
 		SelectedCells.Clear()
+		iCellOriDup = -1
+		InitialiseConflits()
 		img_Dessin.Invalidate()
 
 	End Sub
@@ -153,6 +155,7 @@ Partial Public Class Frm_DecoupeLWO
 		' The array is released along with the count. ReDim Preserve in the duplication code
 		' can grow it again from Nothing.
 		MyOuv = Nothing
+		iCellOriDup = -1
 
 		SelectedCells.Clear()
 		' Both index lists would otherwise refer to openings that no longer exist.
