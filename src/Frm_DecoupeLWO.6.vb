@@ -143,7 +143,7 @@ Partial Public Class Frm_DecoupeLWO
         ' offset of 20 then lowers it to 320.
         ValMax = System.Math.Min(LimitesLWO.RatioMaxAsurHRectangulaire * MyBeam.HauteurOri, MyBeam.HauteurOri - 2 * HTe)
 
-        ValMax = ValMax - 2 * Excentrement
+        ValMax = ValMax - 2 * System.Math.Abs(Excentrement)
     End Sub
     Private Sub EnveloppesDiametre(ByVal Indice As Integer, ByRef ValMin As Double, ByRef ValMax As Double)
         Dim Excentrement As Double = MyOuv(Indice).yPos - MyBeam.HMembInfOri
