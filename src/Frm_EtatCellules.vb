@@ -256,7 +256,7 @@ Public Class Frm_EtatCellules
     ''' <summary>
     ''' Releases the font and pen created in InitialisationFenetre.
     ''' </summary>
-    Private Sub Frm_CellulesNew_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub Frm_CellulesNew_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         MyFont.Dispose()
         MyPen.Dispose()
     End Sub
@@ -328,10 +328,11 @@ Public Class Frm_EtatCellules
                 Next i
             End If
 
-            ' A changed grade only sets lDifferent here.
+            ' A changed grade sets lDifferent and is stored on the beam.
             nuance = cmb_Nuance.Text
 
             If tabPoutres(iPoutreEnCours).RingNuance <> nuance Then lDifferent = True
+            tabPoutres(iPoutreEnCours).RingNuance = nuance
 
         End If
         '---Enleve le raidissage circulaire pour les ouvertures cochées
@@ -648,6 +649,7 @@ Public Class Frm_EtatCellules
     ''' </summary>
     Private Sub opt_CellNormale_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt_CellNormale.CheckedChanged
         'met l'état des cellules en vide
+        If Not opt_CellNormale.Checked Then Exit Sub
 
         Dim i As Integer
         For i = 0 To SelectedCells.Count - 1
@@ -657,6 +659,7 @@ Public Class Frm_EtatCellules
         img_Main.Invalidate()
     End Sub
     Private Sub opt_CellRebouchee_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt_CellRebouchee.CheckedChanged
+        If Not opt_CellRebouchee.Checked Then Exit Sub
         Dim i As Integer
         For i = 0 To SelectedCells.Count - 1
             MyBeam.Ouvertures.Item(SelectedCells.Item(i)).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULEFERMEE
@@ -666,6 +669,7 @@ Public Class Frm_EtatCellules
     End Sub
 
     Private Sub opt_CellRaidie_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt_CellRaidie.CheckedChanged
+        If Not opt_CellRaidie.Checked Then Exit Sub
         Dim i As Integer
         For i = 0 To SelectedCells.Count - 1
             MyBeam.Ouvertures.Item(SelectedCells.Item(i)).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULERAIDIE
