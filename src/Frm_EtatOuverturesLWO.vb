@@ -134,7 +134,7 @@ Public Class Frm_EtatOuverturesLWO
             GestionErreursACB(Me.Name, "GestionLangue", "Probleme dans la lecture des champs langue")
         End Try
 
-        If Not lWizard Then
+        If iComWnd = Enu_Fenetre.Nulle Then
             cmd_Valider.Text = strOK
         Else
             cmd_Valider.Text = strNext
@@ -299,6 +299,7 @@ Public Class Frm_EtatOuverturesLWO
         ' The stiffening lines are drawn last so they stay visible over the opening highlights.
         MyBeam.DrawFilledRaidissage(MyGr, MyParAff, MyPen)
         MyFont.Dispose()
+        MyPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -321,6 +322,7 @@ Public Class Frm_EtatOuverturesLWO
             'Vérifier s'il s'agit d'une ouverture circulaire ou  carrée non selectable
             If MyBeam.Ouvertures(SelectedCells(0)).Shape = Cls_Ouverture.Enu_Shape.OUVERTURECIRCULAIRE Then
                 grp_Message.Visible = True
+                grp_Raidissage.Visible = False
                 etq_Message.Text = strNoStiffeningCircular
             ElseIf MyBeam.Ouvertures(SelectedCells(0)).Shape = Cls_Ouverture.Enu_Shape.OUVERTURERECTANGULAIRE Then
                 If IsRaidissagePossible(MyBeam, SelectedCells.Item(0)) Then
@@ -437,6 +439,7 @@ Public Class Frm_EtatOuverturesLWO
             chk_Longi.Checked = False
             chk_Transverse.Checked = False
         End If
+        lCheckPrevious = chk_Transverse.Checked
 
         'EtatDimRaid
         iIndice = SelectedCells.Item(0)
@@ -611,14 +614,13 @@ Public Class Frm_EtatOuverturesLWO
         Dim lModif As Boolean = Not (lSaveEnabled = chk_Transverse.Enabled)
 
         If Not chk_Transverse.Enabled Then
-            lCheckPrevious = chk_Transverse.Checked
+            If lModif Then lCheckPrevious = chk_Transverse.Checked
             chk_Transverse.Checked = False
         End If
 
         If lModif And chk_Transverse.Enabled Then
             chk_Transverse.Checked = lCheckPrevious
         End If
-        etq_Annonce.Text = lCheckPrevious
 
     End Sub
 
@@ -639,12 +641,16 @@ Public Class Frm_EtatOuverturesLWO
     End Sub
 
     ''' <summary>
-    ''' There is no lBuild check here. Unticks made by RemplirConditionRaidissageSelected or
-    ''' MAJPanRaid also write False to lRaidissageVertical of every selected opening.
+    ''' Exits while lBuild is set. Unticks made by MAJPanRaid also write False to
+    ''' lRaidissageVertical of every selected opening.
     ''' </summary>
     Private Sub chk_Transverse_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk_Transverse.CheckedChanged
         Dim lTransChecked As Boolean
         Dim iI As Integer
+
+        If lBuild Then
+            Exit Sub
+        End If
 
         lTransChecked = chk_Transverse.Checked
         For iI = 0 To SelectedCells.Count - 1
