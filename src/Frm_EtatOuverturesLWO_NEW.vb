@@ -77,6 +77,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
     ''' Captions are loaded before the initialisation runs.
     ''' </summary>
     Private Sub Frm_EtatOuverturesLWO_NEW_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lWizard = (iComWnd <> Enu_Fenetre.Nulle)
         GestionLangues()
         InitialisationFenetre()
     End Sub
@@ -249,6 +250,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
 
         For iBcl = 0 To MyBeam.Ouvertures.Count - 1
 
+            lTempo = False
             GereTransfertValeur(MyBeam.Ouvertures(iBcl).Raidisseur.aVs, tabPoutres(iPoutreEnCours).Ouvertures(iBcl).Raidisseur.aVs, lTempo)
             GereTransfertValeur(MyBeam.Ouvertures(iBcl).Raidisseur.bSl, tabPoutres(iPoutreEnCours).Ouvertures(iBcl).Raidisseur.bSl, lTempo)
             GereTransfertValeur(MyBeam.Ouvertures(iBcl).Raidisseur.tSl, tabPoutres(iPoutreEnCours).Ouvertures(iBcl).Raidisseur.tSl, lTempo)
@@ -332,6 +334,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
         'Dessin des raidisseurs de continuité
         PenRaid = New Pen(Color.Black, 0.5)
         MyBeam.DrawFilledRaidissage(MyGr, MyParAff, PenRaid)
+        PenRaid.Dispose()
 
         Police.Dispose()
     End Sub
@@ -536,6 +539,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
         Next
 
         BrushBeamSup.Dispose()
+        BrushBeam.Dispose()
     End Sub
     ''' <summary>
     ''' Fills one vertical stiffener as a closed seven-point outline against the web face, with both
@@ -623,7 +627,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
 
         BrushBeam = New LinearGradientBrush(New PointF(0, 0), New PointF(sWI, sHI), Color.DarkGray, ColorBeamSup.Couleur)
 
-        AddRectanglePlein(MyGr, BrushBeam, New Pen(Color.Black), XminMainBeam, YminMainBeam, XmaxMainBeam, YmaxMainBeam, ParAffOuv, True, False)
+        AddRectanglePlein(MyGr, BrushBeam, PenAcier, XminMainBeam, YminMainBeam, XmaxMainBeam, YmaxMainBeam, ParAffOuv, True, False)
 
         ' On dessine la semelle sup
         AddLigne(MyGr, PenAcier, XminMainBeam, YmaxMainBeam, XmaxMainBeam, YmaxMainBeam, ParAffOuv)
@@ -685,6 +689,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
         BrushBeam.Dispose()
         OuvBrush.Dispose()
         BrushRingC.Dispose()
+        BrushRingL.Dispose()
 
     End Sub
     ''' <summary>
