@@ -280,7 +280,9 @@ Public Class Frm_ExportBIM
         MyParam = GetParametresAffichage(-MyCenterY, -MyCenterY, MyCenterY, MyCenterY, sWi, sHI)
         Dim X As Single = CSng((MyCenterX / 2) * Math.Sin(Angle))
         Dim Y As Single = CSng(-(MyCenterX / 2) * Math.Cos(Angle))
-        AddCerclePlein(MyGr, New SolidBrush(Color.Blue), X, Y, MinR, MyParam, True, New Pen(Color.Black))
+        Using MyBrush As New SolidBrush(Color.Blue), MyPen As New Pen(Color.Black)
+            AddCerclePlein(MyGr, MyBrush, X, Y, MinR, MyParam, True, MyPen)
+        End Using
     End Sub
 
 #End Region
