@@ -142,14 +142,15 @@ Partial Public Class Frm_GammaFactors
         CurrentW = CurrentW + LineLength + H
       End If
     Next
+    gr.Dispose()
 
     W = X
     H = Y
-    ' If the panel would pass the bottom of the form, its bottom is pinned to Me.Height. For
+    ' If the panel would pass the bottom of the form, its bottom is pinned to Me.ClientSize.Height. For
     ' example, with a height of 400, a panel of 100 and Y = 350, H becomes 300. If it also
     ' overflows on the right, it moves left by one more icon width.
-    If H + pan_Warning.Height > Me.Height Then
-      H = Me.Height - pan_Warning.Height
+    If H + pan_Warning.Height > Me.ClientSize.Height Then
+      H = Me.ClientSize.Height - pan_Warning.Height
       If W + pan_Warning.Width > Me.Width Then
         W = X - img_Warning.Width - pan_Warning.Width
       End If
@@ -157,7 +158,7 @@ Partial Public Class Frm_GammaFactors
       ' When only the right side overflows, the panel drops below the icon if it still fits
       ' vertically. Otherwise it moves one icon width further left.
       If W + pan_Warning.Width > Me.Width Then
-        If H + pan_Warning.Height + img_Warning.Height <= Me.Height Then
+        If H + pan_Warning.Height + img_Warning.Height <= Me.ClientSize.Height Then
           W = X - pan_Warning.Width
           H = H + img_Warning.Height
         Else
