@@ -106,9 +106,11 @@ Public Class Frm_Identification
             Btn_Logo.Text = strChange
             img_Logo.Visible = True
             etq_Warning.Visible = False
-            Dim fs As New IO.FileStream(FileACB.LogoNdC, IO.FileMode.Open)
-            img_Logo.Image = Image.FromStream(fs)
-            fs.Close()
+            Using fs As New IO.FileStream(FileACB.LogoNdC, IO.FileMode.Open)
+                Using imgFichier As Image = Image.FromStream(fs)
+                    img_Logo.Image = New Bitmap(imgFichier)
+                End Using
+            End Using
             img_Logo.Invalidate()
         Else
             Btn_Logo.Text = strDefine
