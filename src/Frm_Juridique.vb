@@ -140,7 +140,7 @@ Public Class Frm_Juridique
             If NbValues > 0 Then
                 ' Only the first four characters are compared, so a key such as "Language" also
                 ' matches. If several LANG lines exist, the last one wins.
-                KeyWord = Recup(1).Substring(0, 4).ToUpper
+                KeyWord = Recup(1).Substring(0, Math.Min(4, Recup(1).Length)).ToUpper
                 Status = NbValues > 1
                 If Status Then Value = Recup(2).ToUpper
                 If KeyWord = "LANG" Then Langue = Value
