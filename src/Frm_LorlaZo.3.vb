@@ -82,6 +82,7 @@ Partial Public Class Frm_LorlaZo
 
                     Call Frm_DecoupeLWO.ShowDialog()
                     Call Frm_DecoupeLWO.Dispose()
+                    Me.ToolStrip_DecoupeLWO.Checked = False
 
                 Else
                     Me.btn_Decoupe.Checked = True
@@ -735,5 +736,8 @@ Partial Public Class Frm_LorlaZo
             strCote = GetStringInUnit(dRayon * (dAngleTotal / 2 - dAngle), Enu_TypeVariable.Dimension, 4, 3, False)
             AddTexte(MyGr, MyBrush, strCote, MyFont, tabX(6), tabY(6), MyParAff, HorizontalAlignment.Right, VerticalAlignement.Middle)
         End If
+
+        MyPen.Dispose()
+        MyBrush.Dispose()
     End Sub
 End Class
