@@ -151,7 +151,7 @@ Partial Public Class Frm_LorlaZo
             Dim kR As Single = (Me.VScrollBar.Maximum - Me.VScrollBar.LargeChange)
             ' Inverse of the vertical mapping: Value 200 over a range of 800 gives 1 - 0.25 =
             ' 0.75.
-            kCentrageY = Math.Max(0.0F, 1 - (Me.VScrollBar.Value / kR))
+            kCentrageY = Math.Max(0.0F, 1 - (e.NewValue / kR))
             Me.img_Main.Invalidate()
 
         Catch ex As Exception
