@@ -278,7 +278,7 @@ Public Class Frm_OptionLimites
     ''' </summary>
     Private Sub ModificationTextBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_CritMax.TextChanged, txt_ElancementAme.TextChanged, _
             txt_NbMiniOuv.TextChanged, txt_CritMin.TextChanged, txt_AlphaMax.TextChanged, _
-            txt_AlphaMin.TextChanged, txt_LargeurMontant.TextChanged, txt_Critere90Tw.TextChanged
+            txt_AlphaMin.TextChanged, txt_LargeurMontant.TextChanged, txt_Critere90Tw.TextChanged, txt_PourcentOuvRebou.TextChanged
         Dim _Single As Single
         'Variable de stockage des valeurs mini et maxi à appliquer en mm
         Dim fValMaxi As Single
@@ -288,11 +288,11 @@ Public Class Frm_OptionLimites
             Case txt_AlphaMin.Name
                 fValMini = ALPHABINF
                 fValMaxi = ALPHABSUP
-                Err_LargeurMontant.SetError(txt_LargeurMontant, "")
+                err_AlphaMini.SetError(txt_AlphaMin, "")
             Case txt_AlphaMax.Name
                 fValMini = ALPHABINF
                 fValMaxi = ALPHABSUP
-                Err_LargeurMontant.SetError(txt_LargeurMontant, "")
+                err_AlphaMaxi.SetError(txt_AlphaMax, "")
             Case txt_LargeurMontant.Name
                 ' The width bounds are kept in stored units and the box shows the display unit.
                 ' Dividing by kUnitLongueur converts them. If kUnitLongueur were 0.001, the range
@@ -307,11 +307,11 @@ Public Class Frm_OptionLimites
             Case txt_CritMin.Name
                 fValMini = CRIT7BINF
                 fValMaxi = CRIT7BSUP
-                err_AlphaMini.SetError(txt_CritMin, "")
+                Err_CritMin.SetError(txt_CritMin, "")
             Case txt_CritMax.Name
                 fValMini = CRIT7BINF
                 fValMaxi = CRIT7BSUP
-                err_AlphaMaxi.SetError(txt_CritMax, "")
+                Err_CritMax.SetError(txt_CritMax, "")
             Case txt_NbMiniOuv.Name
                 fValMini = NBMIN
                 fValMaxi = NBMAX
