@@ -238,6 +238,9 @@ Partial Public Class Frm_OptionsCAL
                 End If
             End If
         Next j
+        If lTrouve Then
+            BlocLangues.Add(MyBalise, MyBloc)
+        End If
     End Sub
 
     ''' <summary>
@@ -880,12 +883,12 @@ Partial Public Class Frm_OptionsCAL
     End Sub
 
     ''' <summary>
-    ''' Enter goes straight to FermerFenetre without the SaisieOKF checks that cmd_Valider_Click
-    ''' makes.
+    ''' Enter goes through cmd_Valider_Click, so it makes the same SaisieOKF checks as the OK
+    ''' button.
     ''' </summary>
     Private Sub Frm_OptionsCAL_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then
-            FermerFenetre()
+            cmd_Valider_Click(cmd_Valider, EventArgs.Empty)
         End If
     End Sub
     ''' <summary>
