@@ -145,7 +145,7 @@ Public Class Frm_OptionsCAL_CalculScope
         End Try
     End Sub
     Private Sub MAJLangueFenetre()
-        Dim BlocMyLangue As New Dictionary(Of String, String)
+        Dim BlocMyLangue As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(BlocMyLangue)
     End Sub
     ''' <summary>
@@ -306,10 +306,13 @@ Public Class Frm_OptionsCAL_CalculScope
                     Frm_OptionsCAL.LocalELANCEMENTAME = fValEntree
             End Select
             ' Only a fully valid page clears the flag; if another field is still wrong, the
-            ' previous parent state stays.
+            ' parent is marked as in error.
             If ValideSaisie() Then
                 Frm_OptionsCAL.SaisieOKF2 = True
                 Frm_OptionsCAL.FenetreErreur(1) = 0
+            Else
+                Frm_OptionsCAL.SaisieOKF2 = False
+                Frm_OptionsCAL.FenetreErreur(1) = 2
             End If
         End If
     End Sub
