@@ -158,7 +158,7 @@ Public Class Frm_OptionsCAL_CalculScope2
 
     Private Sub MAJLangueFenetre()
         'Mise à jour du texte de la fenetre par rapport au  langage selectionné
-        Dim MyBloc As New Dictionary(Of String, String)
+        Dim MyBloc As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
 
         GestionLangue(MyBloc)
     End Sub
@@ -597,6 +597,22 @@ Public Class Frm_OptionsCAL_CalculScope2
 
         If lBuild Then Exit Sub
         Frm_OptionsCAL.LocalScp2_lCritere_RatioAireSemelles = chk_AireSemelles.Checked
+        RevalideCriteres()
+
+    End Sub
+
+    ''' <summary>
+    ''' Reruns ValideSaisie after a criterion tick changes and updates the parent's flags.
+    ''' </summary>
+    Private Sub RevalideCriteres()
+
+        If ValideSaisie() Then
+            Frm_OptionsCAL.SaisieOKF3 = True
+            Frm_OptionsCAL.FenetreErreur(2) = 0
+        Else
+            Frm_OptionsCAL.SaisieOKF3 = False
+            Frm_OptionsCAL.FenetreErreur(2) = 3
+        End If
 
     End Sub
 
@@ -604,6 +620,7 @@ Public Class Frm_OptionsCAL_CalculScope2
 
         If lBuild Then Exit Sub
         Frm_OptionsCAL.LocalScp2_lCritere_HauteurProfile = chk_HauteurProfiles.Checked
+        RevalideCriteres()
 
     End Sub
 
@@ -611,6 +628,7 @@ Public Class Frm_OptionsCAL_CalculScope2
 
         If lBuild Then Exit Sub
         Frm_OptionsCAL.LocalScp2_lCritere_RatioHauteurProfile = chk_RatioHauteurProfiles.Checked
+        RevalideCriteres()
 
     End Sub
 
