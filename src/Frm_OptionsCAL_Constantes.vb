@@ -199,7 +199,7 @@ Public Class Frm_OptionsCAL_Constantes
 	End Sub
 
 	Private Sub MAJLangueFenetre()
-		Dim MyBloc As New Dictionary(Of String, String)
+		Dim MyBloc As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
 
 		GestionLangue(MyBloc)
 	End Sub
@@ -211,6 +211,7 @@ Public Class Frm_OptionsCAL_Constantes
 	Public Sub PreparationErrorProviders()
 
 		PrepareErreurTextBox(ErrTempRef, txt_TempReference, False)
+		PrepareErreurTextBox(ErrConvection, txt_ThermConvection, False)
 		PrepareErreurTextBox(ErrIncrementT, txt_IncrementTemps, False)
 		PrepareErreurTextBox(ErrFacteurForme, txt_FacteurForme, False)
 		PrepareErreurTextBox(ErrEmissiviteAcier, txt_EmissiviteAcier, False)
@@ -221,7 +222,7 @@ Public Class Frm_OptionsCAL_Constantes
 
 	Private Sub img_UnitBoltzmann_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles img_UnitBoltzmann.Paint
 
-		DrawUnitBoltzmann(e.Graphics, img_Expert.ClientRectangle.Width, img_Expert.ClientRectangle.Height)
+		DrawUnitBoltzmann(e.Graphics, img_UnitBoltzmann.ClientRectangle.Width, img_UnitBoltzmann.ClientRectangle.Height)
 
 	End Sub
 
@@ -286,7 +287,7 @@ Public Class Frm_OptionsCAL_Constantes
 
 	Private Sub img_UnitThermConvection_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles img_UnitThermConvection.Paint
 
-		DrawUnitConvection(e.Graphics, img_Expert.ClientRectangle.Width, img_Expert.ClientRectangle.Height)
+		DrawUnitConvection(e.Graphics, img_UnitThermConvection.ClientRectangle.Width, img_UnitThermConvection.ClientRectangle.Height)
 
 	End Sub
 
