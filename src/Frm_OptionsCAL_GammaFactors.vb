@@ -234,7 +234,7 @@ Public Class Frm_OptionsCAL_GammaFactors
         cmb_Category.SelectedIndex = 0
     End Sub
     Private Sub MAJLangueFenetre()
-        Dim MyBloc As New Dictionary(Of String, String)
+        Dim MyBloc As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(MyBloc)
     End Sub
  
@@ -252,6 +252,15 @@ Public Class Frm_OptionsCAL_GammaFactors
         MAJ_GammaV2Avail(lDiffGammaV)
 
         img_GammaV.Invalidate()
+
+        If Not lBuild Then
+            Frm_OptionsCAL.SaisieOKF6 = ValideSaisie()
+            If Frm_OptionsCAL.SaisieOKF6 Then
+                Frm_OptionsCAL.FenetreErreur.Item(5) = 0
+            Else
+                Frm_OptionsCAL.FenetreErreur.Item(5) = 6
+            End If
+        End If
 
     End Sub
     ''' <summary>
