@@ -85,7 +85,7 @@ Public Class Frm_OptionsCAL_Physical
 
     Private Sub MAJLangueFenetre()
         ' mise a Jour des etiquettes lors du changement de langue
-        Dim MyBloc As New Dictionary(Of String, String)
+        Dim MyBloc As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(MyBloc)
     End Sub
 
