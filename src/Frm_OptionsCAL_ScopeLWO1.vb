@@ -135,7 +135,7 @@ Public Class Frm_OptionsCAL_ScopeLWO1
     End Sub
 
     Private Sub MAJLangueFenetre()
-        Dim MyBloc As New Dictionary(Of String, String)
+        Dim MyBloc As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(MyBloc)
 
     End Sub
@@ -325,6 +325,9 @@ Public Class Frm_OptionsCAL_ScopeLWO1
 
         MyGr.DrawString(Symbol, MyFont, MySolidBrush, MyWidth, MyHeight) 'Trace le Texte sous forme graphique
         MyGr.DrawEllipse(MyPen, CSng(sWI / 2 - R), CSng(sHI / 2 - R), 2 * R, 2 * R)
+        MySolidBrush.Dispose()
+        MyPen.Dispose()
+        MyFont.Dispose()
     End Sub
 #End Region
 
