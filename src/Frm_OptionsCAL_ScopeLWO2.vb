@@ -107,7 +107,7 @@ Public Class Frm_OptionsCAL_ScopeLWO2
     ''' runs.
     ''' </summary>
     Private Sub MAJLangueFenetre()
-        Dim MyBloc As New Generic.Dictionary(Of String, String)
+        Dim MyBloc As Generic.Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(MyBloc)
     End Sub
     Private Sub GestionTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_WEndOuvC.TextChanged, txt_WEndOuvRHauteur.TextChanged, txt_WEndOuvRLongueur.TextChanged, txt_SpacingIsolatedR_H.TextChanged, txt_SpacingIsolatedR_A.TextChanged, txt_SpacingIsolatedC.TextChanged, txt_SpacingCloselyR.TextChanged, txt_SpacingCloselyCSteel.TextChanged, txt_SpacingCloselyCMixte.TextChanged, txt_SpacingRC_H.TextChanged, txt_SpacingRC_A.TextChanged
@@ -189,6 +189,9 @@ Public Class Frm_OptionsCAL_ScopeLWO2
 
         ' Redisplays all eleven values so the boxes match the restored fields.
         AfficherValeurs()
+        For Each oBox As Control In New Control() {txt_SpacingIsolatedC, txt_SpacingCloselyCSteel, txt_SpacingCloselyCMixte, txt_SpacingIsolatedR_H, txt_SpacingIsolatedR_A, txt_SpacingCloselyR, txt_SpacingRC_A, txt_SpacingRC_H, txt_WEndOuvC, txt_WEndOuvRHauteur, txt_WEndOuvRLongueur}
+            oBox.ForeColor = ColorOK.Couleur
+        Next
 
         lBuild = False
 
