@@ -124,7 +124,7 @@ Public Class Frm_OptionsCal_Cutting
     End Sub
 
     Private Sub MAJLangueFenetre()
-        Dim BlocLangues As New Dictionary(Of String, String)
+        Dim BlocLangues As Dictionary(Of String, String) = Frm_OptionsCAL.BlocLangues(BALISE)
         GestionLangue(BlocLangues)
     End Sub
 
@@ -188,15 +188,17 @@ Public Class Frm_OptionsCal_Cutting
         Err_ParametreB.SetError(txt_ParametreB, "")
         Err_ParametreC.SetError(txt_ParametreC, "")
 
+        Frm_OptionsCAL.LocalkRayonElastique = 1.1
+        txt_kRayon.Text = Format(Frm_OptionsCAL.LocalkRayonElastique, "0.00")
+        txt_kRayon.ForeColor = ColorOK.Couleur
+        Err_kRayon.SetError(txt_kRayon, "")
+
         ' After the boxes are refilled, the full check decides whether the page is marked valid
         ' again. If any box still fails, SaisieOKF1 and FenetreErreur(0) are left as they were.
         If ValideSaisie() Then
             Frm_OptionsCAL.SaisieOKF1 = True
             Frm_OptionsCAL.FenetreErreur(0) = 0
         End If
-
-        ' Set after the validation above; txt_kRayon is not refilled here.
-        Frm_OptionsCAL.LocalkRayonElastique = 1.1
 
         ' Setting Checked to False while lBuild is True still raises CheckedChanged, which reverts
         ' the box when the ChangeCheckedInterdit handler is attached.
