@@ -331,6 +331,13 @@ Public Class Frm_OptionsDataBases
         ' The comparison must come before this assignment, or the change would never be seen.
         OptionsDataBase.lSoftLimited = bValue
 
+        ' Filtre Soft
+        Dim sValue As String = txt_FiltreSoft.Text.Trim
+        If sValue <> OptionsDataBase.FiltreSoft.Trim Then
+            lModif = True
+        End If
+        OptionsDataBase.FiltreSoft = sValue
+
         'Gestion base de données generalisées
         bValue = chk_GeneralisedDataBases.Checked
         If bValue <> OptionsDataBase.lNewBase Then
