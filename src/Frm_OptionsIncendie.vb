@@ -184,9 +184,7 @@ Public Class Frm_OptionsIncendie
   End Sub
 
   Private Sub img_UnitBoltzmann_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles img_UnitBoltzmann.Paint
-    ' The size passed is that of img_Expert, not of the box being painted, so both unit drawings
-    ' are laid out against that fixed size.
-    DrawUnitBoltzmann(e.Graphics, Me.img_Expert.ClientRectangle.Width, Me.img_Expert.ClientRectangle.Height)
+    DrawUnitBoltzmann(e.Graphics, Me.img_UnitBoltzmann.ClientRectangle.Width, Me.img_UnitBoltzmann.ClientRectangle.Height)
   End Sub
 
   ''' <summary>
@@ -202,8 +200,8 @@ Public Class Frm_OptionsIncendie
     Dim Height As Single
     Dim Width As Single
     Txt = "x10"
-    Height = MyGr.MeasureString(Txt, MyFontNormal).Height
-    Width = MyGr.MeasureString(Txt, MyFontNormal).Width
+    Height = MyGr.MeasureString(Txt, fontNormal).Height
+    Width = MyGr.MeasureString(Txt, fontNormal).Width
     ' Only half the passed height is used for centring, so the text sits near the top: with a
     ' height of 26 and a measured text height of 13, PosY is (13 - 13) / 2 = 0.
     PosY = (sHI / 2 - Height) / 2
@@ -244,7 +242,7 @@ Public Class Frm_OptionsIncendie
   End Sub
 
   Private Sub img_UnitThermConvection_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles img_UnitThermConvection.Paint
-    DrawUnitConvection(e.Graphics, Me.img_Expert.ClientRectangle.Width, Me.img_Expert.ClientRectangle.Height)
+    DrawUnitConvection(e.Graphics, Me.img_UnitThermConvection.ClientRectangle.Width, Me.img_UnitThermConvection.ClientRectangle.Height)
   End Sub
 
   ''' <summary>
