@@ -432,7 +432,7 @@ Public Class Frm_ParametresHiVoss
         If tabPoutres(iPoutreEnCours).HivossParam.FurnitureType <> LocalHivoss.FurnitureType Then lChange = True
         tabPoutres(iPoutreEnCours).HivossParam.FurnitureType = LocalHivoss.FurnitureType
         If LocalHivoss.FurnitureType = INDEXCUSTOM Then
-            If tabPoutres(iPoutreEnCours).HivossParam.Amortissement(2) = LocalHivoss.Amortissement(2) Then
+            If tabPoutres(iPoutreEnCours).HivossParam.Amortissement(2) <> LocalHivoss.Amortissement(2) Then
                 lChange = True
             End If
         End If
