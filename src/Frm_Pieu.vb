@@ -171,8 +171,8 @@ Public Class Frm_Pieu
 
             ' Spacing and diameter share one minimum, the larger of the rib width and diameter
             ' texts in display units converted by the unit factor: 10 and 19 give 19 times that
-            ' factor.
-            minimum = Math.Max(CDbl(txt_LargNervure.Text), CDbl(txt_DiamPieu.Text)) * kUnitLongueur(indUnitDimensions)
+            ' factor. A text that is not a number counts as 0.
+            minimum = Math.Max(ValeurOuZero(txt_LargNervure.Text), ValeurOuZero(txt_DiamPieu.Text)) * kUnitLongueur(indUnitDimensions)
             GestionErreurTextBox(txt_Entraxe, Err_Entraxe, minimum, False, 0.0, False, kUnitLongueur(indUnitDimensions), _
                                  lEntraxe, "entraxe", BlocMessage("ERRVALEUR"), _
                                  BlocMessage("ERRVALNUM"), BlocMessage("ERRVALHLIM"), _
@@ -197,6 +197,13 @@ Public Class Frm_Pieu
             UserWarning(BlocMessage("ERREURSAISIE") & " :" & vbCr + Message)
         End If
 
+    End Function
+
+    Private Function ValeurOuZero(ByVal Texte As String) As Double
+        If IsNumeric(Texte) Then
+            Return CDbl(Texte)
+        End If
+        Return 0
     End Function
 
     ''' <summary>
