@@ -73,7 +73,7 @@ Public Class Frm_ResultatFleche
     Private indexCombi As New List(Of Integer)
     ''' <summary>
     ''' Indexed as (combination 0 to 5, section). This is the weighted sum of rows 0 to 2 of
-    ''' FlechesCasElem.
+    ''' FlechesCasElem, or of rows 0 to 3 for composite beams.
     ''' </summary>
     Private FlechesCombi(,) As Double = Nothing
     Private FlechesCombiMax() As Double = Nothing
@@ -294,34 +294,38 @@ Public Class Frm_ResultatFleche
             CalculFlechesAcierLWO(MyBeam, MyCht, FlechesCasElem, FlecheMaxCasElem, SectFMaxCasElem)
             CalculFlechesAcierLWO(MyBeamSansO, MyChtSansO, FlechesCasElemSansO, FlecheMaxCasElemSansO, SectFMaxCasElemSansO)
         Else
-            ' In this branch only MyBeam is calculated, through CalculFlechesAcier.
+            ' In this branch both beams are calculated through CalculFlechesAcier.
             MyBeam.InitialiseMVNInternes()
-            CalculFlechesAcier(MyBeam, MyCht, FlechesCasElem, MyT1, MyTInd1, FLecheH)
+            CalculFlechesAcier(MyBeam, MyCht, FlechesCasElem, FlecheMaxCasElem, SectFMaxCasElem, FLecheH)
+            MyBeamSansO.InitialiseMVNInternes()
+            CalculFlechesAcier(MyBeamSansO, MyChtSansO, FlechesCasElemSansO, FlecheMaxCasElemSansO, SectFMaxCasElemSansO, FLecheHSansO)
         End If
         MyBeam.MAJ_CoefficientsCombinaisons()
         MyBeamSansO.MAJ_CoefficientsCombinaisons()
         Dim k As Integer
+        Dim iDec As Integer = If(MyBeam.EstPoutreMixte, 1, 0)
         ' This runs while nbCharges is still 0 (RemplirComboBox has not run yet), so k - nbCharges
         ' is simply the combination index 0 to 5.
         For k = nbCharges To nbCharges + 5
             If MyBeam.lCombELSRules(k - nbCharges) Then
                 Dim Sec As Integer
                 For Sec = 0 To MyBeam.nSec - 1
-                    ' The combination is rows 0 to 2 weighted by that rule's coefficients. For
+                    ' The combination is rows 0 to 2 (rows 1 to 3 for composite beams, with the
+                    ' construction stage added to row 1) weighted by that rule's coefficients. For
                     ' example, deflections of 2, 5 and 4 mm with coefficients 1, 1 and 0.5 give 2
-                    ' + 5 + 2 = 9 mm. Rows 3 and 4 are not included.
-                    FlechesCombi(k - nbCharges, Sec) = FlechesCasElem(INDgCOULAGE, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDgCOULAGE) _
-                                          + FlechesCasElem(INDGPERMANENT, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDGPERMANENT) _
-                                          + FlechesCasElem(INDQ1, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDQ1)
+                    ' + 5 + 2 = 9 mm. The remaining rows are not included.
+                    FlechesCombi(k - nbCharges, Sec) = (FlechesCasElem(INDgCOULAGE + iDec, Sec) + iDec * FlechesCasElem(INDgCOULAGE, Sec)) * MyBeam.CoefCombELS(k - nbCharges)(INDgCOULAGE) _
+                                          + FlechesCasElem(INDGPERMANENT + iDec, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDGPERMANENT) _
+                                          + FlechesCasElem(INDQ1 + iDec, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDQ1)
                     FlechesCombiMax(k - nbCharges) = Math.Max(FlechesCombiMax(k - nbCharges), FlechesCombi(k - nbCharges, Sec))
                 Next
                 If lPoutreSansO Then
                     For Sec = 0 To MyBeamSansO.nSec - 1
                         ' The reference curve uses MyBeam's coefficients, so both curves use the
                         ' same combination factors.
-                        FlechesCombiSansO(k - nbCharges, Sec) = FlechesCasElemSansO(INDgCOULAGE, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDgCOULAGE) _
-                                                                + FlechesCasElemSansO(INDGPERMANENT, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDGPERMANENT) _
-                                                                + FlechesCasElemSansO(INDQ1, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDQ1)
+                        FlechesCombiSansO(k - nbCharges, Sec) = (FlechesCasElemSansO(INDgCOULAGE + iDec, Sec) + iDec * FlechesCasElemSansO(INDgCOULAGE, Sec)) * MyBeam.CoefCombELS(k - nbCharges)(INDgCOULAGE) _
+                                                                + FlechesCasElemSansO(INDGPERMANENT + iDec, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDGPERMANENT) _
+                                                                + FlechesCasElemSansO(INDQ1 + iDec, Sec) * MyBeam.CoefCombELS(k - nbCharges)(INDQ1)
                         FlechesCombiMaxSansO(k - nbCharges) = Math.Max(FlechesCombiMaxSansO(k - nbCharges), FlechesCombiSansO(k - nbCharges, Sec))
                     Next
                 End If
@@ -331,8 +335,8 @@ Public Class Frm_ResultatFleche
         ' valMax covers both elementary cases and combinations, so one kAmplitude and one plot
         ' frame serve every entry in the combo.
         valMax = FlecheMaxCasElem(INDgCOULAGE)
-        For k = 1 To nbCharges - 1
-            If MyBeam.Chargements(k).lEstDefinie Then valMax = Math.Max(valMax, FlecheMaxCasElem(k))
+        For k = 1 To If(MyBeam.EstPoutreMixte, NBMAXCHGMIXTE - 1, MyBeam.Chargements.Count - 3)
+            If MyBeam.EstPoutreMixte OrElse MyBeam.Chargements(k).lEstDefinie Then valMax = Math.Max(valMax, FlecheMaxCasElem(k))
         Next
 
         For k = 0 To 5
