@@ -95,7 +95,9 @@ Partial Public Class Frm_SectionsNew
         ' picture box.
         sHI = img_Section.ClientRectangle.Height                            'Nombre de pixels de hauteur
         sWI = img_Section.ClientRectangle.Width                             'Nombre de pixels de large
-        DecalLabel = CreateGraphics.MeasureString("1000", New Font("Arial", 8)).Width
+        Using gMesure As Graphics = CreateGraphics(), fMesure As New Font("Arial", 8)
+            DecalLabel = gMesure.MeasureString("1000", fMesure).Width
+        End Using
         '
 
         '*****************************
@@ -494,7 +496,7 @@ Partial Public Class Frm_SectionsNew
             If Not MySectionInf.lUser Then                                  'Si pas user
                 chk_HiStarInf.Checked = MySectionInf.Acier.lHiStar          'valeur HIstar de la section'
             End If
-            chk_HistarCustomSup.Checked = MySectionSup.Acier.lHiStar        'recupération de la situation (Hicustom)
+            chk_HistarCustomInf.Checked = MySectionInf.Acier.lHiStar        'recupération de la situation (Hicustom)
             '   Remplissage de la grille des nuances
             MAJ_NuancesInf()                                                'MAJ_nuances infèrieur
         End If
