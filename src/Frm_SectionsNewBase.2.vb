@@ -117,14 +117,14 @@ Partial Public Class Frm_SectionsNewBase
         ' example, a panel 200 wide and an image 48 wide give Left = 76, and a panel 160 high
         ' gives Top = 40.
         img_Danger.Top = Pan_Alerte.Height / 4
-        etq_Alerte.Text = "No steel compatible with the selected profil"
+        If String.IsNullOrEmpty(etq_Alerte.Text) Then etq_Alerte.Text = "No steel compatible with the selected profil"
         etq_Alerte.AutoSize = True
         ' Centering reads Width after AutoSize has been enabled, so the text's own width is used.
         ' The label sits 10 below the image.
         etq_Alerte.Left = (Pan_Alerte.Width - etq_Alerte.Width) / 2
         etq_Alerte.Top = img_Danger.Top + img_Danger.Height + 10
 
-        lnk_Alerte.Text = "Please contact ACB+ support"
+        If String.IsNullOrEmpty(lnk_Alerte.Text) Then lnk_Alerte.Text = "Please contact ACB+ support"
         lnk_Alerte.Left = (Pan_Alerte.Width - lnk_Alerte.Width) / 2
         ' The link is stacked under the label with another 10 gap: image bottom + 10 + label
         ' height + 10.
@@ -140,7 +140,7 @@ Partial Public Class Frm_SectionsNewBase
 
         ' Implantation panel smartbeam
         TabChord.Visible = Not lSmartBeam
-        chk_Symetric.Visible = Not lSmartBeam
+        chk_Symetric.Visible = Not lSmartBeam And Not lBeamIVorCurved
 
         ' Implantation panel Top Custom    
         pan_Custom.Top = Grid_ProfilesSup.Top
