@@ -309,7 +309,13 @@ Partial Public Class Frm_SectionsNewBase
 
 
         'Gestion du rafraichissement lorsque la grille n'est pas encore renseignée
-        If GridAciers.Rows.Count <= 0 Then Exit Sub
+        If GridAciers.Rows.Count <= 0 Then
+            Fnt.Dispose()
+            MyPen.Dispose()
+            MyBrush.Dispose()
+            MyBrushText.Dispose()
+            Exit Sub
+        End If
 
         'Recupération des nuances possible
         Dim x As Integer
@@ -466,7 +472,7 @@ Partial Public Class Frm_SectionsNewBase
         i = 1
         ' Words are read from index 1. A word is appended to the current line only while the line
         ' plus the next word stays within MaxWidth and the line so far stays within WCar.
-        lContinue = i < NbMots - 1
+        lContinue = i < NbMots
 
         Do While lContinue
 
@@ -496,7 +502,7 @@ Partial Public Class Frm_SectionsNewBase
                 i += 1
 
                 'Cas du dernier mot ajouter sur une ligne vide 
-                lContinue = i < NbMots - 1
+                lContinue = i < NbMots
                 If Not lContinue Then
                     MyStrings.Add(TabMots(i))
                 End If
@@ -564,6 +570,7 @@ Partial Public Class Frm_SectionsNewBase
 
         PenSpe = New Pen(MyColor, 2)
         PenAxes = New Pen(MyColor, 2)
+        Dim BrushTexte As New SolidBrush(MyColor)
         ' If the section is thicker than the curve's EpMax, the marker is dashed. A horizontal
         ' dashed line then continues from the curve end at EpMax to EpProf at the same fy height.
         ' The 1.0001 factor keeps a thickness that is equal to EpMax apart from rounding out of
@@ -573,7 +580,7 @@ Partial Public Class Frm_SectionsNewBase
 
         'Dessin 
         MyText = GetStringInUnit(EpProf, Enu_TypeVariable.Dimension, 3, 1, False)
-        AddTexte(MyGr, New SolidBrush(MyColor), MyText, MyFont, EpProf, 0, RcParAff, _
+        AddTexte(MyGr, BrushTexte, MyText, MyFont, EpProf, 0, RcParAff, _
                  HorizontalAlignment.Center, VerticalAlignement.Top)
 
         AddLigne(MyGr, PenAxes, EpProf, 0, EpProf, kFact * FyCalcul, RcParAff)
@@ -585,12 +592,13 @@ Partial Public Class Frm_SectionsNewBase
         'Texte
         MyText = "t = " & GetStringInUnit(EpProf, Enu_TypeVariable.Dimension, 3, 1, True) & _
                  "   -  fy = " & GetStringInUnit(FyCalcul, Enu_TypeVariable.SansDimension, 3, 0, False) & " MPa"
-        AddTexte(MyGr, New SolidBrush(MyColor), MyText, MyFont, xBoni, zBoni, RcParAff, _
+        AddTexte(MyGr, BrushTexte, MyText, MyFont, xBoni, zBoni, RcParAff, _
                  HorizontalAlignment.Center, VerticalAlignement.Bottom)
 
 
         PenSpe.Dispose()
         PenAxes.Dispose()
+        BrushTexte.Dispose()
     End Sub
 
 
@@ -625,6 +633,8 @@ Partial Public Class Frm_SectionsNewBase
             MyPen = New Pen(ColorNotPossible)
             MyColorCur = ColorNotPossible
         End If
+        Dim BrushCourbe As New SolidBrush(MyColor)
+        Dim BrushEp As New SolidBrush(MyColorCur)
 
         'Traces des limites
         If lSelect Then
@@ -660,25 +670,29 @@ Partial Public Class Frm_SectionsNewBase
                 ' Each Fy value is placed at the middle of its range and hangs just below the
                 ' horizontal segment because of the Top alignment.
                 MyText = GetStringInUnit(Plages(i2).Fy, Enu_TypeVariable.Pression, 3, 0, False)
-                AddTexte(MyGr, New SolidBrush(MyColor), MyText, MyFontCotation, (Plages(i2).Ep + Plages(i2 + 1).Ep) / 2, kFact * Plages(i2).Fy, RcParAff, _
+                AddTexte(MyGr, BrushCourbe, MyText, MyFontCotation, (Plages(i2).Ep + Plages(i2 + 1).Ep) / 2, kFact * Plages(i2).Fy, RcParAff, _
                          HorizontalAlignment.Center, VerticalAlignement.Top)
             Next
             MyText = GetStringInUnit(Plages(NbPlages).Fy, Enu_TypeVariable.Pression, 3, 0, False)
-            AddTexte(MyGr, New SolidBrush(MyColor), MyText, MyFontCotation, (EpMax + Plages(NbPlages).Ep) / 2, kFact * Plages(NbPlages).Fy, RcParAff, _
+            AddTexte(MyGr, BrushCourbe, MyText, MyFontCotation, (EpMax + Plages(NbPlages).Ep) / 2, kFact * Plages(NbPlages).Fy, RcParAff, _
                          HorizontalAlignment.Center, VerticalAlignement.Top)
 
 
             'Trace des Ep
             For i3 = 0 To NbPlages
                 MyText = GetStringInUnit(Plages(i3).Ep, Enu_TypeVariable.Dimension, 3, 0, False)
-                AddTexte(MyGr, New SolidBrush(MyColorCur), MyText, MyFontCotation, Plages(i3).Ep, 0, RcParAff, _
+                AddTexte(MyGr, BrushEp, MyText, MyFontCotation, Plages(i3).Ep, 0, RcParAff, _
                          HorizontalAlignment.Left, VerticalAlignement.Bottom)
             Next
             MyText = GetStringInUnit(EpMax, Enu_TypeVariable.Dimension, 3, 0, False)
-            AddTexte(MyGr, New SolidBrush(MyColorCur), MyText, MyFontCotation, EpMax, 0, RcParAff, _
+            AddTexte(MyGr, BrushEp, MyText, MyFontCotation, EpMax, 0, RcParAff, _
                          HorizontalAlignment.Left, VerticalAlignement.Bottom)
         End If
 
+        BrushCourbe.Dispose()
+        BrushEp.Dispose()
+        PenSpe.Dispose()
+        MyPen.Dispose()
     End Sub
 
 
@@ -694,6 +708,7 @@ Partial Public Class Frm_SectionsNewBase
         Dim MyQual As KeyValuePair(Of String, strucQualite)
         Dim MyReduc As KeyValuePair(Of String, strucReduction)
         Dim MyPlagesMax As strucPlage
+        Dim lPremier As Boolean = True
 
         EpMin = 0
         EpMax = 0
@@ -709,8 +724,9 @@ Partial Public Class Frm_SectionsNewBase
                     For Each MyReduc In .ReductionCurv
 
                         'Récupération des valeurs de minimales et maximales pour le cadrage
-                        If EpMin = 0 Then
+                        If lPremier Then
                             EpMin = MyReduc.Value.Plages(0).Ep
+                            lPremier = False
                         Else
                             EpMin = Min(EpMin, MyReduc.Value.Plages(0).Ep)
                         End If
