@@ -560,8 +560,8 @@ Partial Public Class Frm_SectionsNewBase
         For i = 0 To 4
             MyBrush = New SolidBrush(TabCouleurs(i))
             MyGr.FillEllipse(MyBrush, TabX(i) - TabCoef(i) * Rayon, Yc - TabCoef(i) * Rayon, 2 * TabCoef(i) * Rayon, 2 * TabCoef(i) * Rayon)
+            MyBrush.Dispose()
         Next
-        MyBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -613,6 +613,7 @@ Partial Public Class Frm_SectionsNewBase
                 LargeurLigne += LargeurSep + LargeurMot
             End If
         Next
+        MyGr.Dispose()
         ' Allows 13 pixels per line plus 7, so 2 lines give 33.
         HauteurTexte = 13 * NbLignes + 7
         ' The title's top offset is reused as the bottom margin below the main text.
@@ -626,13 +627,13 @@ Partial Public Class Frm_SectionsNewBase
         ' the icon when it also overflows on the right. With only a right overflow, it moves left
         ' to end at the icon's right edge and down one icon height when that still fits; otherwise
         ' it is placed left of the icon.
-        If PosY + pan_Warning.Height > Me.Height Then
-            PosY = Me.Height - pan_Warning.Height
+        If PosY + pan_Warning.Height > Me.ClientSize.Height Then
+            PosY = Me.ClientSize.Height - pan_Warning.Height
             If PosX + pan_Warning.Width > Me.Width Then
                 PosX = XRef - img_WarningRadius.Width - pan_Warning.Width
             End If
         ElseIf PosX + pan_Warning.Width > Me.Width Then
-            If PosY + pan_Warning.Height + img_WarningRadius.Height <= Me.Height Then
+            If PosY + pan_Warning.Height + img_WarningRadius.Height <= Me.ClientSize.Height Then
                 PosX = XRef - pan_Warning.Width
                 PosY += img_WarningRadius.Height
             Else
