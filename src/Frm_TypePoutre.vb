@@ -470,6 +470,7 @@ Public Class Frm_TypePoutre
         If TypeDecoupe <> tabPoutres(iPoutreEnCours).Decoupe Then
             lGeometrieChanged = True
             lCalculNecessaire = True
+            lEnCoursModifie = True
         End If
 
         tabPoutres(Mod_Declarations.iPoutreEnCours).Decoupe = TypeDecoupe
@@ -644,6 +645,7 @@ Public Class Frm_TypePoutre
 
             opt_PoutreMixte.Enabled = True
             opt_PoutreAcier.Enabled = True
+            grp_Orientation.Enabled = True
             chk_SmartBeam.Enabled = InfoACB.lExpert
             chk_SmartBeam.Enabled = True
             opt_PoutreDroite.Enabled = True
@@ -1026,11 +1028,11 @@ Public Class Frm_TypePoutre
 
 
     ''' <summary>
-    ''' Either button flips the mode, so clicking the already checked button also switches to the
-    ''' other mode.
+    ''' Each button selects its own mode, so clicking the already checked button keeps the current
+    ''' mode.
     ''' </summary>
     Private Sub GestionNewModify(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Modify.Click, btn_New.Click
-        lModify = Not lModify
+        lModify = sender Is btn_Modify
         btn_Modify.Checked = lModify
         btn_New.Checked = Not lModify
         MAJ_ModifyOrNew()
