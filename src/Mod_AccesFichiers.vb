@@ -24,7 +24,7 @@ Module Mod_AccesFichiers
         Finally
             ' This removal drops the trailing Nothing added by the loop, which is why it runs in
             ' Finally after reading.
-            If Lines.Count > 0 Then Lines.RemoveAt(Lines.Count - 1) 'On vire automatiquement la dernière ligne qui est vide
+            If Lines.Count > 0 AndAlso Lines(Lines.Count - 1) Is Nothing Then Lines.RemoveAt(Lines.Count - 1) 'On vire automatiquement la dernière ligne qui est vide
             If WarantyStream IsNot Nothing Then WarantyStream.Close()
         End Try
 
@@ -74,7 +74,7 @@ Module Mod_AccesFichiers
             GestionErreursACB("cls_LinesOfFile", "RecupereFile", "Erreur de lecture du fichier " & FileName)
 
         Finally
-            If Lines.Count > 0 Then Lines.RemoveAt(Lines.Count - 1) 'On vire automatiquement la dernière ligne qui est vide
+            If Lines.Count > 0 AndAlso Lines(Lines.Count - 1) Is Nothing Then Lines.RemoveAt(Lines.Count - 1) 'On vire automatiquement la dernière ligne qui est vide
 
         End Try
     End Sub
@@ -225,6 +225,7 @@ Module Mod_AccesFichiers
             My.Computer.FileSystem.CreateDirectory(RepACB.BimTemp)
             FileBrut = My.Computer.FileSystem.ReadAllBytes(NomFichierBIM)
             FileOpen(12, NomFichierBIM, OpenMode.Binary)
+            Try
 
             'Lecture du N° de version
             FileGet(12, BIMVersion, 1)
@@ -269,7 +270,9 @@ Module Mod_AccesFichiers
 
                 End If
             Next currentFichier
-            FileClose(12)
+            Finally
+                FileClose(12)
+            End Try
 
         End If ' File Exists
 
