@@ -615,6 +615,12 @@ Module Mod_CalculIncendie
         Call RechercheTemperatureCritique(MyBeam.VerificationsFeu.BrutFlexion.Critere, lClasse4, MyBeam.VerificationsFeu.BrutFlexion.TCritique)
         Call RechercheDureeEchauffement(MyBeam.VerificationsFeu.BrutFlexion.TCritique, MyBeam.VerificationsFeu.BrutFlexion.Massivete, MyBeam.VerificationsFeu.BrutFlexion.Duree)
 
+        'Feu BRUT en INTERACTION
+        '-----------------------------------------------------------------------------------
+        lClasse4 = False
+        Call RechercheTemperatureCritique(MyBeam.VerificationsFeu.BrutInteraction.Critere, lClasse4, MyBeam.VerificationsFeu.BrutInteraction.TCritique)
+        Call RechercheDureeEchauffement(MyBeam.VerificationsFeu.BrutInteraction.TCritique, MyBeam.VerificationsFeu.BrutInteraction.Massivete, MyBeam.VerificationsFeu.BrutInteraction.Duree)
+
 
         'Calcul de la duree de "semi-protection" du déversement
         If MyBeam.Type = 1 And Not MyBeam.MaintienLateral.lContinu Then
