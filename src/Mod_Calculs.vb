@@ -587,11 +587,11 @@ Module Mod_Calculs
         i = -1
         lTrouve = False
         ' Linear scan over intervals 0 to NbPos-2, stopping at the first where xPos(i) <= x +
-        ' 1/200 and xPos(i+1) >= x. Example: points 0, 2, 5 and x = 3 fail at i = 0 and match at i
+        ' 1/200 and xPos(i+1) >= x - 1/200. Example: points 0, 2, 5 and x = 3 fail at i = 0 and match at i
         ' = 1.
         Do While Not lTrouve And i < MyTabMV.NbPos - 2
             i += 1
-            lTrouve = (MyTabMV.xPos(i) <= xPos + 1 / 200 And MyTabMV.xPos(i + 1) >= xPos)
+            lTrouve = (MyTabMV.xPos(i) <= xPos + 1 / 200 And MyTabMV.xPos(i + 1) >= xPos - 1 / 200)
         Loop
 
         If lTrouve Then
@@ -663,9 +663,10 @@ Module Mod_Calculs
         ' Compares both columns of each section by absolute value and returns the signed value.
         ' kGauche gives the column where it was found. Example: section 2 holding -30 and 45
         ' returns 45 with kGauche = 1, if nothing larger comes first.
-        EffortMax = Efforts(0, 1)
+        EffortMax = Efforts(0, 0)
+        kGauche = 0
 
-        For i = 1 To nbSec - 1
+        For i = 0 To nbSec - 1
             For k = 0 To 1
                 If Math.Abs(Efforts(i, k)) > Math.Abs(EffortMax) Then
                     EffortMax = Efforts(i, k)
