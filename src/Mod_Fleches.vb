@@ -1555,6 +1555,13 @@ Module Mod_Fleches
                 Next
             End If
         Next
+        'Charges de construction
+        If Not MyBeam.Dalle.lEtaiement Then
+            Call CalculFlecheLWOAcierCharge(MyBeam, 3, nbModules, tabModule, xSectionsTab, nbSections, 210000, FlechesUN, FlecheQCMax, SectCMax)
+            For ISect = 0 To MyBeam.nSec - 1
+                FlechesConstruction(1, ISect) = FlechesUN(ISect)
+            Next
+        End If
     End Sub
 
     ''' <summary>
@@ -1612,6 +1619,8 @@ Module Mod_Fleches
         tabModules(nbModules - 1).hMembSup = hMembSup
         tabModules(nbModules - 1).hMembInf = hMembInf
         tabModules(nbModules - 1).LongOuv = LongO
+        tabModules(nbModules - 1).LongOuvG = LongO
+        tabModules(nbModules - 1).LongOuvD = LongO
         tabModules(nbModules - 1).iOuv = iOuvG
         tabModules(nbModules - 1).Excentricite = Excentricite
         tabModules(nbModules - 1).RConnexCum = RConnexMod
