@@ -609,6 +609,7 @@ Partial Module Mod_NoteDeCalcul
                     End If
 
                     For iCas = 0 To ii
+                        If iCas = 4 Then Continue For
                         AjouteCasDansChaineCombi(msg, lfull, iTab, Coefficients(i).Item(iCas), lDefini(iCas), SymbLoad.Item(iCas))
                         ' lLigneEcrite ends True only if lfull stayed True after every call; msg
                         ' is written here only when at least one call left lfull False.
