@@ -218,7 +218,7 @@ Partial Module Mod_NoteDeCalcul
         End If
         If YieldSection2 > 0 Then
             Epsilon2 = Sqrt(235 / YieldSection2)
-            ValToleInf = GetStringInUnit(Epsilon2, Enu_TypeVariable.SansDimension, 4, 3, False)
+            ValToleInf = GetStringInUnit(Epsilon2, Enu_TypeVariable.SansDimension, 3, 3, False)
         Else
             ValToleInf = "Error /0"
         End If
