@@ -90,8 +90,8 @@ Partial Module Mod_NoteDeCalcul
 
                     ' The printed values subtract the same dec from both the centre distance and
                     ' its minimum, so the printed inequality holds exactly when the test above
-                    ' does; e.g. x 1000 and 1800, widths 400 and 600 give dec = 100 and d1 = 700.
-                    dec = (MyBeam.Ouvertures.Item(ind + 1).Largeur - MyBeam.Ouvertures.Item(ind).Largeur) / 2
+                    ' does; e.g. x 1000 and 1800, widths 400 and 600 give dec = 500 and d1 = 300.
+                    dec = (MyBeam.Ouvertures.Item(ind + 1).Largeur + MyBeam.Ouvertures.Item(ind).Largeur) / 2
                     d1 = MyBeam.Ouvertures.Item(ind + 1).xPos - MyBeam.Ouvertures.Item(ind).xPos - dec
                     dmin = EntraxeMin - dec
                     AddLigneNDC("\TW3Width of the post between openings no " & ind + 1 & " and " & ind + 2)
@@ -355,19 +355,19 @@ Partial Module Mod_NoteDeCalcul
                         ' Bord droit poteau
                         Dim xBordDroit As Double = MyBeam.Ouvertures.Item(noOuvDroite).xPos + MyBeam.Ouvertures.Item(noOuvDroite).Largeur / 2
                         If noOuvDroite < Nbpot - 1 Then
-                            xFin_CurPoteau = xBordDroit + Math.Min(LimitesLWO.LargeurMontantMin / 2, (MyBeam.Ouvertures.Item(noOuvDroite + 1).xPos - MyBeam.Ouvertures.Item(noOuvDroite).Largeur / 2 - xBordDroit) / 2)
+                            xFin_CurPoteau = xBordDroit + Math.Min(LimitesLWO.LargeurMontantMin / 2, (MyBeam.Ouvertures.Item(noOuvDroite + 1).xPos - MyBeam.Ouvertures.Item(noOuvDroite + 1).Largeur / 2 - xBordDroit) / 2)
                         Else
                             xFin_CurPoteau = xBordDroit + (LimitesLWO.LargeurMontantMin / 2)
                         End If
                     Else
                         ' Otherwise the cut goes left of opening noOuvDroite's left edge, backed
-                        ' off by half the minimum post width, or less if the earlier opening's
-                        ' right edge is smaller.
+                        ' off by half the minimum post width, or less if the gap to the earlier
+                        ' opening's right edge is smaller.
                         Dim xBordGauche As Double = MyBeam.Ouvertures.Item(noOuvDroite).xPos - MyBeam.Ouvertures.Item(noOuvDroite).Largeur / 2
                         If noOuvDroite = 0 Then
                             xFin_CurPoteau = xBordGauche - LimitesLWO.LargeurMontantMin / 2
                         Else
-                            xFin_CurPoteau = xBordGauche - Math.Min(LimitesLWO.LargeurMontantMin, MyBeam.Ouvertures.Item(noOuvDroite - 1).xPos + MyBeam.Ouvertures.Item(noOuvDroite - 1).Largeur / 2) / 2
+                            xFin_CurPoteau = xBordGauche - Math.Min(LimitesLWO.LargeurMontantMin, xBordGauche - (MyBeam.Ouvertures.Item(noOuvDroite - 1).xPos + MyBeam.Ouvertures.Item(noOuvDroite - 1).Largeur / 2)) / 2
                         End If
                     End If
                 Else
