@@ -219,7 +219,7 @@ Partial Module Mod_NoteDeCalcul
                     ' used both as two inputs to ProprietesPlastiquesSectionTePhi and as the
                     ' divisor for the last column.
                     MyBeam.LimitesFy(VPhiGsup, APhiGsup)
-                    hMembSup = MyBeam.HMembSupOri - MyBeam.Diametre / 2
+                    hMembSup = StructureIntermediaire(Indice).hMembSup - MyBeam.Ouvertures(Indice).Diametre / 2
                     ProprietesPlastiquesSectionTePhi(hMembSup, MyBeam.SectionSup.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionSup.Tw, MyBeam.SectionSup.Rc _
                                 , LargeurDuRaid, EpDuRaid, VPhiGsup, VPhiGsup, 0.0, A, V)
                     ' In LigneSimpleTableauSectionInclinee, A fills the zANP parameter and V /
@@ -309,10 +309,10 @@ Partial Module Mod_NoteDeCalcul
                             iTe = iZeroSup + jTe * 10 + kTe
                             Decalageh = jTe * 10 + kTe
                             ' The inclined chord height and flange thickness grow as 1/cos of the
-                            ' angle. At 60° both are doubled before half the beam diameter is
+                            ' angle. At 60° both are doubled before half the opening diameter is
                             ' subtracted. The angle loop never reaches 90°, where cos 90° = 0
                             ' would divide by zero, only while iFinTeSup stays below 90.
-                            hMembSup = MyBeam.HMembSupOri / Cos(Decalageh * PI / 180) - MyBeam.Diametre / 2
+                            hMembSup = StructureIntermediaire(Indice).hMembSup / Cos(Decalageh * PI / 180) - MyBeam.Ouvertures(Indice).Diametre / 2
                             Dim dTp As Double
                             ' dTp replaces the flange thickness only for this plastic-property
                             ' call. The tabulated values still come from StructureIntermediaire at
@@ -320,9 +320,9 @@ Partial Module Mod_NoteDeCalcul
                             dTp = MyBeam.SectionSup.Tf / Cos(Decalageh * PI / 180)
                             ProprietesPlastiquesSectionTePhi(hMembSup, MyBeam.SectionSup.Bf, dTp, MyBeam.SectionSup.Tw, MyBeam.SectionSup.Rc _
                                     , LargeurDuRaid, EpDuRaid, VPhiGsup, VPhiGsup, 0.0, A, V)
-                            ' This uses MyBeam.Diametre for the plastic properties but the
-                            ' opening's own Diametre for the tabulated centroid. That matters for
-                            ' beams whose openings differ in size.
+                            ' The plastic properties and the tabulated centroid both use the
+                            ' opening's own Diametre. That matters for beams whose openings
+                            ' differ in size.
                             LigneSimpleTableauSectionInclinee(LargeurCell, LargeurCumulee, 1.05, NbColonnes, False, (kTe = NbTeStep(jTe)), Decalageh, _
                                 StructureIntermediaire(Indice).hPhiSup(iTe), StructureIntermediaire(Indice).APhiSup(iTe), StructureIntermediaire(Indice).AvPhiSup(iTe), _
                                 StructureIntermediaire(Indice).dGPhiSup(iTe) - MyBeam.Ouvertures(Indice).Diametre / 2 + EpDuRaid, StructureIntermediaire(Indice).InertieYSup(iTe), _
