@@ -343,6 +343,7 @@ Partial Module Mod_NoteDeCalcul
             AddTitre(3, BlocELU("SBEAMLWO"))
 
             MiseEnFormeSyntheseELU(MyBeam.VerificationsLWO(iVerif).ELU_Deversement.RatioMax, "\T85", Ratio, DetailTxt, PA)
+            IndiceRatiovar = ChainePositionSyntheseBrutLWO(MyBeam.MaintienLateral.xSections(MyBeam.VerificationsLWO(iVerif).ELU_Deversement.Indice.iReference), MyBeam.VerificationsLWO(iVerif).ELU_Deversement.Indice.iCombinaison, iTypeCombi)
             AddLigneNDC("\T14" & BlocELU("CBEAMLWOLTB") & IndiceRatiovar & "\T60" & Ratio & "\SG\s\-LT,max\=\T68=\T70" & Format(MyBeam.VerificationsLWO(iVerif).ELU_Deversement.RatioMax, FORMATGAMMA) & PA & DetailTxt)
 
         End If
