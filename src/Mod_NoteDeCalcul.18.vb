@@ -468,7 +468,6 @@ Partial Module Mod_NoteDeCalcul
         AddCelluleFond(LargCum, 15, PositionTexteInCell.Gauche, "\G\I" & BlocELU("SDEGREE") & "\g\i")
 
         sChaine = GetStringInUnit(mini, Enu_TypeVariable.SansDimension, 3, 3, False)
-        AddLigneNDC("\T14" & BlocELU("CDEGREEMIN") & " = " & sChaine)
         InitialiseLigne(1, HLigne)
         AddCellule(LargCum, 7, PositionTexteInCell.Gauche, BlocELU("CDEGREEMIN") & " = " & sChaine & sChaineNotOk)
         ' The advice row appears only when at least one active combination is below the minimum
