@@ -132,7 +132,7 @@ Partial Module Mod_NoteDeCalcul
         ' and closes the net-section block.
         ChaineOuverture = ChainePositionUltraSyntheseELU("O", MyBeam.VerificationsLWO(Indice).ELU_OuvFlambWeb.Indice.iReference + 1, MyBeam.VerificationsLWO(Indice).ELU_OuvFlambWeb.Indice.iCombinaison)
         AddCellule(iColumns(0), 9, Mod_Declarations.PositionTexteInCell.Gauche, BlocELU("CNETPOSTBWLWO") & ChaineOuverture)
-        AddCellule(iColumns(1), 12, Mod_Declarations.PositionTexteInCell.Gauche, "\SG\s\-Vier,max\=")
+        AddCellule(iColumns(1), 12, Mod_Declarations.PositionTexteInCell.Gauche, "\SG\s\-bw,max\=")
         AddCellule(iColumns(2), 12, Mod_Declarations.PositionTexteInCell.Centre, Format(MyBeam.VerificationsLWO(0).ELU_OuvFlambWeb.RatioMax, FORMATGAMMA))
         If Columns4 Then
             AddCellule(iColumns(3), 12, Mod_Declarations.PositionTexteInCell.Centre, Format(MyBeam.VerificationsLWO(1).ELU_OuvFlambWeb.RatioMax, FORMATGAMMA))
