@@ -109,7 +109,7 @@ Partial Module Mod_NoteDeCalcul
         InitialiseLigne(Debut, HLIGNE)
         Chaine = ChainePositionUltraSyntheseELU("O", MyBeam.Verifications(0).ELUOuvInteractionNV.Indices.iReference + 1, _
                                                 MyBeam.Verifications(0).ELUOuvInteractionNV.Indices.iCombinaison)
-        AddCellule(PosCol(0), 9, PositionTexteInCell.Gauche, BlocELU("CNETINTERMN") & Chaine)
+        AddCellule(PosCol(0), 9, PositionTexteInCell.Gauche, BlocELU("CNETINTERNV") & Chaine)
         AddCellule(PosCol(1), 12, PositionTexteInCell.Gauche, "\SG\s\-NV,max\=")
         AddCellule(PosCol(2), 12, PositionTexteInCell.Centre, Format(MyBeam.Verifications(0).ELUOuvInteractionNV.ValCritere, FORMATGAMMA))
         If lDeuxPages Then AddCellule(PosCol(3), 12, PositionTexteInCell.Centre, Format(MyBeam.Verifications(1).ELUOuvInteractionNV.ValCritere, FORMATGAMMA))
