@@ -364,16 +364,16 @@ Partial Module Mod_NoteDeCalcul
         ' ψ mixes the uniform axial ratio Kn·N/(A·fy·1,000,000) with the ratio of the neutral-axis
         ' distances to the two ends of the web. The web ends are set back by flange thickness plus
         ' root radius. For example, with N = 0, z = 200, hrSect = 500, flanges of 15 and radii of
-        ' 20, ψ = (200-35)/(200-535) = -0.49. For MEd < 0 the ratio is inverted and FyInf is used.
+        ' 20, ψ = (200-35)/(200-465) = -0.62. For MEd < 0 the ratio is inverted and FyInf is used.
         ' A distance of zero in the denominator gives an infinite ψ.
         If MEd >= 0 Then
             PsiCore = -Kn * NEd / (Aeff * FySup * 1000000) + _
                       (1 + Kn * NEd / (Aeff * FySup * 1000000)) * _
-                    (WelTop - TfInf - RcInf) / (WelTop - hrSect - TfSup - RcSup)
+                    (WelTop - TfInf - RcInf) / (WelTop - hrSect + TfSup + RcSup)
         Else
             PsiCore = -Kn * NEd / (Aeff * FyInf * 1000000) + _
                       (1 + Kn * NEd / (Aeff * FyInf * 1000000)) * _
-                    (WelTop - hrSect - TfSup - RcSup) / (WelTop - TfInf - RcInf)
+                    (WelTop - hrSect + TfSup + RcSup) / (WelTop - TfInf - RcInf)
         End If
 
         ' ClasseAmeTroisOuQuatre decides between class 3 and 4 from c/t, ε and ψ.
