@@ -161,7 +161,7 @@ Partial Module Mod_NoteDeCalcul
                 Case 3
                     Dim egaux As Boolean
                     ' For type 3, an unequal range runs from the first opening to the one at index
-                    ' CInt(n / 2) - 1. For example, 10 openings give the label a0,5 and the
+                    ' (n + 1) \ 2 - 1. For example, 10 openings give the label a0,5 and the
                     ' diameter of the opening at index 4.
                     egaux = MyBeam.Ouvertures(0).Diametre = MyBeam.Ouvertures(NbOuvertures - 1).Diametre
                     If egaux Then
@@ -170,7 +170,7 @@ Partial Module Mod_NoteDeCalcul
                         AddLigneNDC(TABW2 + Bloc("GWEBPOST") + " :\T45w = e - a\-0\= = " + GetStringInUnit(MyBeam.Espacement - MyBeam.Diametre, Enu_TypeVariable.DimensionNDC, 4, 1, True))
                         AddLigneNDC(TABW2 + Bloc("GWEBSLENDER") + " :\T45\Sa\s = e / a\-0\= = " + Format(MyBeam.Espacement / MyBeam.Diametre, FORMATGAMMA))
                     Else
-                        AddLigneNDC(TABW2 + Bloc("GDIACELLS") + " :\T45" + Bloc("GFROM") + " a\-0,1\= = " + GetStringInUnit(MyBeam.Ouvertures(0).Diametre, Enu_TypeVariable.DimensionNDC, 4, 1, True) + " " & Bloc("GTO") & " a\-0," & Format(NbOuvertures / 2, "0") & "\= = " + GetStringInUnit(MyBeam.Ouvertures(CInt(NbOuvertures / 2) - 1).Diametre, Enu_TypeVariable.DimensionNDC, 4, 1, True))
+                        AddLigneNDC(TABW2 + Bloc("GDIACELLS") + " :\T45" + Bloc("GFROM") + " a\-0,1\= = " + GetStringInUnit(MyBeam.Ouvertures(0).Diametre, Enu_TypeVariable.DimensionNDC, 4, 1, True) + " " & Bloc("GTO") & " a\-0," & Format(NbOuvertures / 2, "0") & "\= = " + GetStringInUnit(MyBeam.Ouvertures((NbOuvertures + 1) \ 2 - 1).Diametre, Enu_TypeVariable.DimensionNDC, 4, 1, True))
                         AddLigneNDC(TABW2 & Bloc("GSPACING") & " :\T45e = " & GetStringInUnit(MyBeam.Espacement, Enu_TypeVariable.DimensionNDC, 4, 1, True))
                     End If
                     AddLigneNDC(TABW2 + Bloc("GENDWEBPOST") + " :\T45w\-end,l\= = " + GetStringInUnit(l1, Enu_TypeVariable.DimensionNDC, 4, 1, True) + " \T60w\-end,r\= = " + GetStringInUnit(lr, Enu_TypeVariable.DimensionNDC, 4, 1, True))
