@@ -280,11 +280,11 @@ Partial Module Mod_NoteDeCalcul
             EditionDetailOuvertureGammaMNV(MyBeam, lMixteEtai, ListeCoefSelonCasCmb, iCase, iSousCombinaison, iRef, iComb, titre, Angle, True, True, True, False, 0, 0, 0)
         End If
 
-        ' iComb is reset to -1 so that when BrutCisaillement has no positive reference, the
-        ' CisaillementMontant detail is skipped. Without the reset it would run with the
+        ' iComb is reset to -1 so that when CisaillementMontant has no positive reference, its
+        ' detail is skipped. Without the reset it would run with the
         ' combination left over from the M-N-V check.
         iComb = -1
-        If MyBeam.VerificationsFeu.BrutCisaillement.IndicesMax.iReference > 0 Then
+        If MyBeam.VerificationsFeu.CisaillementMontant.IndicesMax.iReference > 0 Then
             iA0 = MyBeam.VerificationsFeu.CisaillementMontant.IndicesMax.iReference
             iComb = MyBeam.VerificationsFeu.CisaillementMontant.IndicesMax.iCombinaison
         End If
@@ -444,8 +444,8 @@ Partial Module Mod_NoteDeCalcul
                 Else
                     AddLigneNDC("\IMG IMAGE -1 35 0 NOCADRE BACPNC ")
                     SauteLigne()
-                    AddLigneNDC("\TW3" & BlocREB.Item("WARNINGGENERAL"))
                     AddLigneNDC("\TW3" & BlocREB.Item("ASSUMPTIONUNI"))
+                    AddLigneNDC("\TW3" & BlocREB.Item("WARNINGGENERAL"))
                     AddLigneNDC("\TW3" & BlocREB.Item("WARNINGGENERAL2"))
 
                     AddLigneNDC("\TW3" & BlocREB.Item("WARNINGBACP1"))
