@@ -249,6 +249,7 @@ Partial Module Mod_NoteDeCalcul
         Dim vbrush_NL As New SolidBrush(Color.DarkBlue)
         Dim vbrush_NLE As New SolidBrush(Color.DarkGray)
         Dim vbrushNoir As New SolidBrush(Color.Black)
+        Try
 
         Dim IdxNmin(1) As Integer
 
@@ -355,12 +356,14 @@ Partial Module Mod_NoteDeCalcul
         MargeSupX = -4 * dl
         AddTexteVertical(MyGr, vbrushNoir, BlocREB("CURVETITLE"), MyFontNormal, MargeSupX, mH / 2, MyF, HorizontalAlignment.Center, VerticalAlignement.Top)
 
+        Finally
         Mypn.Dispose()
         vbrush_NL.Dispose()
         vbrush_NLE.Dispose()
         MypnNL.Dispose()
         MypnNLE.Dispose()
         vbrushNoir.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
