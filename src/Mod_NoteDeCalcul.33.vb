@@ -149,10 +149,10 @@ Partial Module Mod_NoteDeCalcul
 		End If
 
 		'Moment total - tranchant global
-		iRef = MyBeam.VerificationsLWO(iVerif).ELU_BrutV.Indice.iReference : iComb = MyBeam.VerificationsLWO(iVerif).ELU_BrutV.Indice.iCombinaison
+		iRef = MyBeam.VerificationsLWO(iVerif).ELU_BrutMV.Indice.iReference : iComb = MyBeam.VerificationsLWO(iVerif).ELU_BrutMV.Indice.iCombinaison
 		' The combined moment–shear detail is printed only when its ratio differs from the
 		' pure-moment ratio by more than 1e-4. For example, 0.8500 against 0.8502 prints it; equal
-		' ratios skip it. Its indices are those read from the ELU_BrutV record on the line above.
+		' ratios skip it. Its indices are those read from the ELU_BrutMV record on the line above.
 		Dim lround As Boolean = (Abs(MyBeam.VerificationsLWO(iVerif).ELU_BrutMV.RatioMax - MyBeam.VerificationsLWO(iVerif).ELU_BrutM.RatioMax) > 0.0001)
 		If iComb > -1 And lround Then
 			EditionDetailBruteLW0_GammaMV(MyBeam, False, CoefComb, typeM, typeV, iRef, iComb, symbolU, InfoACB.lExpert)
