@@ -218,6 +218,10 @@ Partial Module Mod_NoteDeCalcul
 
                 Call ClassificationTeRaidiNAxialLWO(.SectionSup, hdU, .Ouvertures(iOuv).Raidisseur, LimiteFy, CourbeReduc, hi, ki, ji)
                 kU = Math.Max(ji, Math.Max(hi, ki))
+                jiU = xdU
+                OyInfU = xdU
+                jsU = hdU
+                OySupU = hdU
             Else
                 ' Unstiffened or single-sided: the bending classification returns the tee class
                 ' directly, ks for the top (depth xdU) and kU for the bottom (depth hdU).
@@ -568,7 +572,7 @@ Partial Module Mod_NoteDeCalcul
                     ' NRpl = Sa·fy, NRd uses E = 210000 with the opening height d, and MyPhiCP =
                     ' sqrt(NRpl/NRd) is the slenderness passed to reduction curve c.
                     NRpl = Sa * LimiteFy
-                    NRd = Math.PI ^ 2 * 210000 * Sb / d
+                    NRd = Math.PI ^ 2 * 210000 * Sb / d ^ 2
                     MyPhiCP = Math.Sqrt(NRpl / NRd)
                     AddLigneNDC(DTAB01 & BlocELU("LWOSLEND") &
                     "\T40\Sl\s\-w\=\T48=\T51" & GetStringInUnit(MyPhiCP, Enu_TypeVariable.SansDimension, 4, 3, True))
