@@ -179,14 +179,15 @@ Partial Module Mod_NoteDeCalcul
             ' what remains to carry shear.
             AreaVerifShearParCisTeF = Ealpha - AlphaOuv
             Dim VRdFbot As Double = AreaVerifShearParCisTeF * fySup * 1000000 / Gamma0 / Math.Sqrt(3)
-            AddLigneNDC(DTAB01 & BlocELU("LWOVRDO") & DTAB02 & "A\-v,o\=" & DTABE1 & GetStringInUnit(AreaVerifShearParCisTeF, Enu_TypeVariable.AireCM2, 4, 3, True) & DTAB03 & "V\-Rd,o\=" & DTABE2 & GetStringInUnit(VRdFbot, Enu_TypeVariable.Moment, 4, 3, True))
+            AddLigneNDC(DTAB01 & BlocELU("LWOVRDO") & DTAB02 & "A\-v,o\=" & DTABE1 & GetStringInUnit(AreaVerifShearParCisTeF, Enu_TypeVariable.AireCM2, 4, 3, True) & DTAB03 & "V\-Rd,o\=" & DTABE2 & GetStringInUnit(VRdFbot, Enu_TypeVariable.Force, 4, 3, True))
             ' Eta is the larger magnitude of the two forces returned by the solicitation call,
             ' divided by the reduced shear resistance.
             Eta = Math.Max(Math.Abs(NedMEd), Math.Abs(NsdEdInf)) / VRdFbot
             AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & "\SG\s\-V,o\=" & DTABE1 & GetStringInUnit(Eta, Enu_TypeVariable.SansDimension, 4, 3, True))
 
-            ' Kappa takes the moment ratio only when the shear ratio is at most 0.5.
-            If Eta <= 0.5 Then Kappa = KMajMin
+            ' Kappa takes the moment ratio when the shear ratio is at most 0.5, and otherwise the
+            ' moment ratio against the shear-reduced resistance (1 - (2 Eta - 1)^2).
+            If Eta <= 0.5 Then Kappa = KMajMin Else Kappa = KMajMin / (1 - (2 * Eta - 1) ^ 2)
 
             AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & "\SG\s\-MV,o\=" & DTABE1 & GetStringInUnit(Kappa, Enu_TypeVariable.SansDimension, 4, 3, True))
 
@@ -477,7 +478,7 @@ Partial Module Mod_NoteDeCalcul
             AddLigneNDC(DTAB01 & BlocELU("LWOMREDUC") & DTAB02 & "\Sc\s\-op\=" & DTABE1 & GetStringInUnit(Xalpha2, Enu_TypeVariable.SansDimension, 4, 3, True))
 
             'Critères dans le plan et hors plan
-            Dim CoefNbckMaxTotyTy1e As Double = 1 / (a0 * gamma1)
+            Dim CoefNbckMaxTotyTy1e As Double = gamma1 / a0
 
             ' The out-of-plane criterion applies the same usage as αult,k, scaled by GammaM1 and
             ' divided by the reduction factor. It therefore grows as χop falls.
