@@ -393,6 +393,7 @@ Partial Module Mod_NoteDeCalcul
             Case 3
 
                 Wely = MyBeam.SectionSup.ModuleElastiqueYYProfile
+                Wply = MyBeam.SectionSup.ModulePlastiqueYYProfile
                 McRd = Wely * Fy * 1000000 / GamM0
                 MRd = McRd
 
