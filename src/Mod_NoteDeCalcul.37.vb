@@ -498,8 +498,8 @@ Partial Module Mod_NoteDeCalcul
         ' Each moment uses the shear left after removing twice one chord's share, adds the
         ' eccentricity effect of VwpEd, and subtracts half the connector force times its lever
         ' arm. The larger magnitude governs.
-        Dim ME1 As Double = (VEd - 2 * Vrd2) / 2.0# + VwpEd * e0 - 0.5 * deltaNcs0 * (zDalle + ZmTe)
-        Dim me2 As Double = (VEd - 2 * Vrd1) / 2.0# + VwpEd * e0 - 0.5 * deltaNcs0 * (zDalle + ZmTe)
+        Dim ME1 As Double = (VEd - 2 * Vrd2) * Spacing / 2.0# + VwpEd * e0 - 0.5 * deltaNcs0 * (zDalle + ZmTe)
+        Dim me2 As Double = (VEd - 2 * Vrd1) * Spacing / 2.0# + VwpEd * e0 - 0.5 * deltaNcs0 * (zDalle + ZmTe)
         MwpEd = Max(Abs(ME1), Abs(me2))
         MwpEdCheck = MwpEd
 
