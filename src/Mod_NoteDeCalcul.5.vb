@@ -33,12 +33,12 @@ Partial Module Mod_NoteDeCalcul
         If lMemeDiam = True Then 'meme profil pour les ouvertures ind1 et ind2
             ' Example: diameter 400 over Tw 8 gives 50.00, printed by GetStringInUnit as a
             ' dimensionless value with two decimals.
-            Ratio3 = MyBeam.Ouvertures(0).Diametre / Tw
+            Ratio3 = MyBeam.Ouvertures(indOuv1 - 1).Diametre / Tw
             ChaineResultat = ChaineComparaisonStandart(Ratio3, LimitesACB.ValCrit90TW)
             AddLigneNDC(TabW2 & Bloc("COECELLSLENDER") & TabVar & "\Sb\s = a\-0\= / t\-w\= = " & _
                         GetStringInUnit(Ratio3, Enu_TypeVariable.SansDimension, 4, 2, False) & ChaineResultat)
         Else 'profil differents
-            Ratio1 = MyBeam.Ouvertures(0).Diametre / Tw
+            Ratio1 = MyBeam.Ouvertures(indOuv1 - 1).Diametre / Tw
             Ratio2 = MyBeam.Ouvertures(indOuv2 - 1).Diametre / Tw
 
             ' Each ratio gets its own comparison text, so one opening can be highlighted while the
