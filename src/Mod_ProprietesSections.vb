@@ -348,7 +348,7 @@ Module Mod_ProprietesSections
                                 NRdDalle = 1 * NRd(6)
                             Else
                                 'calcul de la position de ZANP
-                                x = (NEd + NRd(0) - NRdTot) / (2 * NRd(0))
+                                x = (kSigN * NEd + NRd(0) - NRdTot) / (2 * NRd(0))
                                 ' Last case, the axis in the lower flange: x is the compressed
                                 ' share of its thickness, so zANP leaves (1-x)*TfInf in tension
                                 ' below. NRdTot still holds the sum of strips 1 to 6 from the
@@ -601,7 +601,7 @@ Module Mod_ProprietesSections
         End If
 
         'gestion des semelles inf
-        x = (NEd + NRd(0) - (NRd(6) + NRd(5) + NRd(4) + NRd(3) + NRd(2) + NRd(1))) / (2 * NRd(0))
+        x = (kSigN * NEd + NRd(0) - (NRd(6) + NRd(5) + NRd(4) + NRd(3) + NRd(2) + NRd(1))) / (2 * NRd(0))
 
         'calcul de la position de ZANP
         zANP = (1 - x) * TfInf
@@ -676,7 +676,11 @@ Module Mod_ProprietesSections
 
         'ConExtInf
         A(1) = 0.8584073464102069 * RcInf * RcInf / 2 + RcInf * TwInf
-        zi(1) = TfInf + (kConges * RcInf * (0.8584073464102069 * RcInf * RcInf / 2) + RcInf / 2 * RcInf * TwInf) / A(1)
+        If A(1) = 0 Then
+            zi(1) = TfInf
+        Else
+            zi(1) = TfInf + (kConges * RcInf * (0.8584073464102069 * RcInf * RcInf / 2) + RcInf / 2 * RcInf * TwInf) / A(1)
+        End If
         FyEff(1) = FyWInf / GammaM0 * Infinity
         NRd(1) = A(1) * FyEff(1)
 
@@ -696,7 +700,11 @@ Module Mod_ProprietesSections
 
         'ConExtSup
         A(4) = 0.8584073464102069 * RcSup * RcSup / 2 + RcSup * TwSup
-        zi(4) = hMembInf + hMembSup - TfSup - (kConges * RcSup * 0.8584073464102069 * Math.Pow(RcSup, 2) / 2 + Math.Pow(RcSup, 2) / 2 * TwSup) / A(4)
+        If A(4) = 0 Then
+            zi(4) = hMembInf + hMembSup - TfSup
+        Else
+            zi(4) = hMembInf + hMembSup - TfSup - (kConges * RcSup * 0.8584073464102069 * Math.Pow(RcSup, 2) / 2 + Math.Pow(RcSup, 2) / 2 * TwSup) / A(4)
+        End If
         FyEff(4) = FyWSup / GammaM0 * Infinity
         NRd(4) = A(4) * FyEff(4)
 
@@ -809,8 +817,8 @@ Module Mod_ProprietesSections
                 zi(2) = TfInf + RcInf + (zANP - TfInf - RcInf) / 2
                 NRd(2) = A(2) * FyEff(2)
 
-                MPlRd = NRd(0) * (zANP - zi(0)) + NRd(1) * (zANP - zi(1)) + NRd(2) * (zANP - zi(2)) + (mBasseAme * FyInf * Infinity / GammaM0) * (mBasseAme / TwInf / 2) _
-                + d2 * FySup * Infinity / GammaM0 * (hMembInf + hMembSup - TfSup - RcSup - d2 / TwSup / 2 - zANP) + NRd(4) * (zi(4) - zANP) + NRd(5) * (zi(5) - zANP) + NRd(6) * (zi(6) - zANP)
+                MPlRd = NRd(0) * (zANP - zi(0)) + NRd(1) * (zANP - zi(1)) + NRd(2) * (zANP - zi(2)) + (mBasseAme * FyWInf * Infinity / GammaM0) * (mBasseAme / TwInf / 2) _
+                + d2 * FyWSup * Infinity / GammaM0 * (hMembInf + hMembSup - TfSup - RcSup - d2 / TwSup / 2 - zANP) + NRd(4) * (zi(4) - zANP) + NRd(5) * (zi(5) - zANP) + NRd(6) * (zi(6) - zANP)
             Else
                 'recherche de ZANP ANP dans l'ame AmeSup
                 Dim A1, B1, x1 As Double
@@ -1614,9 +1622,9 @@ Module Mod_ProprietesSections
             ItEpaisseurEfficace = 0
             Do While InerSeul
                 ItEpaisseurEfficace = ItEpaisseurEfficace + 1
-                ' dAt2 is the larger of the slab depth above the current centroid and EDalle, so
-                ' the slab strip is never thinner than EDalle.
-                dAt2 = Math.Max(Dtot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
+                ' dAt2 is the smaller of the slab depth above the current centroid and EDalle, so
+                ' the slab strip is never thicker than EDalle.
+                dAt2 = Math.Min(Dtot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
 
                 A(6) = LDalle * dAt2 / CEq        'aire effective de la dalle
                 zGi(6) = Dtot - dAt2 / 2 'position du centre de gravité effectif de la dalle
@@ -1735,7 +1743,7 @@ Module Mod_ProprietesSections
             ItEpaisseurEfficace = 0
             Do While InerSeul
                 ItEpaisseurEfficace = ItEpaisseurEfficace + 1
-                dAt2 = Math.Max(DTot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
+                dAt2 = Math.Min(DTot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
 
                 A(6) = LDalle * dAt2 / CEq        'aire effective de la dalle
                 zGi(6) = DTot - dAt2 / 2 'position du centre de gravité effectif de la dalle
@@ -1866,7 +1874,7 @@ Module Mod_ProprietesSections
             ItEpaisseurEfficace = 0
             Do While InerSeul
                 ItEpaisseurEfficace = ItEpaisseurEfficace + 1
-                dAt2 = Math.Max(Dtot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
+                dAt2 = Math.Min(Dtot - zANEBrut, EDalle)   'hauteur comprimée de la dalle
 
                 A(6) = LDalle * dAt2 / CEq        'aire effective de la dalle
                 zGi(6) = Dtot - dAt2 / 2 'position du centre de gravité effectif de la dalle
@@ -2041,8 +2049,8 @@ Module Mod_ProprietesSections
         Dim nsomme As Double
         nsomme = NmDalle + NmSup + NmInf
         ' In pure bending the three forces should cancel. A residual above Moment divided by the
-        ' total height and by 1000 raises a modal MsgBox, but the results are still returned.
-        If Math.Abs(nsomme) > Moment / (hMemb + EDalle + zDalle) / 1000 Then
+        ' total height and by 1000, in absolute value, raises a modal MsgBox, but the results are still returned.
+        If Math.Abs(nsomme) > Math.Abs(Moment) / (hMemb + EDalle + zDalle) / 1000 Then
             MsgBox("ProprietesElastiquesSectionMixteOuv - Problème test de cohérence")
         End If
 
@@ -2105,9 +2113,9 @@ Module Mod_ProprietesSections
                     ' The stress ratio blends the pure-bending ratio from the gross centroid zANB
                     ' with the uniform axial stress NEd*kSigN/(A*fy*1000000). The strength used is
                     ' that of the compressed flange.
-                    zANEFc = -NEd * kSigN / (A * FySup * Infinity) + (1 + NEd * kSigN / (A * FySup * Infinity)) * (zANB - TfInf - RcInf) / (zANB - hMembrures - TfSup - RcSup)
+                    zANEFc = -NEd * kSigN / (A * FySup * Infinity) + (1 + NEd * kSigN / (A * FySup * Infinity)) * (zANB - TfInf - RcInf) / (zANB - hMembrures + TfSup + RcSup)
                 Else
-                    zANEFc = -NEd * kSigN / (A * FyInf * Infinity) + (1 + NEd * kSigN / (A * FyInf * Infinity)) * (zANB - hMembrures - TfSup - RcSup) / (zANB - TfInf - RcInf)
+                    zANEFc = -NEd * kSigN / (A * FyInf * Infinity) + (1 + NEd * kSigN / (A * FyInf * Infinity)) * (zANB - hMembrures + TfSup + RcSup) / (zANB - TfInf - RcInf)
                 End If
 
                 ClasseW = ClasseAmeTroisOuQuatre(Elancement, Epsilon, zANEFc)
@@ -2447,7 +2455,7 @@ Module Mod_ProprietesSections
             Proportion = (NRd(1) + NRd(2) + NRd(3) - NRd(0)) / (2 * NRd(1))
             'calcul de la position de ZGPhi
             zGPhi = Tr + Proportion * (hTe - TfPhi - Rc)
-            MplRd = NRd(3) * (zG(3) - zGPhi) + NRd(2) * (zG(2) - zGPhi) + (1 - Proportion) * NRd(2) * (1 - Proportion) * (hTe - TfPhi - Rc) / 2 + Proportion * NRd(2) * Proportion * (hTe - TfPhi - Rc) / 2 + NRd(0) * (zGPhi - zG(0))
+            MplRd = NRd(3) * (zG(3) - zGPhi) + NRd(2) * (zG(2) - zGPhi) + (1 - Proportion) * NRd(1) * (1 - Proportion) * (hTe - TfPhi - Rc) / 2 + Proportion * NRd(1) * Proportion * (hTe - TfPhi - Rc) / 2 + NRd(0) * (zGPhi - zG(0))
         Else
             ' Otherwise the axis lies in the stiffener, at height Proportion*Tr.
             Proportion = (NRd(0) + NRd(1) + NRd(2) + NRd(3)) / (2 * NRd(0))
@@ -3084,7 +3092,11 @@ Module Mod_ProprietesSections
         'Conges
         A(1) = Tw * Rc + 0.8584073464102069 * Math.Pow(Rc, 2) / 2
         Fyd(1) = Fy * 1000000.0 / GammaM0
-        y = (kConges * Rc * 0.8584073464102069 * Math.Pow(Rc, 2) / 2 + Rc / 2 * Tw * Rc) / A(1)
+        If A(1) = 0 Then
+            y = 0
+        Else
+            y = (kConges * Rc * 0.8584073464102069 * Math.Pow(Rc, 2) / 2 + Rc / 2 * Tw * Rc) / A(1)
+        End If
         zi(1) = hTe - Tf - y
         NRd(1) = A(1) * Fyd(1)
 
@@ -3112,25 +3124,25 @@ Module Mod_ProprietesSections
             Proportion = (NRd(0) + NRd(1) + NRd(2) + NRd(3)) / (2 * NRd(0))
             zANP = (hTe - Tf - Rc) * Proportion
             y = zANP
-            MplRd = Proportion * NRd(0) * (y - zANP / 2) + (1 - Proportion) * NRd(0) * ((hTe - Tf - Rc - zANP) / 2 - y) + NRd(1) * (zi(1) - y) + NRd(2) * (zi(2) - y) + NRd(3) * (zi(3) - y) 'ame Comprimée
+            MplRd = Proportion * NRd(0) * (y - zANP / 2) + (1 - Proportion) * NRd(0) * ((hTe - Tf - Rc - zANP) / 2) + NRd(1) * (zi(1) - y) + NRd(2) * (zi(2) - y) + NRd(3) * (zi(3) - y) 'ame Comprimée
         ElseIf NRd(0) + NRd(1) > NRd(2) + NRd(3) Then
             Proportion = (NRd(1) + NRd(2) + NRd(3) - NRd(0)) / (2 * NRd(1))
             'calcul de la position de zANP
             ANPDansConges(Tw, Rc, 1 - Proportion, y, y2)
             zANP = hTe - Tf - y2
             y = zANP
-            MplRd = NRd(0) * (y - zi(0)) + Proportion * NRd(1) * (y - Proportion * Rc / 2) + (1 - Proportion) * NRd(1) * ((1 - Proportion) * Rc / 2 - y) + NRd(2) * (zi(2) - y) + NRd(3) * (zi(3) - y)
+            MplRd = NRd(0) * (y - zi(0)) + Proportion * NRd(1) * (Rc - y2) / 2 + (1 - Proportion) * NRd(1) * y2 / 2 + NRd(2) * (zi(2) - y) + NRd(3) * (zi(3) - y)
         ElseIf NRd(0) + NRd(1) + NRd(2) > NRd(3) Then
             Proportion = (NRd(2) + NRd(3) - NRd(1) - NRd(0)) / (2 * NRd(2))
             zANP = hTe - (1 - Proportion) * Tf
             y = zANP
-            MplRd = NRd(0) * (y - zi(0)) + NRd(1) * (y - zi(1)) + Proportion * NRd(2) * (y - Proportion * Tf / 2) + (1 - Proportion) * NRd(2) * ((1 - Proportion) * Tf / 2 - y) + NRd(3) * (zi(3) - y)
+            MplRd = NRd(0) * (y - zi(0)) + NRd(1) * (y - zi(1)) + Proportion * NRd(2) * Proportion * Tf / 2 + (1 - Proportion) * NRd(2) * (1 - Proportion) * Tf / 2 + NRd(3) * (zi(3) - y)
         Else
             ' Axis in the slab: the compressed depth from the slab top is the steel total divided
             ' by LDalle*Fyd(3). Example: 2.0e6 over 2*17e6 gives 0.059.
             zANP = hTe + zDalle + EDalle - (NRd(0) + NRd(1) + NRd(2)) / (LDalle * Fyd(3))
             y = zANP
-            MplRd = NRd(0) * (y - zi(0)) + NRd(1) * (y - zi(1)) + NRd(2) * (y - zi(2)) + (hTe + zDalle + EDalle - zANP) * EDalle * Fyd(3) * ((hTe + zDalle + EDalle + zANP) / 2 - y)
+            MplRd = NRd(0) * (y - zi(0)) + NRd(1) * (y - zi(1)) + NRd(2) * (y - zi(2)) + (hTe + zDalle + EDalle - zANP) * LDalle * Fyd(3) * ((hTe + zDalle + EDalle + zANP) / 2 - y)
         End If
 
         ' Taking the absolute value makes the result positive however the lever arms were signed.
