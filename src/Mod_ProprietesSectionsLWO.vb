@@ -929,7 +929,7 @@ Module Mod_ProprietesSectionsLWO
         ' Fill from the tip upward: zANP is the height reached, first through the web, then
         ' through the fillet block via ANPDansConges, then into the flange.
         If NplTr(1) > NplParTot Then
-            zANP = NplParTot / (Tw * FyMemb * 1000000.0#)
+            zANP = NplParTot / (Tw * Reduction * FyMemb * 1000000.0#)
         ElseIf NplTr(1) + NplTr(2) > NplParTot Then
             k = 1.0# - (NplParTot - NplTr(1)) / NplTr(2)
             ANPDansConges(Tw, Rc, k, zGCon, DCon)
@@ -1286,9 +1286,9 @@ Module Mod_ProprietesSectionsLWO
                 ' The sign of MEd swaps the two distance terms of the ratio. The leading axial
                 ' term, −ConvTraction × NEd over the squash load, is the same in both branches.
                 If BoolET Then
-                    Psi = -ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#) + (1.0# + ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#)) * (MyzG - TfSup - RcSup) / (MyzG - hSect - TfSup - RcSup)
+                    Psi = -ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#) + (1.0# + ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#)) * (MyzG - TfSup - RcSup) / (MyzG - hSect + TfSup + RcSup)
                 Else
-                    Psi = -ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#) + (1.0# + ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#)) * (MyzG - hSect - TfSup - RcSup) / (MyzG - TfSup - RcSup)
+                    Psi = -ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#) + (1.0# + ConvTraction * NEd / (MyAirePl * FyAcier * 1000000.0#)) * (MyzG - hSect + TfSup + RcSup) / (MyzG - TfSup - RcSup)
                 End If
 
                 ClasseW = Mod_ProprietesSections.ClasseAmeTroisOuQuatre(f, Epsilon, Psi)
@@ -1422,6 +1422,7 @@ Module Mod_ProprietesSectionsLWO
 
             'Calcul du Lambda_p bar
             LambdaP = Bw / MySection.Tf / (28.4 * Epsilon * Math.Sqrt(0.43#))
+            Rho = (LambdaP - 0.188) / LambdaP ^ 2.0#
 
             'Calcul du Beff
             Beff = MySection.Tw + 2.0# * MySection.Rc + 2.0# * Rho * Bw
@@ -1573,11 +1574,11 @@ Module Mod_ProprietesSectionsLWO
                 InitialiseLimiteClasseSectionsOutstand(LimitesClasses)
 
                 'Si la semelle supérieure est stable sous sa propre flexion (pas réduite), on arrimer tout de suite à la solution finale
-                MyElanceAT1 = (.Bf - .Tw) / 2.0# - .Rc / .Tf
+                MyElanceAT1 = ((.Bf - .Tw) / 2.0# - .Rc) / .Tf
 
                 If MyElanceAT1 > LimitesClasses(2) * Epsilon Then
                     'on garde une partie de la semelle pour AT1
-                    AT1_Beff = .Tw + 2.0# * .Rc + 2.0# * Epsilon * .Tf
+                    AT1_Beff = .Tw + 2.0# * .Rc + 2.0# * LimitesClasses(2) * Epsilon * .Tf
                     bSemEff = True
                 End If
             End If
@@ -1586,7 +1587,7 @@ Module Mod_ProprietesSectionsLWO
 
 
                 AireTr(0) = AT1_Beff * .Tf
-                zGtr(0) = .Tf - .Tf / 2.0#
+                zGtr(0) = .Ht - .Tf / 2.0#
 
                 'Congé
                 AireTr(1) = 0.42920367320510344 * .Rc ^ 2.0# + .Rc * .Tw
@@ -1619,7 +1620,7 @@ Module Mod_ProprietesSectionsLWO
 
                     zGan = .Tf + .Rc + Katt * aT3
 
-                    MplRd = NPlTr(0) * (zGtr(0) - zGan) + NPlTr(1) * (zGtr(1) - zGan) + (1.0# - Katt) * NPlTr(2) * (1.0# - Katt) * aT3 / 2.0# + Katt * NPlTr(2) * Katt * aT3 / 2.0# + NPlTr(3) * (zGan - zGtr(3)) + NPlTr(4) * (zGan - zGtr(4))
+                    MplRd = (NPlTr(0) * (zGtr(0) - zGan) + NPlTr(1) * (zGtr(1) - zGan) + (1.0# - Katt) * NPlTr(2) * (1.0# - Katt) * aT3 / 2.0# + Katt * NPlTr(2) * Katt * aT3 / 2.0# + NPlTr(3) * (zGan - zGtr(3)) + NPlTr(4) * (zGan - zGtr(4))) / GammaM0
                 Else
                     ' The remaining case is only reported through GestionErreursACB.
                     GestionErreursACB("Mod_ProprietesSectionsLWO", "MomentPlastiqueBruteWebMpRd", "Case not possible - contact hotline")
@@ -1687,7 +1688,7 @@ Module Mod_ProprietesSectionsLWO
             Rc = .Rc
             hBrute = .Ht
             ai = hBrute - 2.0# * Tf
-            InertieTorsionLWOSectionBrute = 2.0# * Bf * Tf ^ 3.0# * (1.0# - 0.63 * Tf / Bf * (1.0# - (Tf / Bf) ^ 4.0# / 12.0#)) + Tw ^ 3.0# * ai / 3.0# + (2.0# * Tw / Tf * (0.1 * Rc / Tf + 0.15) * ((Tf + Rc) ^ 2.0# + Tw * (Rc + Tw / 4.0#)) ^ 4.0#) / (2.0# * Rc + Tf) ^ 4.0#
+            InertieTorsionLWOSectionBrute = 2.0# / 3.0# * Bf * Tf ^ 3.0# * (1.0# - 0.63 * Tf / Bf * (1.0# - (Tf / Bf) ^ 4.0# / 12.0#)) + Tw ^ 3.0# * ai / 3.0# + (2.0# * Tw / Tf * (0.1 * Rc / Tf + 0.15) * ((Tf + Rc) ^ 2.0# + Tw * (Rc + Tw / 4.0#)) ^ 4.0#) / (2.0# * Rc + Tf) ^ 4.0#
 
         End With
     End Function
@@ -1821,7 +1822,7 @@ Module Mod_ProprietesSectionsLWO
             'Raidisseur inférieur
             If lRaidi Then
                 ai(7) = 2.0# * MyRaid.bSl * MyRaid.tSl
-                zGti(7) = hBrute - Ys1 + (1.0# + SQ2) / 2.0# * MyRaid.tSl
+                zGti(7) = hBrute - Ys2 + (1.0# + SQ2) / 2.0# * MyRaid.tSl
                 Ii(7) = 2.0# * MyRaid.bSl * MyRaid.tSl ^ 3.0# / 12.0#
             Else
                 ai(7) = 0.0#
@@ -1866,7 +1867,7 @@ Module Mod_ProprietesSectionsLWO
 
                 Do While Boo
                     NbIterat = NbIterat + 1
-                    Sums = Math.Max(Ydalle - zGANE, EDalle)
+                    Sums = Math.Min(Ydalle - zGANE, EDalle)
                     hDalle = Sums
                     ai(8) = LDalle * hDalle / CEq
                     zGti(8) = Ydalle - hDalle / 2.0#
