@@ -2152,9 +2152,9 @@ Module Mod_SolutionsDecoupeHConstante
             Else
                 'Raymin maximal : Min(Image )
                 Dim HTeMin As Double = HauteurTeMinFromDiametre(Diametre, DecoupeK)
-                ' The flange height passed is HTeMin + D, so the tee seen by RayonMinimalCourbure
-                ' is HTeMin + D/2.
-                RayonMin = RayonMinimalCourbure(HTeMin + Diametre, Diametre, FyInf, MySection)
+                ' The flange height passed is HTeMin + D/2, so the tee seen by RayonMinimalCourbure
+                ' is HTeMin.
+                RayonMin = RayonMinimalCourbure(HTeMin + Diametre / 2.0, Diametre, FyInf, MySection)
             End If
         Else
             ' The diameter scan treats both flanges as MySection and ignores curvature, so DiaMaxi
