@@ -99,9 +99,9 @@ Module Mod_SolutionsDecoupeHVariable
         ' 0.5)·Entraxe. Every cut radius below uses it as vertical leg.
         dW = (2 * hOS - MyBeam.SectionSup.Ht) / Cos2BetaN - (2 * sUN + (nRef - 0.5) * Entraxe) * System.Math.Tan(BetaN)
 
-        ' Per-opening arrays are only built for two or more openings, because the
-        ' interpolation divides by nRef − 1.
-        If nRef > 1 Then
+        ' Per-opening arrays are built for one or more openings; a single opening takes
+        ' Dia01, because the interpolation divides by nRef − 1.
+        If nRef >= 1 Then
 
             SinBetaN = System.Math.Abs(System.Math.Sin(BetaN))
 
@@ -112,7 +112,7 @@ Module Mod_SolutionsDecoupeHVariable
             For i = 1 To nRef
                 ' Linear interpolation from Dia01 at the first opening to Dia0N at the last:
                 ' nRef = 3, Dia01 = 0.4 and Dia0N = 0.6 give 0.4, 0.5 and 0.6.
-                A0(i - 1) = ((i - 1) * Dia0N + (nRef - i) * Dia01) / (nRef - 1)
+                A0(i - 1) = If(nRef > 1, ((i - 1) * Dia0N + (nRef - i) * Dia01) / (nRef - 1), Dia01)
 
                 ' Opening centre along the incline, counted from the origin.
                 xPos = sUN + (i - 1) * Entraxe
@@ -883,7 +883,7 @@ Module Mod_SolutionsDecoupeHVariable
 
         'calcul de la hauteur de matiere
         '''''''''''''''''''''''''''''''
-        HOT = System.Math.Max(HO, HE) * Cos2BetaN / (1 + Cos2BetaN)
+        HOT = System.Math.Max(HO, HE) * System.Math.Cos(2 * BetaN) / (1 + System.Math.Cos(2 * BetaN))
 
         ' Vertical leg for every cut radius below; a negative value leaves nothing to cut and
         ' rejects the layout.
