@@ -126,7 +126,7 @@ Partial Module Mod_Verifications
                     Phi = j * deg2rad
                     ' dCos also divides the flange thickness in the call below, because an
                     ' inclined cut crosses the flange along a longer path.
-                    dCos = CSng(Math.Cos(Phi))
+                    dCos = Math.Cos(Phi)
                     tabSectionsOuv(i).hPhiSup(iZeroSup + j) = H_Max_SUP / dCos - longueur / 2
                     tabSectionsOuv(i).hPhiSup(iZeroSup - j) = tabSectionsOuv(i).hPhiSup(iZeroSup + j)
 
@@ -300,7 +300,7 @@ Partial Module Mod_Verifications
 
                 ' Count / 2 is floating division, so with 5 openings indexes 3 and 4 take dSigne *
                 ' dPente. With dSigne 1 this changes nothing.
-                If i > MyBeam.Ouvertures.Count / 2 Then
+                If i >= MyBeam.Ouvertures.Count / 2 Then
                     dPenteOuv = dSigne * dPente
                 Else
                     dPenteOuv = dPente
