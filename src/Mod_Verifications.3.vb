@@ -693,7 +693,7 @@ Partial Module Mod_Verifications
                                                     , ByVal CoefGammaM As Double _
                                                     , ByVal RauSup As Double _
                                                     , ByVal RauInf As Double) As Double
-        'Cas d'une ouverture de 2 tronçons ,AireSup=AireINF=AireTE,FySup=FyInf=Montant
+        'Cas d'une ouverture de 2 tronçons ,AireSup/AireINF=AireTE(hSup/hInf),FySup=FyInf=Montant
         Dim AireSup, AireInf, e, FySup, FyInf, hMont, hSup, hInf As Double
         Dim lSection2Trc As Boolean
         lSection2Trc = MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte
@@ -714,7 +714,7 @@ Partial Module Mod_Verifications
             hInf = MyBeam.SectionSup.Ht / 2 - hMont / 2 + e
             FyInf = FySup
             AireSup = MyBeam.SectionSup.AireSectionTe(hSup)
-            AireInf = AireSup
+            AireInf = MyBeam.SectionSup.AireSectionTe(hInf)
         End If
 
         ' (1 - RauSup) and (1 - RauInf) reduce the yield strength. Callers in this module pass 0
