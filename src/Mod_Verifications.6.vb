@@ -180,7 +180,7 @@ Partial Module Mod_Verifications
                     CheckInteractionVoilementShearMixte(HauteurDessus, HauteurDessous, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf,
                                                          MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf,
                                                          MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc,
-                                                         Ld, Hd, zG, MEd, FySup, FyInf, Fcm,
+                                                         Ld, ed, zG, MEd, FySup, FyInf, Fcm,
                                                          MyBeam.Gamma.GammaM0, MyBeam.Gamma.GammaC, dRoh, kt)
                 Else
 
@@ -521,6 +521,7 @@ Partial Module Mod_Verifications
                                               kyTemp_Classe1_3, kyTemp_Classe4, Ld, eDalle, zDalle, Fcm, GammaM0, GammaC,
                                               MEdSec(j), NEdGSec(j), NEdDSec(j), GammaMwM, ClasseS, lClasseF3)
             Else
+                lClasseF3 = False
                 CheckFlexionSectionBrute(MyBeam.HMembSupOri, MyBeam.HMembInfOri, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf,
                                          MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf, MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw,
                                          MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, FySup, FyInf, kyTemp_Classe1_3, kyTemp_Classe4,
@@ -528,8 +529,8 @@ Partial Module Mod_Verifications
             End If
 
             ' Bending results in fire record the section massivity kPm and the section class.
-            ' Normal results also keep lClasseF3, set by the composite routine or left as it was
-            ' by the steel routine.
+            ' Normal results also keep lClasseF3, set by the composite routine or reset to False
+            ' before the steel routine.
             If lIncendie Then
                 If GammaMwM > MyBeam.VerificationsFeu.BrutFlexion.Critere Then
                     MyBeam.VerificationsFeu.BrutFlexion.Critere = GammaMwM
@@ -628,6 +629,7 @@ Partial Module Mod_Verifications
                                                   kyTemp_Classe1_3, kyTemp_Classe4, Ld, eDalle, zDalle, Fcm, GammaM0, GammaC,
                                                   MEd, NEdG, NEdD, GammaMwM, ClasseS, lClasseF3)
                 Else
+                    lClasseF3 = False
                     CheckFlexionSectionBrute(MyBeam.HMembSupOri, MyBeam.HMembInfOri, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf,
                                              MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf, MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw,
                                              MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, FySup, FyInf, kyTemp_Classe1_3, kyTemp_Classe4,
@@ -950,15 +952,15 @@ Partial Module Mod_Verifications
                                                                         LDalle, EDalle, zDalle, CEq, MEd, Aire, Inertie, zG)
                 ' Psi is the ratio of the elastic stresses at the two ends of the web, found from
                 ' their distances to zG and corrected by the axial stress over Fy. With NEd = 0
-                ' and MEd >= 0, Psi = (zG - TfInf - RcInf) / (zG - hTot - TfSup - RcSup). For
+                ' and MEd >= 0, Psi = (zG - TfInf - RcInf) / (zG - hTot + TfSup + RcSup). For
                 ' example, zG = 400, TfInf + RcInf = 30, hTot = 600 and TfSup + RcSup = 30 give
-                ' 370 / -230 = -1.61.
+                ' 370 / -170 = -2.18.
                 If MEd >= 0 Then
-                    Psi = -Conv * NEd / (Aire * FySup * 1000000.0) + (1 + Conv * NEd / (Aire * FySup * 1000000.0)) * (zG - TfInf - RcInf) / (zG - hTot - TfSup - RcSup)
+                    Psi = -Conv * NEd / (Aire * FySup * 1000000.0) + (1 + Conv * NEd / (Aire * FySup * 1000000.0)) * (zG - TfInf - RcInf) / (zG - hTot + TfSup + RcSup)
                 Else
                     ' For a negative moment, the same ratio is turned upside down and the axial
                     ' term uses FyInf instead of FySup.
-                    Psi = -Conv * NEd / (Aire * FyInf * 1000000.0) + (1 + Conv * NEd / (Aire * FyInf * 1000000.0)) * (zG - hTot - TfSup - RcSup) / (zG - TfInf - RcInf)
+                    Psi = -Conv * NEd / (Aire * FyInf * 1000000.0) + (1 + Conv * NEd / (Aire * FyInf * 1000000.0)) * (zG - hTot + TfSup + RcSup) / (zG - TfInf - RcInf)
                 End If
                 ' Psi decides the final class, 3 or 4, for the class 3 case; classes 1, 2 and 4
                 ' from the plastic test stay as they are.
