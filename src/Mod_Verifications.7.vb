@@ -428,11 +428,11 @@ Partial Module Mod_Verifications
             ' Same form as the slab version: each chord's shear share, proportional to its area,
             ' is compared with that chord's own resistance.
             RhoSup = (2 * VEd * (AvSup / (AvSup + AvInf)) / VBwSup - 1) ^ 2
-            FyRedSup = FySup * (1 - RhoSup)
+            FyRedSup = Math.Max(0, FySup * (1 - RhoSup))
 
             VBwInf = AvInf * FyInf * 1000000 / GammaM0 / Racine3 * kyTemp
             RhoInf = (2 * VEd * (AvInf / (AvSup + AvInf)) / VBwInf - 1) ^ 2
-            FyRedInf = FyInf * (1 - RhoInf)
+            FyRedInf = Math.Max(0, FyInf * (1 - RhoInf))
 
             'Calcul de MplRd, moment résistant plastique avec les limites d'élasticité réduites par l'effort tranchant
 
