@@ -389,7 +389,7 @@ Partial Module Mod_Verifications
                 Mpzb = hTe + Tr - zGPhi
                 MzPhiPlRd = InertieY / Mpzb
                 InertiePz = InertieY / Mpzh
-                MRdPy = System.Math.Min(MzPhiPlRd, InertiePz) * Fy * 1000000.0# / GammaM0 * kyFactoCl4
+                MRdPy = System.Math.Min(MzPhiPlRd, InertiePz) * Fy * 1000000.0# / GammaM0 * kyFacto
 
             Case 4
                 ' Class 4 bending uses effective properties that depend on the sign of the moment,
@@ -397,7 +397,7 @@ Partial Module Mod_Verifications
                 ' combined check.
                 Call Mod_ProprietesSections.SectionEfficaceFlexionTe(TetaSupInf * MPhiEd, hTe, Bf, TfPhi, Tw, Rc, Br, _
                                     Tr, Fy, AireMembr, MzPhiEff, MypPhi)
-                MRdPy = System.Math.Min(MzPhiEff, MypPhi) * Fy * 1000000.0# / GammaM0
+                MRdPy = System.Math.Min(MzPhiEff, MypPhi) * Fy * 1000000.0# / GammaM0 * kyFactoCl4
 
         End Select
         ' Bending is checked on its own with N taken as zero.
