@@ -445,6 +445,7 @@ Module Mod_VerificationsLWO
                 MrdPos = CourbeReduction * MRkTroncon / GammaM1
                 MomEd = Abs(MomMax)
                 Ratio = MomEd / MrdPos
+                MyBeam.VerificationsLWO(iVerif).ELU_Deversement.TabRatio(iComb, 0) = Max(MyBeam.VerificationsLWO(iVerif).ELU_Deversement.TabRatio(iComb, 0), Ratio)
 
                 ' Only the governing segment and combination are kept; the iSec saved as
                 ' iReference is the index of the right-hand restraint of that segment.
@@ -908,7 +909,7 @@ Module Mod_VerificationsLWO
     ''' right edge reaches xGauche; nbOuv counts consecutive openings up to the last one whose left
     ''' edge does not pass xDroite. Openings are assumed sorted by xPos. Example with rectangular
     ''' openings of Largeur 0.5 at x = 2, 5, 8 and the segment [3, 6]: the first is skipped (right
-    ''' edge 2.5), the second sets Indice0 = 1, the third stops the loop (left edge 7.5), so nbOuv =
+    ''' edge 2.25), the second sets Indice0 = 1, the third stops the loop (left edge 7.75), so nbOuv =
     ''' 1.
     ''' </summary>
     Public Sub RechercheOuvertureTroncons(ByVal Mybeam As Cls_Beam,
@@ -932,11 +933,8 @@ Module Mod_VerificationsLWO
             i0 = i0 + 1
             xO = Mybeam.Ouvertures.Item(i0).xPos
             Largeur = Mybeam.Ouvertures.Item(i0).Largeur
-            ' The edge offset from the centre is Largeur for rectangular openings and half of it
-            ' for circular ones.
-            If Mybeam.Ouvertures.Item(i0).Shape = Cls_Ouverture.Enu_Shape.OUVERTURECIRCULAIRE Then
-                Largeur = Largeur / 2
-            End If
+            ' The edge offset from the centre is half of Largeur for every shape.
+            Largeur = Largeur / 2
             xGO = xO - Largeur
             xDO = xO + Largeur
             ' xGO et xDO respectivement abscisses de la rive gauche et droite de l'ouverture
@@ -1449,8 +1447,8 @@ Module Mod_VerificationsLWO
 
         ' The two post forces differ only in which tee's share is subtracted; their larger
         ' magnitude becomes the post moment MwpEd.
-        Vweb_Ed_Plus = (VEd - 2 * Mbw2) / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
-        Vweb_Ed_Minus = (VEd - 2 * Mby) / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
+        Vweb_Ed_Plus = (VEd - 2 * Mbw2) * DistDispo / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
+        Vweb_Ed_Minus = (VEd - 2 * Mby) * DistDispo / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
         MwpEd = Max(Abs(Vweb_Ed_Plus), Abs(Vweb_Ed_Minus))
 
         ' From here on any stiffening counts, single- or double-sided, as in the steel-only check,
@@ -2120,7 +2118,7 @@ Module Mod_VerificationsLWO
         Dim ofr As Double
         Dim Lambda As Double
         Dim Gamma As Double
-        ofr = 3.149
+        ofr = PI ^ 2
         Lambda = 0.5
         Gamma = 1
         MomentCritiqueLT = ofr * 210000 * 1000000.0 * InertieF / (Lambda * Longueur) ^ 2 * Sqrt((Lambda / Gamma) ^ 2 * InertieW / InertieF + (Lambda * Longueur) ^ 2 * GSHEAR * InertieT / (2072616.924228765 * InertieF))
@@ -2415,6 +2413,10 @@ Module Mod_VerificationsLWO
             ClasseSTop = Max(ClasseTract, Max(ClasseMcoTop, ClasseMseTop))
             Call Mod_ProprietesSectionsLWO.ClassificationTeRaidiNAxialLWO(MyBeam.SectionSup, hEq, MyBeam.Ouvertures.Item(iOuv).Raidisseur, FyAcier, e1, ClasseMcoBot, ClasseMseBot, ClasseTract)
             ClasseSBot = Max(ClasseTract, Max(ClasseMcoBot, ClasseMseBot))
+            hEffTop = hOuv
+            hEffTopN = hOuv
+            hEffBot = hEq
+            hEffBotN = hEq
         Else
             Call Mod_ProprietesSectionsLWO.ClassificationTeMBendingLWOVierendeel(MyBeam.SectionSup, hOuv, bOuvEff, lRaidiG, myRaidiseur, FyAcier, e1, ClasseMcoTop, ClasseMseTop, ClasseSTop)
             Call Mod_ProprietesSectionsLWO.ClassificationTeMBendingLWOVierendeel(MyBeam.SectionSup, hEq, bOuvEff, lRaidiG, myRaidiseur, FyAcier, e1, ClasseMcoBot, ClasseMseBot, ClasseSBot)
@@ -2875,7 +2877,7 @@ Module Mod_VerificationsLWO
                 ' MERM2 is the squash load before the 1e6 scaling; its ratio to NcrRaid gives the
                 ' column slenderness.
                 MERM2 = AreaR11top * FyAcier
-                NcrRaid = 2072616.924228765 * InertieRaid / HUOuv
+                NcrRaid = 2072616.924228765 * InertieRaid / HUOuv ^ 2
                 Elancement = Math.Sqrt(MERM2 / NcrRaid)
                 CoefReduction = CourbeReductionC(Elancement)
 
@@ -3041,7 +3043,7 @@ Module Mod_VerificationsLWO
 
         Abf = (MySection.Bf - MySection.Tw - MySection.Rc) * MySection.Tf
         etaF = (4 * MySection.Bf - 3 * (MySection.Tw + 2 * MySection.Rc)) / 1 / (8 * MySection.Bf)
-        dbf2 = MySection.Ht - 2 * etaF * MySection.ModulePlastiqueYYProfile
+        dbf2 = MySection.Ht - 2 * etaF * MySection.Tf
         CoefLimEla = Mod_ProprietesSectionsLWO.CoefLimiteElasticiteReduite(CritV)
         Wplfy = WplProfile * (1 - CoefLimEla) + CoefLimEla * Abf * dbf2
         dMvl = Wplfy * FyAcier * 1000000.0 / GammaM0
