@@ -35,10 +35,17 @@ Public Class Cls_Force
         ' A load whose scaled length exceeds 1.25 dCarac is drawn to scale with a full-size head.
         ' Smaller loads get a fixed 1.25 dCarac arrow with a half-size head so they stay visible.
         ' Example: dCarac 0.1 and a scaled length of 0.05 draw a 0.125 arrow.
-        If eSep > dCarac * 1.25 Then
+        If Math.Abs(eSep) > dCarac * 1.25 Then
             AddFlechePlein(MyGr, MyGradBrush, xPos, yForce, kMult * Force, dCarac, dCarac, 2 * dCarac, ParAff, True, False)
         Else
             AddFlechePlein(MyGr, MyGradBrush, xPos, yForce, dCarac * 1.25, dCarac / 2.0, dCarac / 2.0, dCarac, ParAff, True, False)
+        End If
+        If lLegende Then
+            Dim LegendeAddOn As String
+            Dim MyBrush As New SolidBrush(Couleur)
+            LegendeAddOn = GetString(Force, Enu_TypeVariable.Force)
+            AddTexte(MyGr, MyBrush, LegendeAddOn, MyFontNormal, xPos + dCarac, yForce + kMult * Force / 2, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+            MyBrush.Dispose()
         End If
         MyGradBrush.Dispose()
     End Sub
@@ -59,7 +66,7 @@ Public Class Cls_Force
         MyGradBrush = New System.Drawing.Drawing2D.LinearGradientBrush(pDef, p2, ColorDeg, Couleur)
 
         eSep = kMult * Force
-        If eSep > dCarac * 1.25 Then
+        If Math.Abs(eSep) > dCarac * 1.25 Then
             AddFlechePlein(MyGr, MyGradBrush, xPos, yForce, kMult * Force, dCarac, dCarac, 2 * dCarac, ParAff, True, False)
         Else
             AddFlechePlein(MyGr, MyGradBrush, xPos, yForce, dCarac * 1.25, dCarac / 2.0, dCarac / 2.0, dCarac, ParAff, True, False)
