@@ -134,7 +134,7 @@ Partial Public Class Frm_LorlaZo
         ' le chargement est fait ici pour avoir les informations nécessaires 
 
         Dim lError As Boolean
-        ' lError is passed by reference and reports whether reading or importing failed.
+        ' lError is passed by reference and is True when reading or importing succeeded.
         If lImport Then
             ImportBeamCLB(tabPoutres(iPoutreEnCours), FileName, lError)
         Else
@@ -151,7 +151,7 @@ Partial Public Class Frm_LorlaZo
                 iPoutreEnCours = tabPoutres.Count - 1
                 Me.iZoomP.RemoveAt(tabPoutres.Count)
             End If
-
+            Exit Sub
         End If
 
         ' Loads are analysed again after every load, and the internal-force flag is cleared so the
