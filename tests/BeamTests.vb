@@ -141,4 +141,32 @@ Public Class BeamTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub TeePlasticMomentWithTheAxisInTheWeb()
+        ' Welded tee 100x10 flange, 10 web, 300 deep, S235: the plastic axis lies 105 from the
+        ' flange face, so Mpl = 235e6 * (1000e-6*0.100 + 950e-6*0.0475 + 1950e-6*0.0975).
+        Dim Te As New Cls_Section("", "", 0.6, 0.1, 0.01, 0.01, 0, 0, 0)
+        Assert.Equal(78783.75, Te.MomentPlastiqueTe(0.3, 0, 0, 235, 235, 235), 2)
+    End Sub
+
+    <Fact>
+    Public Sub RolledSectionPlasticModulus()
+        ' IPE 300: 628.4 cm3 in the catalogues.
+        Dim Ipe As New Cls_Section("IPE", "IPE 300", 0.3, 0.15, 0.0107, 0.0071, 0.015, 0, 0)
+        Assert.Equal(628.4, Ipe.ModulePlastiqueYYProfile * 1000000.0, 1)
+    End Sub
+
+    <Fact>
+    Public Sub CompositeElasticAxisInTheSlabOnlyCountsCompressedConcrete()
+        ' IPE 300 with a 3 m by 150 mm slab on top and n = 6: the elastic axis lies in the slab, at
+        ' the depth x where the compressed concrete balances the steel, b/n*x^2/2 = As*(0.45 - x - 0.15).
+        Dim Ipe As New Cls_Section("IPE", "IPE 300", 0.3, 0.15, 0.0107, 0.0071, 0.015, 0, 0)
+        Dim As_ As Double = Ipe.AireProfile, bn As Double = 3 / 6
+        Dim x As Double = (-As_ + Math.Sqrt(As_ * As_ + 2 * bn * As_ * 0.3)) / bn
+        Dim Aire, Inertie, zG As Double
+        ProprietesElastiquesSectionMixte(0.15, 0.15, 0.15, 0.15, 0.0107, 0.0107, 0.0071, 0.0071, 0.015, 0.015, 3, 0.15, 0, 6, 1000, Aire, Inertie, zG)
+        Assert.Equal(0.45 - x, zG, 4)
+        Assert.Equal(As_ + bn * x, Aire, 5)
+    End Sub
+
 End Class
