@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports LorlaZo
 
 ''' <summary>The sample beams through the program's file, calculation, batch and table jobs.</summary>
@@ -167,6 +168,52 @@ Public Class BeamTests
         ProprietesElastiquesSectionMixte(0.15, 0.15, 0.15, 0.15, 0.0107, 0.0107, 0.0071, 0.0071, 0.015, 0.015, 3, 0.15, 0, 6, 1000, Aire, Inertie, zG)
         Assert.Equal(0.45 - x, zG, 4)
         Assert.Equal(As_ + bn * x, Aire, 5)
+    End Sub
+
+    <Fact>
+    Public Sub CompositeLwoServiceDeflectionAddsTheLiveLoad()
+        ' The composite sample with two isolated openings (type 9), as the deflection window shows it.
+        Demarre()
+        Dim Lignes As New List(Of String), Saute As Boolean
+        For Each L As String In File.ReadAllLines(Path.Combine(Samples, "composite.acb"))
+            If L.StartsWith("BLOCK CUTTING") Then
+                Saute = True
+                Lignes.AddRange({"BLOCK CELLS", "   Ring      = 0.12500 x 0.01500", "   Sring     = S235",
+                                 "   Cell no 0 = Normal = X = 1.50000 = Y = 0.25000 = Phi = 0.30000",
+                                 "   Cell no 1 = Normal = X = 5.00000 = Y = 0.25000 = Phi = 0.30000", ""})
+            ElseIf L.StartsWith("BLOCK SLAB") Then
+                Saute = False
+            End If
+            If Not Saute Then Lignes.Add(L.Replace("Type      = 5", "Type      = 9").Replace("Cutting   = ACB", "Cutting   = LWO"))
+        Next
+        Dim Fichier As String = Path.Combine(Dossier, "lwomixte.acb"), lOK As Boolean
+        File.WriteAllLines(Fichier, Lignes)
+        tabPoutres(iPoutreEnCours) = New Cls_Beam("lwomixte")
+        tabPoutres(iPoutreEnCours).ReadBeamInFile(Fichier, lOK)
+        Assert.True(lOK)
+        Using F As New Frm_ResultatFleche()
+            Dim Drapeaux As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            F.GetType().GetMethod("Frm_ResultatFleche_Load", Drapeaux).Invoke(F, {F, EventArgs.Empty})
+            Dim Cas(,) As Double = F.GetType().GetField("FlechesCasElem", Drapeaux).GetValue(F)
+            Dim Combi(,) As Double = F.GetType().GetField("FlechesCombi", Drapeaux).GetValue(F)
+            Dim s As Integer = Cas.GetLength(1) \ 2
+            ' Unpropped slab: rows are casting, the rest of G, then Q1; rule 1 is G + Q1.
+            Assert.True(Cas(2, s) > 0)
+            Assert.Equal(Cas(0, s) + Cas(1, s) + Cas(2, s), Combi(0, s), 9)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RingGradeChosenForStiffenedOpeningsIsKept()
+        Dim Beam As Cls_Beam = LitPoutre("cellular")
+        Beam.Ouvertures(0).Remplissage = Cls_Ouverture.Enu_Remplissage.CELLULERAIDIE
+        iComWnd = Enu_Fenetre.Nulle
+        Using F As New Frm_EtatCellules()
+            F.GetType().GetMethod("Frm_CellulesNew_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+            F.cmb_Nuance.Text = "S355"
+            F.GetType().GetMethod("TransfertSaisie", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Nothing)
+        End Using
+        Assert.Equal("S355", Beam.RingNuance)
     End Sub
 
 End Class
