@@ -74,4 +74,22 @@ Public Class JoinsTests
         Gere(F, "MenuStripFilledCell_Click", EventArgs.Empty)
         Assert.Equal(Cls_Ouverture.Enu_Remplissage.CELLULEOUVERTE, B.Ouvertures(0).Remplissage)
     End Sub
+
+    <Fact>
+    Public Sub RaidisseurModifieGardeLeDefautDesOuverturesSuivantes()
+        Dim B As Cls_Beam = LitPoutre("lwo")                 ' opening 0 circular, 1 rectangular
+        B.AjouterOuvertureRect(0.6, 0.4, 3.5)                 ' opening 2, default stiffener
+        Assert.True(B.Ouvertures(2).Raidisseur.lDefault)
+        iComWnd = Enu_Fenetre.Nulle
+        Using F As New Frm_EtatOuverturesLWO_NEW()
+            Gere(F, "Frm_EtatOuverturesLWO_NEW_Load", EventArgs.Empty)
+            F.GetType().GetField("iCellMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(F, 1)
+            Gere(F, "img_Main_MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))   ' click on opening 2
+            F.txt_Ancrage.Text = GetStringInUnit(0.1, Enu_TypeVariable.Dimension, 4, 3, False)
+            Gere(F, "cmd_Valider_Click", EventArgs.Empty)
+        End Using
+        Assert.Equal(0.1, B.Ouvertures(1).Raidisseur.aVs, 6)
+        Assert.False(B.Ouvertures(1).Raidisseur.lDefault)
+        Assert.True(B.Ouvertures(2).Raidisseur.lDefault)     ' not edited, stays default
+    End Sub
 End Class
