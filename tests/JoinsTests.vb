@@ -92,4 +92,26 @@ Public Class JoinsTests
         Assert.False(B.Ouvertures(1).Raidisseur.lDefault)
         Assert.True(B.Ouvertures(2).Raidisseur.lDefault)     ' not edited, stays default
     End Sub
+
+    <Fact>
+    Public Sub BoutTapeDeChargeRepartieDevientSection()
+        LitPoutre("cellular")
+        Using F As New Frm_Charges()
+            Dim Champ = Function(Nom As String) GetType(Frm_Charges).GetField(Nom, BindingFlags.NonPublic Or BindingFlags.Instance)
+            Gere(F, "Frm_Charges_Load", EventArgs.Empty)
+            Gere(F, "GestionClickBtnMoment", EventArgs.Empty)            ' diagrams on
+            Gere(F, "AjouterChargeLineique", EventArgs.Empty)            ' new load over the span
+            Dim Portee As Double = CDbl(Champ("Portee").GetValue(F))
+            Dim x As Double = Math.Round(0.37 * Portee / kUnitLongueur(indUnitLongueur), 3)
+            Dim Boites() As TextBox = CType(Champ("tabTxt_Qx2Pos").GetValue(F), TextBox())
+            Dim Charges As List(Of Cls_Chargement) = CType(Champ("MyCharges").GetValue(F), List(Of Cls_Chargement))
+            Dim iCas As Integer = CInt(Champ("iCas").GetValue(F))
+            Dim Ind As Integer = Charges(iCas).DistributedLoads.Count - 1
+            Dim Pres = Function() CType(Champ("xSection").GetValue(F), Double()).Any(Function(s) Math.Abs(s - x * kUnitLongueur(indUnitLongueur)) < 0.001)
+            Assert.False(Pres())
+            Boites(Ind).Text = x.ToString(Globalization.CultureInfo.InvariantCulture)   ' the user types the right end
+            Assert.Equal(x * kUnitLongueur(indUnitLongueur), Charges(iCas).DistributedLoads(Ind).xPos2, 3)
+            Assert.True(Pres())                                          ' the diagrams are cut there
+        End Using
+    End Sub
 End Class
