@@ -131,6 +131,7 @@ Partial Public Class Frm_Charges
                 LigneW += EcartW + wordW
             End If
         Next
+        gr.Dispose()
         ' The height grows by 13 per counted line plus 7, so two lines give 33.
         y = (13 * NbLines + 7)
         ' The panel is resized around the label, keeping the label's top offset and adding
@@ -143,8 +144,8 @@ Partial Public Class Frm_Charges
 
         ' If the panel would pass the form's bottom, it is pulled up to end at the form's height.
         ' If it would also pass the right edge, it moves to the left of the icon.
-        If (y + pan_Warning.Height > Me.Height) Then
-            y = Me.Height - pan_Warning.Height
+        If (y + pan_Warning.Height > Me.ClientSize.Height) Then
+            y = Me.ClientSize.Height - pan_Warning.Height
             If x + pan_Warning.Width > Me.Width Then
                 x = newX - img_Warning.Width - pan_Warning.Width
             End If
@@ -152,7 +153,7 @@ Partial Public Class Frm_Charges
             ' If only the right edge overflows, the panel is placed below the icon and ends at the
             ' icon's right edge, provided that still fits vertically. Otherwise it moves to the
             ' icon's left.
-            If ((y + pan_Warning.Height + img_Warning.Height) <= Me.Height) Then
+            If ((y + pan_Warning.Height + img_Warning.Height) <= Me.ClientSize.Height) Then
                 x = newX - pan_Warning.Width
                 y = y + img_Warning.Height
             Else
