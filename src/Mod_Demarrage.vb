@@ -1203,16 +1203,14 @@ Partial Module Mod_Demarrage
             For i As Integer = 0 To FichierNews.LineNumber - 1
                 DecomposeLine(FichierNews.Lines(i), MyConst.SEPARATEURS_1, InfoSubject, lg)
                 If lg > 0 Then
-                    ' The key must have at least four characters, since Substring(0, 4) is taken
-                    ' directly.
-                    libelle = InfoSubject(1).Substring(0, 4).ToUpper
+                    libelle = InfoSubject(1).Substring(0, Math.Min(4, InfoSubject(1).Length)).ToUpper
                     ' lg counts the tokens: 1 means a bare key, 2 or more means token 2 is the
                     ' value.
                     lAffect = (lg > 1)
                     If lAffect Then
                         curString = InfoSubject(2).ToUpper
                     End If
-                    Select Case InfoSubject(1).Substring(0, 4).ToUpper
+                    Select Case InfoSubject(1).Substring(0, Math.Min(4, InfoSubject(1).Length)).ToUpper
 
 
                             'Modif 3.4.2.1 --> prendre en compte la lecture du fichier de configuration
