@@ -432,6 +432,7 @@ Partial Class Frm_DecoupeHVariable
         Me.Col_Alpha.Name = "Col_Alpha"
         Me.Col_Alpha.ReadOnly = True
         Me.Col_Alpha.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.Col_Alpha.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'Col_nbOuv
         '
@@ -453,6 +454,8 @@ Partial Class Frm_DecoupeHVariable
         '
         Me.Col_Masse.HeaderText = "Col_Masse"
         Me.Col_Masse.Name = "Col_Masse"
+        Me.Col_Masse.ReadOnly = True
+        Me.Col_Masse.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'cmd_Chercher
         '
