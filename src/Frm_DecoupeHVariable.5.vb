@@ -190,7 +190,7 @@ Partial Public Class Frm_DecoupeHVariable
             xPosition = xPosition2 + (i - 1) * MyBeam.Espacement * Solutions(IndSol).CosBetaN
             ' Diameter grows linearly from DiaOri at i = 1 to DiaExt at i = nbOuvertures: with 5
             ' openings, i = 3 gives (2·600 + 2·400)/4 = 500.
-            Diametre = (Solutions(IndSol).DiaExt * (i - 1) + (nbOuvertures - i) * Solutions(IndSol).DiaOri) / (nbOuvertures - 1)
+            Diametre = If(nbOuvertures > 1, (Solutions(IndSol).DiaExt * (i - 1) + (nbOuvertures - i) * Solutions(IndSol).DiaOri) / (nbOuvertures - 1), Solutions(IndSol).DiaOri)
             MyBeam.AjouterOuverture(Diametre, xPosition)
         Next i
 
@@ -301,7 +301,7 @@ Partial Public Class Frm_DecoupeHVariable
         If yCoupeMontant < DecoupeK Then lPossible = False
         ReDim xDiam(nbOuvertures - 1)
         For i = 1 To nbOuvertures
-            xDiam(i - 1) = ((i - 1) * Dia0N + (nbOuvertures - i) * Dia01) / (nbOuvertures - 1)
+            xDiam(i - 1) = If(nbOuvertures > 1, ((i - 1) * Dia0N + (nbOuvertures - i) * Dia01) / (nbOuvertures - 1), Dia01)
             ' Every opening must keep Entraxe / diameter within ALPHAMINI to ALPHAMAXI.
             If (Entraxe / xDiam(i - 1) > ALPHAMAXI) Or (Entraxe / xDiam(i - 1) < ALPHAMINI) Then
                 lPossible = False
@@ -527,7 +527,7 @@ Partial Public Class Frm_DecoupeHVariable
         For i = 1 To nbOuvertures
             xC = xPosition + (i - 1) * Entraxe * CosBeta
             ' Linear interpolation from Dia01 to Dia0N.
-            xDiametre = ((i - 1) * Dia0N + (nbOuvertures - i) * Dia01) / (nbOuvertures - 1)
+            xDiametre = If(nbOuvertures > 1, ((i - 1) * Dia0N + (nbOuvertures - i) * Dia01) / (nbOuvertures - 1), Dia01)
             MyBeam.AjouterOuverture(xDiametre, xC)
         Next i
         ' Mirrors the first half about PorteeH, from mid-span outward.
