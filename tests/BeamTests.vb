@@ -216,4 +216,21 @@ Public Class BeamTests
         Assert.Equal("S355", Beam.RingNuance)
     End Sub
 
+    <Fact>
+    Public Sub LwoGrossTorsionConstantMatchesTheProfile()
+        Dim Beam As Cls_Beam = LitPoutre("lwo")
+        ' IPE 600: the plate sums with fillet junctions give about 165 cm4 both ways.
+        Dim It As Double = Mod_ProprietesSectionsLWO.InertieTorsionLWOSectionBrute(Beam.SectionSup)
+        Assert.InRange(It / Beam.SectionSup.InertieTorsionProfile, 0.97, 1.03)
+    End Sub
+
+    <Fact>
+    Public Sub ChordCriticalMomentMatchesTheBeamFormula()
+        Demarre()
+        ' The chord formula is the beam one with k = 0.5 and kw = 1, C1 = 1 and no load height.
+        Dim L As Double = 1.2, Iz As Double = 0.000002, It As Double = 0.0000001, Iw As Double = 0.00000001
+        Dim Mcr As Double = Mod_VerificationsLWO.MomentCritiqueLT(L, Iz, It, Iw)
+        Assert.Equal(1, Mcr / Mod_VerificationsLWO.MomentCritiqueDeversementLWO(Iz, Iw, It, 1, 0, L / 2, 0.5, 1, 0), 6)
+    End Sub
+
 End Class
