@@ -233,4 +233,15 @@ Public Class BeamTests
         Assert.Equal(1, Mcr / Mod_VerificationsLWO.MomentCritiqueDeversementLWO(Iz, Iw, It, 1, 0, L / 2, 0.5, 1, 0), 6)
     End Sub
 
+    <Fact>
+    Public Sub LwoSlenderWebInPureBendingIsClassThree()
+        Dim Beam As Cls_Beam = LitPoutre("lwo")
+        ' IPE 600 with a 4.5 mm web in S235: c/t about 114, above the class 2 limit of 83 but
+        ' below 124, the class 3 limit for the stress ratio -1 of pure bending.
+        Dim Section As New Cls_Section(Beam.SectionSup) With {.Tw = 0.0045}
+        Dim ClasseF, ClasseW As Integer
+        Mod_ProprietesSectionsLWO.ClasseSectionBruteProf(100000, 0, Section, 235, 1, False, ClasseF, ClasseW)
+        Assert.Equal(3, ClasseW)
+    End Sub
+
 End Class
