@@ -400,7 +400,7 @@ Partial Module Mod_NoteDeCalcul
         End Select
         ' The comparison uses floating division: with 9 openings the limit is 4.5, so indices 5 to
         ' 8 take the second-half branch.
-        If iOuv > MyBeam.Ouvertures.Count / 2 Then
+        If iOuv >= MyBeam.Ouvertures.Count / 2 Then
             alpha = CoS * AngleOuv
         Else
             alpha = AngleOuv
