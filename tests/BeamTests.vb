@@ -244,4 +244,13 @@ Public Class BeamTests
         Assert.Equal(3, ClasseW)
     End Sub
 
+    <Fact>
+    Public Sub ImposedYieldOfAGradeKeepsThatGrade()
+        Demarre()
+        Dim Acier As New Cls_Acier With {.Fy = 355, .lFyImpose = True}
+        Dim Beam As New Cls_Beam("grade")
+        Beam.ConvertirEnNuanceAcier(Acier)
+        Assert.Equal("S355", Acier.Nuance)
+    End Sub
+
 End Class
