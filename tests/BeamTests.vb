@@ -253,4 +253,14 @@ Public Class BeamTests
         Assert.Equal("S355", Acier.Nuance)
     End Sub
 
+    <Fact>
+    Public Sub WebPostOfABeamWithOneOpening()
+        Dim Beam As Cls_Beam = LitPoutre("cellular")
+        For k As Integer = Beam.Ouvertures.Count - 1 To 1 Step -1
+            Beam.Ouvertures.Remove(k)
+        Next
+        Assert.Equal(0.0, Beam.LargeurMontant(True))
+        Assert.Equal(0.0, Beam.LargeurMontant(False))
+    End Sub
+
 End Class
