@@ -263,4 +263,19 @@ Public Class BeamTests
         Assert.Equal(0.0, Beam.LargeurMontant(False))
     End Sub
 
+    <Fact>
+    Public Sub ServiceTableIsNotReadAsUltimate()
+        Dim Fichier As String = Path.Combine(Dossier, "tables.acb")
+        File.Copy(CopieSample("cellular"), Fichier, True)
+        File.AppendAllLines(Fichier, {"BLOCK INTERNAL FORCES",
+            "   TABLE = ULS = T1 = 2", "   POINT = X = 0.0 = M = 0 = V = 10", "   POINT = X = 6.5 = M = 0 = V = -10",
+            "   TABLE = ELS = T2 = 2", "   POINT = X = 0.0 = M = 0 = V = 5", "   POINT = X = 6.5 = M = 0 = V = -5"})
+        Dim Beam As New Cls_Beam("tables"), lOK As Boolean
+        Beam.ReadBeamInFile(Fichier, lOK)
+        Assert.True(lOK)
+        Assert.Equal(2, Beam.TabMVinterne.Count)
+        Assert.True(Beam.TabMVinterne(0).lELU)
+        Assert.False(Beam.TabMVinterne(1).lELU)
+    End Sub
+
 End Class
