@@ -22,6 +22,20 @@ Public Class BeamTests
     End Sub
 
     <Fact>
+    Public Sub FractionalLoadsAreReadBackAsEntered()
+        Dim Beam As Cls_Beam = LitPoutre("cellular")
+        Beam.Chargements(1).DistributedLoads(0).ForceQ1 = 2500.4
+        Beam.Chargements(1).PonctualLoads.Add(New Cls_Force(1200.6, 2.0))
+        Dim Fichier As String = Path.Combine(Dossier, "fraction.acb")
+        Beam.SaveBeamInFile(Fichier)
+        Dim Relue As New Cls_Beam("fraction"), lOK As Boolean
+        Relue.ReadBeamInFile(Fichier, lOK)
+        Assert.True(lOK)
+        Assert.Equal(2500.4, Relue.Chargements(1).DistributedLoads(0).ForceQ1, 3)
+        Assert.Equal(1200.6, Relue.Chargements(1).PonctualLoads(0).Force, 3)
+    End Sub
+
+    <Fact>
     Public Sub OldCatalogueSteelIsSavedAndReadBack()
         Demarre()
         InitialiseCatalogue(NomFichierBaseSection())
