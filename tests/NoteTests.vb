@@ -57,6 +57,17 @@ Public Class NoteTests
     End Sub
 
     <Fact>
+    Public Sub LargestShearMayLieLeftOfTheFirstSection()
+        ' Shear left and right of three sections, as the note's maxima search receives them.
+        Dim Efforts(,) As Double = {{-40, 10}, {5, 5}, {30, 30}}
+        Dim Max As Double, iSection As Integer, kGauche As Integer = 1
+        RechercheEffortMax(Efforts, 3, Max, iSection, kGauche)
+        Assert.Equal(-40.0, Max)
+        Assert.Equal(0, iSection)
+        Assert.Equal(0, kGauche)
+    End Sub
+
+    <Fact>
     Public Sub InclinedTeePlasticModulusInCm3()
         Calcul(LitPoutre("cellular"))
         AAA_EditionNOTEdeCALCUL(False)
