@@ -80,4 +80,20 @@ Public Class NoteTests
         Assert.InRange(Wpl, 13.0, 14.0)
     End Sub
 
+    <Fact>
+    Public Sub SlenderWebInBendingKeepsTheCalculationClass()
+        ' IPE 600-like section in m with a 6 mm web (c/t = 85.7): class 3 in pure bending, psi = -1.
+        Dim Args() As Object = {100000.0, 0.0, 0.3, 0.3, 0.22, 0.22, 0.019, 0.019, 0.006, 0.006, 0.024, 0.024, 355.0, 355.0, 1.0, False}
+        Dim ClasseF As Integer, ClasseW As Integer
+        Calcul(LitPoutre("cellular"))
+        AAA_EditionNOTEdeCALCUL(False)
+        Try
+            Dim Classe As Object = GetType(Cls_Beam).Assembly.GetType("LorlaZo.Mod_NoteDeCalcul").GetMethod("EditionDetailClasseSectionBruteAcier", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Args)
+            Assert.Equal(3, ClasseSectionBrute(100000.0, 0.0, 0.3, 0.3, 0.22, 0.22, 0.019, 0.019, 0.006, 0.006, 0.024, 0.024, 355.0, 355.0, 1.0, False, ClasseF, ClasseW))
+            Assert.Equal(3, CInt(Classe))
+        Finally
+            MyNote.Dispose()
+        End Try
+    End Sub
+
 End Class
