@@ -96,4 +96,15 @@ Public Class NoteTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LateralTorsionalSummaryGivesItsRestraint()
+        Calcul(LitPoutre("lwo"))
+        AAA_EditionNOTEdeCALCUL(False)
+        Dim Lignes As New List(Of String)
+        MyNote.EcrireNote(Lignes)
+        MyNote.Dispose()
+        ' The only segment runs between the restraints at the two ends, 0 and 8 m.
+        Assert.Contains("x = 8.000 m", Lignes.First(Function(l) l.Contains("GLT,max")))
+    End Sub
+
 End Class
