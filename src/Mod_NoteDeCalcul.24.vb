@@ -167,7 +167,7 @@ Partial Module Mod_NoteDeCalcul
         ' feed the critical-stress routine on the next line.
         Mod_Verifications.ContraintesPrincipalesMontant(Vhm, 0, dW, LW, Diametre, tWSup, tWInf, sigmaVSup, sigmaVInf)
         EditionDetailContraintesCritiquesMontant(hModule, hMembInf, Diametre, largeurMontant, Alpha, ATeSup, ATeInf, AmWSup, AmWInf, NmSupG, NmSupD, NmInfG, NmInfD, tFSup, tFInf,
-            tWSup, tWInf, 210000, Vhm, sigmaVSup, sigmaVInf, sigmaCrSup, sigmaCrInf, DTAB01, DTAB02, DTAB03, DTABE1, DTABE2)
+            tWSup, tWInf, EYOUNG, Vhm, sigmaVSup, sigmaVInf, sigmaCrSup, sigmaCrInf, DTAB01, DTAB02, DTAB03, DTABE1, DTABE2)
 
         ' Defaults leave normal design unchanged: no suffix and both multipliers at 1.
         suffixe = ""
@@ -312,7 +312,7 @@ Partial Module Mod_NoteDeCalcul
             Dim VEdD As Double = -tranchants(MyBeam.SecOuv(iPost), 0)
             EditionCheckStabiliteUnMontant(MyBeam.HauteurOri, MyBeam.HMembInfOri, MyBeam.Espacement, MyBeam.Diametre, dGSup, dGInf, ATeSup, ATeInf, AvSup, AvInf,
                 MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf,
-                MEdG, VEdG, MEdD, VEdD, MplSup, MplInf, 210000, fySup, fyInf, gammaM1, lIncendie, Temp)
+                MEdG, VEdG, MEdD, VEdD, MplSup, MplInf, EYOUNG, fySup, fyInf, gammaM1, lIncendie, Temp)
         Else
             ' Equivalent module path: both tees come from the top section at depth hauteurEq/2 -
             ' diametreEq/2 (e.g. 300 - 200 = 100), so top and bottom values are equal.
@@ -357,7 +357,7 @@ Partial Module Mod_NoteDeCalcul
             ' built above.
             EditionCheckStabiliteUnMontant(hauteurEq, hauteurEq / 2, espacementEq, diametreEq, dGSupEq, dGInfEq, ATeSupEq, ATeInfEq, AvSupEq, AvInfEq,
                 MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf,
-                MEdGEq, VEdGEq, MEdDEq, VEdDEq, MplSupEq, MplInfEq, 210000, fySup, fyInf, gammaM1, lIncendie, Temp)
+                MEdGEq, VEdGEq, MEdDEq, VEdDEq, MplSupEq, MplInfEq, EYOUNG, fySup, fyInf, gammaM1, lIncendie, Temp)
         End If
     End Sub
 
@@ -482,7 +482,7 @@ Partial Module Mod_NoteDeCalcul
         Dim AvDalle As Double = epaisseurDalle * largeurDalle / coefEquivalence
         EditionCheckStabiliteUnMontantMixte(MyBeam.HauteurOri, MyBeam.HMembInfOri, MyBeam.Espacement, MyBeam.Diametre, dGSup, dGInf, ATeSup, ATeInf, Av0Sup, Av0Inf, AvDalle,
             MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf,
-            MEdG, VEdG, MEdD, VEdD, VRdDalleG, VRdDalleD, MplSup, MplInf, NmSupG, NmSupD, NmInfG, NmInfD, 210000, fySup, fyInf, gammaM1, lIncendie, Temp)
+            MEdG, VEdG, MEdD, VEdD, VRdDalleG, VRdDalleD, MplSup, MplInf, NmSupG, NmSupD, NmInfG, NmInfD, EYOUNG, fySup, fyInf, gammaM1, lIncendie, Temp)
     End Sub
 
 #End Region

@@ -312,7 +312,7 @@ Partial Module Mod_NoteDeCalcul
         ' to 0.692.
         EpsilonW = Sqrt(235 / FyAme)
         If lIncendie Then
-            EpsilonW *= 0.85
+            EpsilonW *= REDUCTIONEPSILONFIRE
         End If
 
         AddLigneNDC( _

@@ -197,7 +197,7 @@ Partial Module Mod_NoteDeCalcul
             End If
 
             ' Reference slenderness with E fixed at 210000. For fy 355 it is π·√591.5 ≈ 76.4.
-            Lambdw = Math.PI * Math.Sqrt(210000.0! / FyAcier)
+            Lambdw = Math.PI * Math.Sqrt(EYOUNG / FyAcier)
 
             If lCircular Then
                 ' The buckling length is the smaller of a diagonal-based length and a multiple of
@@ -218,7 +218,7 @@ Partial Module Mod_NoteDeCalcul
 
             AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDNED") & "\T40N\-wp,Ed\=\T48=\T51" & GetStringInUnit(Math.Max(Math.Abs(VwpRdBis), Math.Abs(VwpRd)), Enu_TypeVariable.Force, 4, 3, True))
             AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDWEFF") & "\T40w\-eff\=\T48=\T51" & GetStringInUnit(weff, Enu_TypeVariable.DimensionNDC, 4, 3, True))
-            AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDLAMBD") & "\T40\Sl\s\-1\=\T48=\T51" & GetStringInUnit(Math.PI * Math.Sqrt(210000.0! / FyAcier), Enu_TypeVariable.SansDimension, 4, 3, True) & "\T65\Sl\s\-wp\=\T48=\T51" & GetStringInUnit(Lambdw, Enu_TypeVariable.SansDimension, 4, 3, True))
+            AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDLAMBD") & "\T40\Sl\s\-1\=\T48=\T51" & GetStringInUnit(Math.PI * Math.Sqrt(EYOUNG / FyAcier), Enu_TypeVariable.SansDimension, 4, 3, True) & "\T65\Sl\s\-wp\=\T48=\T51" & GetStringInUnit(Lambdw, Enu_TypeVariable.SansDimension, 4, 3, True))
             AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDKHI") & "\T40\Sc\s\-wp\=\T48=\T51" & GetStringInUnit(Chi, Enu_TypeVariable.SansDimension, 4, 3, True))
             AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDSIG") & "\T40\Ss\s\-wp,Rd\=\T48=\T51" & GetStringInUnit(NwpRd / 1000000.0!, Enu_TypeVariable.Pression, 4, 3, True))
             AddLigneNDC(DTAB01 & BlocELU("LWOWCHORDNRD") & "\T40N\-wp,Rd\=\T48=\T51" & GetStringInUnit(NbOmega, Enu_TypeVariable.Force, 4, 3, True))

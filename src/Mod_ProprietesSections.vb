@@ -665,8 +665,8 @@ Module Mod_ProprietesSections
         If lIncendie Then
             ' In the fire case both Epsilon values are cut by the factor 0.85, which shortens
             ' every effective web strip below.
-            Epsilon = 0.85 * Epsilon
-            EpsilonW = 0.85 * EpsilonW
+            Epsilon = REDUCTIONEPSILONFIRE * Epsilon
+            EpsilonW = REDUCTIONEPSILONFIRE * EpsilonW
         End If
         'Semelle Inferieure seulement
         A(0) = BfInf * TfInf
@@ -2088,7 +2088,7 @@ Module Mod_ProprietesSections
 
         Elancement = ElancementAmeBrute(hMembrures, TfSup, TwSup, RcSup, TfInf, TwInf, RcInf)
         If lIncendie Then
-            Epsilon = 0.85 * Math.Sqrt(235 / FyW)
+            Epsilon = REDUCTIONEPSILONFIRE * Math.Sqrt(235 / FyW)
         Else : Epsilon = Math.Sqrt(235 / FyW)
         End If
 
@@ -2259,7 +2259,7 @@ Module Mod_ProprietesSections
         ' 355.
         Dim Rapport As Double = ((Bf - Tw) / 2 - Rc) / Tf
         ' In fire, Epsilon is cut by 0.85, which tightens every limit.
-        If lIncendie Then Epsilon = 0.85 * Math.Sqrt(235 / Fy) Else Epsilon = Math.Sqrt(235 / Fy)
+        If lIncendie Then Epsilon = REDUCTIONEPSILONFIRE * Math.Sqrt(235 / Fy) Else Epsilon = Math.Sqrt(235 / Fy)
         If Rapport <= 9 * Epsilon Then
             Return 1
         ElseIf Rapport <= 10 * Epsilon Then
@@ -2789,7 +2789,7 @@ Module Mod_ProprietesSections
         Dim ClasseIntSym As Integer, eps As Double
         Dim hTEMin As Double
         If lIncendie Then
-            eps = 0.85 * Math.Sqrt(235 / FyMemb)
+            eps = REDUCTIONEPSILONFIRE * Math.Sqrt(235 / FyMemb)
         Else
             eps = Math.Sqrt(235 / FyMemb)
         End If
@@ -2825,7 +2825,7 @@ Module Mod_ProprietesSections
         Dim ClasseIntSym As Integer, eps As Double, lambda As Double
         ClasseIntSym = 1
         If lIncendie Then
-            eps = 0.85 * Math.Sqrt(235 / FyMemb)
+            eps = REDUCTIONEPSILONFIRE * Math.Sqrt(235 / FyMemb)
         Else
             eps = Math.Sqrt(235 / FyMemb)
         End If

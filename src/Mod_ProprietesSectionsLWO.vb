@@ -1250,7 +1250,7 @@ Module Mod_ProprietesSectionsLWO
         '   Classe âme comprimée
         If lIncendie Then
             ' In fire, epsilon is multiplied by 0.85, which tightens every limit.
-            Epsilon = 0.85 * Math.Sqrt(235.0# / FyAcier)
+            Epsilon = REDUCTIONEPSILONFIRE * Math.Sqrt(235.0# / FyAcier)
         Else
             Epsilon = Math.Sqrt(235.0# / FyAcier)
         End If

@@ -924,7 +924,7 @@ Partial Module Mod_Verifications
         ' 355 gives 0.814, which becomes 0.692.
         Eps = Math.Sqrt(235 / FyMax)
         If lIncendie Then
-            Eps *= 0.85
+            Eps *= REDUCTIONEPSILONFIRE
         End If
 
         ' The plastic neutral axis analysis includes the slab. It returns Alpha and, through
