@@ -107,7 +107,7 @@ Partial Public Class Cls_Beam
                         Fy_Inf = SectionInf.LimiteFy(Me.lNewBase)
                         ' Takes the larger of the two yield strengths, so the smaller factor wins.
                         ' For example, max Fy 355 gives Sqrt(235/355) ≈ 0.814.
-                        EpsNFyn = CDbl(Sqrt(235 / Max(Fy_Sup, Fy_Inf)))
+                        EpsNFyn = Sqrt(235 / Max(Fy_Sup, Fy_Inf))
                         ParamK_Sup = SectionSup.ParametreDecoupeK
                         ParamK_Inf = SectionInf.ParametreDecoupeK
                         ' Diameter, spacing and height are derived in that order, because each

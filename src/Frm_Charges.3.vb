@@ -525,7 +525,7 @@ Partial Public Class Frm_Charges
         ' Remplace les forces ponctuelles
         '---------------------------------------
         Dim i, n As Integer
-        Dim sav As Object
+        Dim sav As Boolean
         n = Math.Min(nFmax, MyCharges(iCas).PonctualLoads.Count)
 
         '---------------------------------
@@ -543,7 +543,7 @@ Partial Public Class Frm_Charges
         For i = n To nFmax - 1
             CacherChargeConcentreesI(i)
         Next i
-        lBuild = CBool(sav)
+        lBuild = sav
 
     End Sub
 

@@ -671,9 +671,9 @@ Partial Public Class Frm_Charges
             DimCarac = CSng(Min(.HauteurOri, .HauteurExt))
             'Espace supplementaire pour faire apparaitre les dimensions de hauteur
             '(cote sur la gauche)
-            yMax += CSng(DimCarac)
-            xMin -= CSng(DimCarac)
-            xMax += CSng(DimCarac)
+            yMax += DimCarac
+            xMin -= DimCarac
+            xMax += DimCarac
             'Valeurs enveloppes a l'ecran
             MyParAff = GetParametresAffichage(xMin, yMin, xMax - xMin, yMax - yMin, sWi, sHi)
         End With

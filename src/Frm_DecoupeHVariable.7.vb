@@ -127,7 +127,7 @@ Partial Public Class Frm_DecoupeHVariable
     ''' from Dia01 to Dia0N. Example: nbRef=3, Dia01=300, Dia0N=400 gives 300, 350 and 400.
     ''' </summary>
     Private Function GetMasseCellulaire(ByVal MassePleine As Double, ByVal nbRef As Integer, ByVal Dia01 As Double, ByVal Dia0N As Double, ByVal Tw As Double) As Double
-        Dim i As Integer, Diai As Single, masseOuv As Single = CSng(0)
+        Dim i As Integer, Diai As Single, masseOuv As Single = 0
         For i = 1 To nbRef
             Diai = CSng(If(nbRef > 1, ((i - 1) * Dia0N + (nbRef - i) * Dia01) / (nbRef - 1), Dia01))
             masseOuv += PI * Diai ^ 2 / 4 * Tw

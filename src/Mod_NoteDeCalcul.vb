@@ -194,7 +194,7 @@ Partial Module Mod_NoteDeCalcul
     ''' level prints no results.
     ''' </summary>
     Private Sub AAB_EditionResultats(ByVal MyBeam As Cls_Beam, ByVal lCOntroleOK As Boolean)
-        Dim lWebOpulin As Boolean = MyBeam.Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening
+        Dim lLWO As Boolean = MyBeam.Decoupe = Cls_Beam.Enu_TypeDecoupe.IsolatedWebOpening
 
 
         If InfoACB.DetailNDC = Enum_NiveauDetailNDC.UltraSynthese Then
@@ -209,7 +209,7 @@ Partial Module Mod_NoteDeCalcul
                 ' The ultra-synthesis results are printed only when internal forces are available
                 ' (lMNVInternes); otherwise this level prints nothing after the page break.
                 If MyBeam.lMNVInternes Then
-                    If lWebOpulin = False Then
+                    If lLWO = False Then
                         EditionUltraSyntheseELU(MyBeam)
                         EditionUltraSyntheseELS(MyBeam)
                         EditeUltraSyntheseFeu(MyBeam)
@@ -224,7 +224,7 @@ Partial Module Mod_NoteDeCalcul
         Else
             AAB_EditionResultatsELU(MyBeam)
             AAB_EditionResultatsELS(MyBeam)
-            If lWebOpulin = False Then
+            If lLWO = False Then
                 AAB_EditeResultatsIncendie(MyBeam)
             End If
 
@@ -462,7 +462,6 @@ Partial Module Mod_NoteDeCalcul
         Dim SigText As String
         Dim CoeftRHO As Double
         Dim nCol As Integer
-        Dim HLignette As Single
         Dim cadrade As Boolean
         Dim sigLim As Double
         Dim nELU As Integer
@@ -500,12 +499,11 @@ Partial Module Mod_NoteDeCalcul
         ' example, 3 combinations give 2 + 3 = 5 columns and a width of 4 + 9 + 3 × 10 = 43.
         nCol = 2 + lstU.Count
         Dim largTest As Single = (LArr(0) + LArr(1) + (LArr(2) * lstU.Count))
-        HLignette = HLIGNEENTETE
         ' Past 42 lines, a blank line is added before the table header.
         If nbLignes > 42 Then
             SauteLigne()
         End If
-        EnteteTableauContraintesBeton(lstU, HLignette, LArr)
+        EnteteTableauContraintesBeton(lstU, HLIGNEENTETE, LArr)
         ' AU  premier coup on edite l'entete
         For iSec = 0 To MyBeam.nSec - 1
             ' When the page is full, the table is closed, a new page is started and the header is
@@ -513,7 +511,7 @@ Partial Module Mod_NoteDeCalcul
             If nbLignes > MAXLIGNEPPAG Then
                 FinTableau()
                 SautePage()
-                EnteteTableauContraintesBeton(lstU, HLignette, LArr)
+                EnteteTableauContraintesBeton(lstU, HLIGNEENTETE, LArr)
             End If
             InitialiseLigne(nCol, HLIGNE, largTest, False, False, True)
             AddCelluleFond(LArr(0), 15, PositionTexteInCell.Centre, iSec + 1)
