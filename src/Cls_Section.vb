@@ -257,10 +257,10 @@ Public Class Cls_Section
         ' Tw = 10, Ht = 400, Tf = 15 and Rc = 20 that is min(30, 65) = 30. Two arrows point
         ' outward from the web faces, and the value is written to the right of the longer one.
         yRc = signe * Math.Min(Tw * 3, Me.Ht / 4 - Tf - Rc)
-        Dim toto As Object = Tw * 2
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - toto, yRc, ParAff, True, False)
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + toto * 1.2, yRc, ParAff, True, False)
-        Mod_OutilsGraph.AddTexte(MyGr, MyBrush, Format(Tw / kUnitLongueur(indUnitDimensions), fmtUnitLongueur(indUnitDimensions)), MyFont, xRc + toto * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+        Dim LongueurFleche As Object = Tw * 2
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - LongueurFleche, yRc, ParAff, True, False)
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + LongueurFleche * 1.2, yRc, ParAff, True, False)
+        Mod_OutilsGraph.AddTexte(MyGr, MyBrush, Format(Tw / kUnitLongueur(indUnitDimensions), fmtUnitLongueur(indUnitDimensions)), MyFont, xRc + LongueurFleche * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
         'Cotation de la largeur Bf
         yRc = signe * (Me.Ht / 2 + sDecalF)
@@ -415,11 +415,11 @@ Public Class Cls_Section
         ' the flange. With Ht = 400, hTe = 100, Tf = 15 and Rc = 20, the cut end is at 100 and the
         ' upper point at 160, so y = 118.
         yRc = signe * (Ht / 2 - hTe + 0.3 * (Ht / 2 - Tf - 1.25 * Rc - (Ht / 2 - hTe)))
-        Dim toto As Double = ecartBorde
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - toto, yRc, ParAff, True, False)
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + toto * 1.2, yRc, ParAff, True, False)
+        Dim LongueurFleche As Double = ecartBorde
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - LongueurFleche, yRc, ParAff, True, False)
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + LongueurFleche * 1.2, yRc, ParAff, True, False)
         sTxt = GetStringNoUnit(Tw, Enu_TypeVariable.Dimension)
-        Mod_OutilsGraph.AddTexte(MyGr, MyBrush, sTxt, MyFont, xRc + toto * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+        Mod_OutilsGraph.AddTexte(MyGr, MyBrush, sTxt, MyFont, xRc + LongueurFleche * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
         'Cotation de la largeur Bf
         yRc = signe * (Me.Ht / 2 + sDecalF)
@@ -570,10 +570,10 @@ Public Class Cls_Section
 
         xRc = Tw / 2
         yRc = signe * Math.Min(Tw * 3, Me.Ht / 4 - Tf - Rc)
-        Dim toto As Object = Tw * 2
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - toto, yRc, ParAff, True, False)
-        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + toto * 1.2, yRc, ParAff, True, False)
-        Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, Format(Tw / kUnitLongueur(indUnitDimensions), fmtUnitLongueur(indUnitDimensions)), MyFont, xRc + toto * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+        Dim LongueurFleche As Object = Tw * 2
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - LongueurFleche, yRc, ParAff, True, False)
+        Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + LongueurFleche * 1.2, yRc, ParAff, True, False)
+        Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, Format(Tw / kUnitLongueur(indUnitDimensions), fmtUnitLongueur(indUnitDimensions)), MyFont, xRc + LongueurFleche * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
 
         'Cotation de la hauteur Ht
         xRc = -Me.Bf / 2 - sDecalF
@@ -837,16 +837,16 @@ Public Class Cls_Section
 
         xRc = Tw / 2
         yRc = signe * Math.Min(Tw * 3, Me.Ht / 4 - Tf - Rc)
-        Dim toto As Object = Tw * 2
+        Dim LongueurFleche As Object = Tw * 2
         sTxt = Mod_Outils.GetStringNoUnit(Tw, Enu_TypeVariable.Dimension)
         If type = "Tw" Then
-            Mod_OutilsGraph.AddFleche(MyGr, MyPenRed, -xRc, yRc, -xRc - toto, yRc, ParAff, True, False)
-            Mod_OutilsGraph.AddFleche(MyGr, MyPenRed, xRc, yRc, xRc + toto * 1.2, yRc, ParAff, True, False)
-            Mod_OutilsGraph.AddTexte(MyGr, MyBrushRed, sTxt, MyFont, xRc + toto * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+            Mod_OutilsGraph.AddFleche(MyGr, MyPenRed, -xRc, yRc, -xRc - LongueurFleche, yRc, ParAff, True, False)
+            Mod_OutilsGraph.AddFleche(MyGr, MyPenRed, xRc, yRc, xRc + LongueurFleche * 1.2, yRc, ParAff, True, False)
+            Mod_OutilsGraph.AddTexte(MyGr, MyBrushRed, sTxt, MyFont, xRc + LongueurFleche * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
         Else
-            Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - toto, yRc, ParAff, True, False)
-            Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + toto * 1.2, yRc, ParAff, True, False)
-            Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, sTxt, MyFont, xRc + toto * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
+            Mod_OutilsGraph.AddFleche(MyGr, MyPen, -xRc, yRc, -xRc - LongueurFleche, yRc, ParAff, True, False)
+            Mod_OutilsGraph.AddFleche(MyGr, MyPen, xRc, yRc, xRc + LongueurFleche * 1.2, yRc, ParAff, True, False)
+            Mod_OutilsGraph.AddTexte(MyGr, MyBrushN, sTxt, MyFont, xRc + LongueurFleche * 1.2 + W1, yRc, ParAff, HorizontalAlignment.Left, VerticalAlignement.Middle)
         End If
 
         'Cotation de la hauteur Ht

@@ -1462,38 +1462,38 @@ Public Class Cls_Rapport
     Private Sub DrawJustifiedText(MargeG As Single, MargeD As Single, MyText As String, ByRef MyGr As Graphics, ByRef MyBrush As Brush, sWi As Single, sHI As Single)
 
         ' ici on traite le texte de façon spécifique: justifié avec accéptation des balises
-        Dim PosImpletoire As Integer
-        Dim ExtBlanc As Integer
+        Dim iMotFin As Integer
+        Dim iLigneMots As Integer
         Dim iplBlanc As Integer
         Dim iplOpt As Integer
         Dim iplOptG As Integer
-        Dim iplOptF As Integer
-        Dim TailleImplet As List(Of List(Of Integer))
+        Dim iMotDebut As Integer
+        Dim LignesMots As List(Of List(Of Integer))
         Dim largeurOptimale As Single
         Dim largeurRestante As Single
         Dim tabMots() As String
         Dim nbMots As Integer
-        Dim BlancImplet As Single
+        Dim LargeurBlanc As Single
         Dim LstOrg As String() = New String(0) {}
         LstOrg(0) = " "
         Dim tailleMot() As Single
         Dim Longeur As Single
 
-        TailleImplet = New List(Of List(Of Integer))
+        LignesMots = New List(Of List(Of Integer))
 
         GetMyPolice()
 
         largeurOptimale = sWi * (100 - MargeG - MargeD) / 100
-        BlancImplet = MyGr.MeasureString(" ", PoliceEnCours).Width
+        LargeurBlanc = MyGr.MeasureString(" ", PoliceEnCours).Width
 
         ' Words are stored from index 1, which is why tailleMot is sized nbMots and indexed from
         ' 1.
         DecomposeLine(MyText, LstOrg, tabMots, nbMots)
         If nbMots = 0 Then Exit Sub
 
-        TailleImplet.Add(New List(Of Integer))
+        LignesMots.Add(New List(Of Integer))
 
-        ExtBlanc = 0
+        iLigneMots = 0
         largeurRestante = largeurOptimale
         ReDim tailleMot(nbMots)
         For iplOpt = 1 To nbMots
@@ -1502,27 +1502,27 @@ Public Class Cls_Rapport
             ' A word that does not fit the space left starts a new line; the space left then
             ' allows for that word plus one space.
             If tailleMot(iplOpt) > largeurRestante Then
-                ' on commence un nouvel implet
-                TailleImplet.Add(New List(Of Integer))
-                ExtBlanc += 1
-                TailleImplet(ExtBlanc).Add(iplOpt)
-                largeurRestante = largeurOptimale - tailleMot(iplOpt) - BlancImplet
+                ' on commence une nouvelle ligne
+                LignesMots.Add(New List(Of Integer))
+                iLigneMots += 1
+                LignesMots(iLigneMots).Add(iplOpt)
+                largeurRestante = largeurOptimale - tailleMot(iplOpt) - LargeurBlanc
             Else
-                largeurRestante -= tailleMot(iplOpt) + BlancImplet
-                TailleImplet(ExtBlanc).Add(iplOpt)
+                largeurRestante -= tailleMot(iplOpt) + LargeurBlanc
+                LignesMots(iLigneMots).Add(iplOpt)
             End If
         Next
-        iplOptG = TailleImplet.Count - 1
+        iplOptG = LignesMots.Count - 1
         For iplOpt = 0 To iplOptG
             ' on balaie tous les blancs autorisés:
             ' Dans la boucle il est traité:
             ' -l'impression par mot
-            ' -le calcul de la longueur totale de l'implet
+            ' -le calcul de la longueur totale de la ligne
             XPen = sWi * MargeG / 100
-            iplOptF = TailleImplet(iplOpt)(0)
-            PosImpletoire = TailleImplet(iplOpt)(TailleImplet(iplOpt).Count - 1)
-            Longeur = tailleMot(iplOptF)
-            For iplBlanc = iplOptF + 1 To PosImpletoire
+            iMotDebut = LignesMots(iplOpt)(0)
+            iMotFin = LignesMots(iplOpt)(LignesMots(iplOpt).Count - 1)
+            Longeur = tailleMot(iMotDebut)
+            For iplBlanc = iMotDebut + 1 To iMotFin
                 Longeur += tailleMot(iplBlanc)
             Next
             ' on commence l'impression proprement dite
@@ -1530,14 +1530,14 @@ Public Class Cls_Rapport
             ' On a one-word line the divisor is zero, but the gap is never used because only that
             ' word is drawn.
             If iplOpt = iplOptG Then
-                xBalise = BlancImplet
+                xBalise = LargeurBlanc
             Else
-                xBalise = (largeurOptimale - Longeur) / (PosImpletoire - iplOptF)
+                xBalise = (largeurOptimale - Longeur) / (iMotFin - iMotDebut)
             End If
-            For iplBlanc = iplOptF To PosImpletoire
+            For iplBlanc = iMotDebut To iMotFin
                 ' From the second word on, the pen moves by the previous word's width plus the
                 ' computed gap.
-                If iplBlanc > iplOptF Then XPen += xBalise + tailleMot(iplBlanc - 1)
+                If iplBlanc > iMotDebut Then XPen += xBalise + tailleMot(iplBlanc - 1)
                 MyGr.DrawString(tabMots(iplBlanc), PoliceEnCours, MyBrush, XPen, YPen + YDecal)
             Next
             ' Each justified line moves YPen down by one line height and one line gap.

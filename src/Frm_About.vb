@@ -98,12 +98,12 @@ Public Class Frm_About
         Dim Fonte1 As Font = New Font("Arial", 36, FontStyle.Bold Or FontStyle.Italic)
         Dim Fonte2 As Font
         Dim Fonte3 As Font = New Font("Arial", 16, FontStyle.Bold Or FontStyle.Italic)
-        Dim strPenseur As String = "ACB+"
+        Dim strTitre As String = "ACB+"
         Dim ColBrush As SolidBrush = New SolidBrush(OrangeAM)
         Dim ColBrush2 As SolidBrush = New SolidBrush(GrisFonceAM)
         Dim ColBrush3 As SolidBrush = New SolidBrush(GrayAM)
         Dim Hf As Single
-        Dim DecalX As Single = MyGr.MeasureString(strPenseur.Substring(0, 1), Fonte1).Width
+        Dim DecalX As Single = MyGr.MeasureString(strTitre.Substring(0, 1), Fonte1).Width
         Dim Xb As Single
         Dim Dy As Single
         Dim Dx As Single
@@ -113,15 +113,15 @@ Public Class Frm_About
         Dim Y As Single
         Dim X As Single
 
-        Hf = MyGr.MeasureString(strPenseur, Fonte1).Height
+        Hf = MyGr.MeasureString(strTitre, Fonte1).Height
         ' The first letter and the rest use different brushes, so the rest starts at the letter's
         ' width minus Dx, 45% of an x, to close MeasureString's padding.
         Dx = MyGr.MeasureString("x", Fonte1).Width * 0.45
         Dy = MyGr.MeasureString("x", Fonte3).Height * 0.25
-        MyGr.DrawString(strPenseur.Substring(0, 1), Fonte1, Brushes.LightGray, 25, 25)
-        MyGr.DrawString(strPenseur.Substring(1), Fonte1, Brushes.LightGray, 24 + DecalX - Dx + 1, 25)
-        MyGr.DrawString(strPenseur.Substring(0, 1), Fonte1, ColBrush, 24, 24)
-        MyGr.DrawString(strPenseur.Substring(1), Fonte1, ColBrush2, 24 + DecalX - Dx, 24)
+        MyGr.DrawString(strTitre.Substring(0, 1), Fonte1, Brushes.LightGray, 25, 25)
+        MyGr.DrawString(strTitre.Substring(1), Fonte1, Brushes.LightGray, 24 + DecalX - Dx + 1, 25)
+        MyGr.DrawString(strTitre.Substring(0, 1), Fonte1, ColBrush, 24, 24)
+        MyGr.DrawString(strTitre.Substring(1), Fonte1, ColBrush2, 24 + DecalX - Dx, 24)
 
         'sub-title
         y0 = 25 + Hf + Dy 'On ajoute une marge de 5 pixels à la Fin

@@ -266,7 +266,7 @@ Partial Public Class Frm_Dalle
         Dim iWrk As Integer
         Dim iZone As Integer
         Dim rDonneeCalle As Double
-        Dim lBacBumsp As Boolean
+        Dim lEntraxeTropGrand As Boolean
 
         lGlbErreur = True
         mrMyBac = New Cls_Bac
@@ -468,7 +468,7 @@ Partial Public Class Frm_Dalle
             'Contrôle des entraxes en fonction d'un maximum
 
             rTmp = MyDalle.Epaisseur
-            lBacBumsp = False
+            lEntraxeTropGrand = False
 
             For iZone = 0 To MyDalle.nZones - 1
                 If Not (MyDalle.dType = cls_Dalle.Enu_TypeDalle.DalleAvecBac And MyDalle.Bac.SensPorteur = Cls_Bac.Enu_SensPorteur.Perpendiculaire) Then
@@ -480,11 +480,11 @@ Partial Public Class Frm_Dalle
                 If rTmpE > 6 * rTmp Or rTmpE > ZONESPACINGMAX Then
                     lGlbErreur = False
                     sDetails = sDetails & SptMsg & RemplaceDollar(BlocErreur.Item("ZONESPACING"), CStr(iZone + 1))
-                    lBacBumsp = True
+                    lEntraxeTropGrand = True
                 End If
             Next iZone
             ' The limits note is added once after the loop, however many zones failed.
-            If lBacBumsp Then sDetails = sDetails & Chr(13) & Chr(13) & RemplaceDollar(BlocErreur.Item("ZONESPLIMITS"), GetStringInUnit(6 * rTmp, Enu_TypeVariable.DimensionNDC, 3, 1, True))
+            If lEntraxeTropGrand Then sDetails = sDetails & Chr(13) & Chr(13) & RemplaceDollar(BlocErreur.Item("ZONESPLIMITS"), GetStringInUnit(6 * rTmp, Enu_TypeVariable.DimensionNDC, 3, 1, True))
 
         End If
 

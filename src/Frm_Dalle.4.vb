@@ -603,12 +603,12 @@ Partial Public Class Frm_Dalle
         Dim i As Integer
         Dim j As Integer
         Dim k As Integer
-        Dim PhiBroch As Double
+        Dim xConnecteur As Double
         Dim BrushBeamSup As System.Drawing.Drawing2D.LinearGradientBrush
         Dim PenStud As Pen
         Dim ParAff As strAffichage
         Dim PenCotation As Pen
-        Dim PtbRailY() As Single
+        Dim yRangees() As Single
         Dim HachureDalle As SolidBrush
         Dim BrushConnector As SolidBrush
         Dim Xx As Single
@@ -616,8 +616,8 @@ Partial Public Class Frm_Dalle
         Dim Zz As Single
         Dim xMin As Single
         Dim xMax As Single
-        Dim Casier() As Integer
-        Dim DecalCasier As Single
+        Dim NbConnecteursFile() As Integer
+        Dim HauteurTexte As Single
         Dim CoefL As Single
         Dim CoefT As Single
 
@@ -644,9 +644,9 @@ Partial Public Class Frm_Dalle
         txt = "X"
         ' The height of one line of dimension text is taken off the drawing height. The origin is
         ' then moved by half of it, leaving room for labels at both edges.
-        DecalCasier = MyGr.MeasureString(txt, MyFontCotation).Height
-        ParametresAffichage(ParAff, xMin, Yy, xMax - xMin, Zz - Yy, sWI, sHI - DecalCasier)
-        ParAff.vOri = ParAff.vOri + DecalCasier / 2
+        HauteurTexte = MyGr.MeasureString(txt, MyFontCotation).Height
+        ParametresAffichage(ParAff, xMin, Yy, xMax - xMin, Zz - Yy, sWI, sHI - HauteurTexte)
+        ParAff.vOri = ParAff.vOri + HauteurTexte / 2
 
         'Surface pleine
         AddRectanglePlein(MyGr, _
@@ -700,11 +700,11 @@ Partial Public Class Frm_Dalle
 
         'Type de connecteurs
         HachureDalle = New SolidBrush(Color.BlanchedAlmond)
-        ' Connector mark size is one twelfth of the strip depth. Casier and PtbRailY hold three
+        ' Connector mark size is one twelfth of the strip depth. NbConnecteursFile and yRangees hold three
         ' entries, so this loop handles at most three zones and three rows per zone.
         ValDistRef = H / 12
-        ReDim Casier(2)
-        ReDim PtbRailY(2)
+        ReDim NbConnecteursFile(2)
+        ReDim yRangees(2)
         eAme = 0
         For i = 0 To MyDalle.nZones - 1 'balayage shearbox
             eAme = eAme + MyDalle.ZonLongueur(i)
@@ -716,28 +716,28 @@ Partial Public Class Frm_Dalle
             Esp = MyDalle.EspacementFiles(i)
 
             'Nombre de connecteur par file
-            Casier(i) = MyDalle.ZoneNbFilesEntier(i)
+            NbConnecteursFile(i) = MyDalle.ZoneNbFilesEntier(i)
 
             'Discrétisation des files dans le sens trans
             'Discrétisation de la zone transversalement avec un centre de zone à h/2
             EspRow = H / (2 * MyDalle.ZonNbRows(i))
             For j = 1 To MyDalle.ZonNbRows(i)
-                PtbRailY(j - 1) = EspRow + (j - 1) * H / MyDalle.ZonNbRows(i)
+                yRangees(j - 1) = EspRow + (j - 1) * H / MyDalle.ZonNbRows(i)
             Next
 
             Select Case MyDalle.Connecteur.Type
                 Case Cls_Connecteur.enu_TypeGoujons.GoujonSoude
                     ' Each connector in a line sits at offset plus (k - 1) times the spacing. With
                     ' offset 0.1, spacing 0.2 and 3 connectors the positions are 0.1, 0.3 and 0.5.
-                    For k = 1 To Casier(i)
+                    For k = 1 To NbConnecteursFile(i)
                         'Position des stubs dans une même zone
-                        PhiBroch = Decal + (k - 1) * Esp
+                        xConnecteur = Decal + (k - 1) * Esp
                         'Rangée de stubs
                         For j = 0 To MyDalle.ZonNbRows(i) - 1
                             AddCerclePlein(MyGr, _
                                            HachureDalle, _
-                                           PhiBroch, _
-                                           PtbRailY(j), _
+                                           xConnecteur, _
+                                           yRangees(j), _
                                            ValDistRef, _
                                            ParAff, _
                                            True)
@@ -756,17 +756,17 @@ Partial Public Class Frm_Dalle
                             CoefL = 1 / 2
                             CoefT = 1
                     End Select
-                    For k = 1 To Casier(i)
-                        PhiBroch = Decal + (k - 1) * Esp
+                    For k = 1 To NbConnecteursFile(i)
+                        xConnecteur = Decal + (k - 1) * Esp
                         'Rangée de stubs
                         For j = 0 To MyDalle.ZonNbRows(i) - 1
                             AddRectanglePlein(MyGr, _
                                               HachureDalle, _
                                               PenStud, _
-                                              PhiBroch - CoefL * ValDistRef, _
-                                              PtbRailY(j) - CoefT * ValDistRef, _
-                                              PhiBroch + CoefL * ValDistRef, _
-                                              PtbRailY(j) + CoefT * ValDistRef, _
+                                              xConnecteur - CoefL * ValDistRef, _
+                                              yRangees(j) - CoefT * ValDistRef, _
+                                              xConnecteur + CoefL * ValDistRef, _
+                                              yRangees(j) + CoefT * ValDistRef, _
                                               ParAff, True, True)
                         Next
                     Next
@@ -783,7 +783,7 @@ Partial Public Class Frm_Dalle
             AddFleche(MyGr, PenCotation, eAme, Xx, eAme + MyDalle.ZonLongueur(i), Xx, ParAff, False, False)
             ' Label per zone is the number of connectors per line times the number of rows. For
             ' example, 12 per line in 2 rows gives "24" followed by strStud.
-            txt = Format(Casier(i) * MyDalle.ZonNbRows(i), "0") & strStud
+            txt = Format(NbConnecteursFile(i) * MyDalle.ZonNbRows(i), "0") & strStud
             AddTexte(MyGr, _
                      BrushConnector, txt, MyFontCotation, eAme + MyDalle.ZonLongueur(i) / 2, _
                      Xx, ParAff, HorizontalAlignment.Center, VerticalAlignement.Bottom)

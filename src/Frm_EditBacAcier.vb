@@ -267,25 +267,25 @@ Public Class Frm_EditBacAcier
     Private Sub cmd_Valider_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Valider.Click
         ' Decides whether the window may close. It stays True when nothing changed, and otherwise
         ' follows the user's answer.
-        Dim lOutBureau As Boolean = True
+        Dim lFermer As Boolean = True
 
-        ' Initialisation de lOutBureau 
+        ' Initialisation de lFermer 
         If lModif Then
-            lOutBureau = False
+            lFermer = False
             ' Yes saves and then closes, No closes without saving, and Cancel keeps the window
             ' open with changes still pending.
             Select Case DemandeConfirmationYesNoCancel(strSaveModif)
                 Case Windows.Forms.DialogResult.No
-                    lOutBureau = True
+                    lFermer = True
                 Case Windows.Forms.DialogResult.Yes
-                    lOutBureau = True
+                    lFermer = True
                     Call SaveBase()
                 Case Windows.Forms.DialogResult.Cancel
                     ' Annule la fermeture...
-                    lOutBureau = False
+                    lFermer = False
             End Select
         End If
-        If lOutBureau Then
+        If lFermer Then
             Close()
         End If
     End Sub

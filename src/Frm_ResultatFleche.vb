@@ -534,16 +534,16 @@ Public Class Frm_ResultatFleche
         Dim indC As Integer = IndiceCombo.Item(chargeSelected).Indice
         ' The flag passed to the beam drawing is only True for composite LWO beams. It becomes
         ' False for row 0 unless the slab is propped.
-        Dim latteDispay As Boolean = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
-        If latteDispay Then latteDispay = (indC <> INDgCOULAGE) Or MyBeam.Dalle.lEtaiement
+        Dim lDrawDalle As Boolean = (MyBeam.Type = Cls_Beam.Enu_TypeBeam.LWOMixte)
+        If lDrawDalle Then lDrawDalle = (indC <> INDgCOULAGE) Or MyBeam.Dalle.lEtaiement
         ' As in DrawResultsCombinaison, the second call sets the frame, so every case is drawn at
         ' the same scale.
         MAJ_ParametresAffichage(sWI, sHI, CSng(-FlecheMaxCasElem(indC) * kAmplitude))
         MAJ_ParametresAffichage(sWI, sHI, CSng(-valMax * kAmplitude))
         If lPoutreEnCouleur Then
-            MyBeam.FilledDrawBasic(MyGr, sHI, sWI, MyParAff, False, True, False, False, False, False, latteDispay, 0)
+            MyBeam.FilledDrawBasic(MyGr, sHI, sWI, MyParAff, False, True, False, False, False, False, lDrawDalle, 0)
         Else
-            MyBeam.TraceDrawBasic(MyGr, MyParAff, latteDispay)
+            MyBeam.TraceDrawBasic(MyGr, MyParAff, lDrawDalle)
         End If
         MyPen.Color = Color.Red
         Dim strText As String

@@ -993,15 +993,15 @@ Module Mod_CalculIncendie
     ''' <remarks></remarks>
     Public Function CourbeNormaliseeFeu(ByVal Temps As Double) As Double
 
-        Dim temmp As Double
+        Dim TempsMinutes As Double
 
         ' Seconds to minutes.
-        temmp = Temps / 60
+        TempsMinutes = Temps / 60
 
 
         ' 20 + 345·log10(8t + 1) with t in minutes. t = 0 gives 20; 1 min gives about 349 °C, 30
         ' min about 842 °C and 60 min about 945 °C.
-        CourbeNormaliseeFeu = 20 + 345 * Math.Log10(8 * temmp + 1)
+        CourbeNormaliseeFeu = 20 + 345 * Math.Log10(8 * TempsMinutes + 1)
 
 
     End Function
@@ -1312,7 +1312,7 @@ Module Mod_CalculIncendie
         'Effort tranchant Vert. maxi pour déterminer Mpdeg
         CheckStabiliteUnMontantMixte(hModule, hMembInf, Entraxe, Diametre, dGSup, dGInf, ATeSup, ATeInf, Av0Sup, Av0Inf, tWSup, tWInf, bFSup, bFInf, tFSup, tFInf, MplRdSup, MplRdInf, _
                                      NmSupG, NmSupD, NmInfG, NmInfD,
-        VmSupG, VmSupD, VmInfG, VmInfD, 210000.0, FySup, FyInf, True, ReductionFypg, ReductionYoungg, _
+        VmSupG, VmSupD, VmInfG, VmInfD, EYOUNG, FySup, FyInf, True, ReductionFypg, ReductionYoungg, _
         GammaMFeu, Gamma1, Gamma2)
 
         'Moment résistant vis à vis de la vérification à Vz
@@ -1352,7 +1352,7 @@ Module Mod_CalculIncendie
                 'Effort tranchant Vert. maxi pour déterminer Mpdeg
                 CheckStabiliteUnMontantMixte(hModule, hMembInf, Entraxe, Diametre, dGSup, dGInf, ATeSup, ATeInf, Av0Sup, Av0Inf, tWSup, tWInf, bFSup, bFInf, tFSup, tFInf, MplRdSup, MplRdInf,
                               NmSupG, NmSupD, NmInfG, NmInfD,
-                VmSupG, VmSupD, VmInfG, VmInfD, 210000.0, FySup, FyInf, True, ReductionFypg, ReductionYoungg,
+                VmSupG, VmSupD, VmInfG, VmInfD, EYOUNG, FySup, FyInf, True, ReductionFypg, ReductionYoungg,
                 GammaMFeu, Gamma1, Gamma2)
 
                 'Moment résistant vis à vis de la vérification à Vz
@@ -1428,7 +1428,7 @@ Module Mod_CalculIncendie
         'Effort tranchant Vert. maxi pour déterminer Mpdeg
         CheckStabiliteUnMontant(hMembSup + hMembInf, hMembInf, Entraxe, Diametre, dGSupG, dGInfG, dGSupD, dGInfD, ATeSup, ATeInf, Av0Sup, Av0Inf, tWSup, tWInf, bFSup, bFInf, tFSup, tFInf, MEdG, VEdG, _
                         MEdD, VEdD, MplRdSup, MplRdInf,
-        210000.0, FySup, FyInf, True, ReductionFypg, ReductionYoungg, _
+        EYOUNG, FySup, FyInf, True, ReductionFypg, ReductionYoungg, _
         GammaMFeu, Gamma1, Gamma2)
 
         'Moment résistant vis à vis de la vérification à Vz
@@ -1464,7 +1464,7 @@ Module Mod_CalculIncendie
                 'Effort tranchant Vert. maxi pour déterminer Mpdeg
                 CheckStabiliteUnMontant(hMembSup + hMembInf, hMembInf, Entraxe, Diametre, dGSupG, dGInfG, dGSupD, dGInfD, ATeSup, ATeInf, Av0Sup, Av0Inf, tWSup, tWInf, bFSup, bFInf, tFSup, tFInf, MEdG, VEdG, _
                                 MEdD, VEdD, MplRdSup, MplRdInf,
-                210000.0, FySup, FyInf, True, ReductionFypg, ReductionYoungg,
+                EYOUNG, FySup, FyInf, True, ReductionFypg, ReductionYoungg,
                 GammaMFeu, Gamma1, Gamma2)
 
                 'Moment résistant vis à vis de la vérification à Vz

@@ -313,12 +313,12 @@ Module Mod_Calculs
         Dim bEff As Double
         Dim i As Integer
         Dim ha As Double        'hauteur elastique
-        Dim zell As Double      'Position de l'axe NEutre
+        Dim AireMixte As Double
         Dim Inert As Double
         Dim aInt As Double
-        Dim ScmfmET As Double
+        Dim CEq As Double
         Dim EpsilonGT As Double             'Deformations
-        Dim hT As Double
+        Dim hT As Double      'Position de l'axe NEutre
 
 
         ReDim WBeton(MyBeam.nSec - 1)   'Init.
@@ -332,7 +332,7 @@ Module Mod_Calculs
         End If
 
         'Calculs des Ec,eff aux niveaux de la dalle
-        ScmfmET = MyBeam.Dalle.Beton.CoefficientEquivalence(lCourtTerme)
+        CEq = MyBeam.Dalle.Beton.CoefficientEquivalence(lCourtTerme)
 
         'Hauteur comprimée
         ha = MyBeam.Dalle.EpaisseurResistante()
@@ -348,8 +348,8 @@ Module Mod_Calculs
 
             'Calcul ELU
             ProprietesElastiquesSectionMixte(MyBeam.HMembSupOri, MyBeam.HMembInfOri, MyBeam.SectionSup.Bf, MyBeam.SectionInf.Bf, MyBeam.SectionSup.Tf, MyBeam.SectionInf.Tf, MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, _
-                                                bEff, ha, aInt, ScmfmET, 1000.0#, _
-                                                zell, Inert, hT)
+                                                bEff, ha, aInt, CEq, 1000.0#, _
+                                                AireMixte, Inert, hT)
 
             'Hauteur Totale / Axe  Neutre
             EpsilonGT = MyBeam.HMembInfOri + MyBeam.HMembSupOri + MyBeam.Dalle.Epaisseur - hT

@@ -373,7 +373,7 @@ Public Module Mod_Declarations
     Public Const EXTENSION As String = "acb"
     Public Const ABBRACB As String = "ACB+"
     ''' <summary>
-    ''' Base names of the profile and steel database files. ExtensionBataBase below supplies ".bdb",
+    ''' Base names of the profile and steel database files. ExtensionDataBase below supplies ".bdb",
     ''' with its leading dot.
     ''' </summary>
     Public Const ROOTFILEPROFILES As String = "AM_HRProfiles"
@@ -388,7 +388,7 @@ Public Module Mod_Declarations
     Public LangueJuridique As String = ""
     Public lAskModifLangue As Boolean = False
 
-    Public Const ExtensionBataBase As String = ".bdb"
+    Public Const ExtensionDataBase As String = ".bdb"
     ''' <summary>
     ''' Suffix that marks database file variants, as in the SectionsNewWeb and SteelsNewWeb file
     ''' names.

@@ -31,7 +31,7 @@ Partial Module Mod_NoteDeCalcul
         Dim cLambda As String
         Dim Tw As Double
         Dim lambdaw, HWef, tetaFinal As Double
-        Dim GVK, OMEGAKF As Double
+        Dim GVK, Racine3 As Double
         Dim fyMin As Double
 
         'Variables nécessaires au calcul
@@ -90,11 +90,11 @@ Partial Module Mod_NoteDeCalcul
         AddLigneNDC(DTAB01 & BlocELU("DSBREDUCTION") & "\T40\Sc\s\-w\=\T48=\T51" & Format(chi, "0.00"))
 
         'détermination de la résistance au voilement par cisaillement
-        OMEGAKF = Sqrt(3.0#)
+        Racine3 = Sqrt(3.0#)
         ' Converts MPa·m² to newtons, so VbRd is in the same force unit as VEd.
         sousOMEGA = 1000000
         ' Example continued with GammaM1 = 1.0: 0.819·0.57·0.008·355/1.732·10^6 ≈ 765 kN.
-        VbRd = chi * HWef * Tw * fyMin / OMEGAKF / GammaM1 * sousOMEGA
+        VbRd = chi * HWef * Tw * fyMin / Racine3 / GammaM1 * sousOMEGA
 
         'vérification du voilement
         VEd = Max(Abs(VEdG), Abs(VEdD))

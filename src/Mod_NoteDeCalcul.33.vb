@@ -350,20 +350,20 @@ Partial Module Mod_NoteDeCalcul
 		AddLigneNDC(DTAB01 & BlocELU("LWOCFORCE") & DTAB02 & "N\-b,Ed\" + egal + DTABE1 & GetStringInUnit(NTOTG, Enu_TypeVariable.Force, 4, 3, True) & DTAB03 & "N\-t,Ed\" + egal + DTABE1 & GetStringInUnit(NTOTPp, Enu_TypeVariable.Force, 4, 3, True))
 
 		'Rd sur les tonons
-		Dim RdtUppor0 As Double, RdtLower0 As Double
+		Dim NbRd0 As Double, NtRd0 As Double
 		' The tee resistance adds the non-stiffener area at fyo and the stiffener area at fyr,
 		' times 1e6, divided by γM0. The suffix 0 comes from the hinf tee, despite the name.
-		RdtUppor0 = (SectionTeHorsRaid0 * fyo + (SectionTe0 - SectionTeHorsRaid0) * fyr) * 1000000.0R / gammamo
-		RdtLower0 = (SectionTeHorsRaid1 * fyo + (SectionTe1 - SectionTeHorsRaid1) * fyr) * 1000000.0R / gammamo
+		NbRd0 = (SectionTeHorsRaid0 * fyo + (SectionTe0 - SectionTeHorsRaid0) * fyr) * 1000000.0R / gammamo
+		NtRd0 = (SectionTeHorsRaid1 * fyo + (SectionTe1 - SectionTeHorsRaid1) * fyr) * 1000000.0R / gammamo
 
 		Dim GammaM As Double
 		' The bottom tee is checked against NTOTG and the top tee against NTOTPp. A zero
 		' resistance gives an infinite or NaN Double rather than an exception.
-		GammaM = Max(Abs((NTOTG / RdtUppor0)), Abs(NTOTPp / RdtLower0))
+		GammaM = Max(Abs((NTOTG / NbRd0)), Abs(NTOTPp / NtRd0))
 
 		AddLigneNDC(DTAB01 & BlocELU("LWOCACHORD") & DTAB02 & "A\-b\" + egal + DTABE1 & GetStringInUnit(SectionTe0, Enu_TypeVariable.AireCM2, 4, 3, True) & DTAB03 & _
 					 "A\-t\" + egal + DTABE1 & GetStringInUnit(SectionTe1, Enu_TypeVariable.AireCM2, 4, 3, True))
-		AddLigneNDC(DTAB01 & BlocELU("LWOCRDCHORD") & DTAB02 & "N\-b,Rd\" + egal + DTABE1 & GetStringInUnit(RdtUppor0, Enu_TypeVariable.Force, 4, 3, True) & DTAB03 & "N\-t,Rd\" + egal + DTABE1 & GetStringInUnit(RdtLower0, Enu_TypeVariable.Force, 4, 3, True))
+		AddLigneNDC(DTAB01 & BlocELU("LWOCRDCHORD") & DTAB02 & "N\-b,Rd\" + egal + DTABE1 & GetStringInUnit(NbRd0, Enu_TypeVariable.Force, 4, 3, True) & DTAB03 & "N\-t,Rd\" + egal + DTABE1 & GetStringInUnit(NtRd0, Enu_TypeVariable.Force, 4, 3, True))
 
 		'Formatage du résultats et description
 		Dim text1 As String, text2 As String, StrResult As String

@@ -44,7 +44,7 @@ Partial Module Mod_NoteDeCalcul
         ' stiffener yield strength.
         Dim CleLWO As String = MyBeam.RingNuance
         Dim MyAcier As New Cls_Acier(CleLWO)
-        Dim FTmaxAxialTop As Double, FTmoinsAxialTop As Double, NplRdAmjorTop As Double, NplRdAXminTop As Double
+        Dim FTmaxAxialTop As Double, FTmoinsAxialTop As Double, NplRdAXmaxTop As Double, NplRdAXminTop As Double
         Dim CritereTendanceTraction As Boolean
 
         CritereTendanceTraction = False
@@ -151,7 +151,7 @@ Partial Module Mod_NoteDeCalcul
 
             ' Gathers the chord data for the Vierendeel check from the two centroid positions just
             ' found, so it must come after both section-property calls.
-            Call ProprietesMembruresAcierPourVierendeel(MyBeam, iOuv, fySup, Eta, ClMTopEff, ClassAmplitude, dePos, PosEffAfond, FTmaxAxialTop, FTmoinsAxialTop, NplRdAmjorTop, NplRdAXminTop)
+            Call ProprietesMembruresAcierPourVierendeel(MyBeam, iOuv, fySup, Eta, ClMTopEff, ClassAmplitude, dePos, PosEffAfond, FTmaxAxialTop, FTmoinsAxialTop, NplRdAXmaxTop, NplRdAXminTop)
 
             AddLigneNDC(DTAB01 & BlocELU("LWOCHORDSAREA") & DTAB02 & "A\-m,top\=" & DTABE1 & GetStringInUnit(AireSup, Enu_TypeVariable.AireCM2, 4, 3, True) & DTAB03 & "A\-m,bot\=" & DTABE2 & GetStringInUnit(AireInf, Enu_TypeVariable.AireCM2, 4, 3, True))
             ' Subtracting both centroid positions from the section height leaves the lever arm
@@ -303,7 +303,7 @@ Partial Module Mod_NoteDeCalcul
             Dim alphaInf As Double = AireCisaillementTe(MyBeam.SectionSup, HmBot)
 
 
-            Dim eplaw As Double = Math.Sqrt(235 / FyAcier) 'facteur d'élancement pour ame simplifiée
+            Dim EpsilonAme As Double = Math.Sqrt(235 / FyAcier) 'facteur d'élancement pour ame simplifiée
 
             UniformMomentFactor = OptionsLogiciel.UniformMomentFactor
 
@@ -329,7 +329,7 @@ Partial Module Mod_NoteDeCalcul
                 ' The tee depth counted for axial resistance is capped at flange plus root plus 14
                 ' Epsilon times the web thickness. For example, with Tf 0.015, rc 0.02, Epsilon
                 ' 0.814 and tw 0.01, this gives 0.149, which is below a chord depth of 0.15.
-                AreaCalc = Math.Min(Hm, Tf + rc + 14 * eplaw * tW)
+                AreaCalc = Math.Min(Hm, Tf + rc + 14 * EpsilonAme * tW)
                 Call ResistanceAxialPlastiqueTeLWO(MyBeam.SectionSup, AreaCalc, bf, FyAcier, 0, ResistanceAxialPl, AreaMaxLocale)
 
             End If
@@ -436,10 +436,10 @@ Partial Module Mod_NoteDeCalcul
             ' This is the same reduced shear resistance used in the first routine: the profile
             ' shear area minus the web removed by the opening, times fy / (√3 · GammaM0).
             Dim VplRDm As Double = (AireCisaillementProfil - MyBeam.Ouvertures(iOuv).Hauteur * MyBeam.SectionSup.Tw) * FyAcier * 1000000 / Math.Sqrt(3) / Gamma0
-            Dim VRdBybi As Double = VOuvEd / VplRDm
+            Dim RatioV As Double = VOuvEd / VplRDm
             ' The shear usage gives a reduction coefficient, which is passed into the
             ' moment-resistance routines as a reduction on the yield strength.
-            Dim ALimitSlen2 As Double = CoefLimiteElasticiteReduite(VRdBybi)
+            Dim ALimitSlen2 As Double = CoefLimiteElasticiteReduite(RatioV)
 
             Dim NplRdM As Double
             Dim BtcrTendance As Double, NBtcrCte As Double, BtcTendance As Double, AreaLocale As Double, NBcte As Double
@@ -478,19 +478,19 @@ Partial Module Mod_NoteDeCalcul
             AddLigneNDC(DTAB01 & BlocELU("LWOMREDUC") & DTAB02 & "\Sc\s\-op\=" & DTABE1 & GetStringInUnit(Xalpha2, Enu_TypeVariable.SansDimension, 4, 3, True))
 
             'Critères dans le plan et hors plan
-            Dim CoefNbckMaxTotyTy1e As Double = gamma1 / a0
+            Dim CritereIP As Double = gamma1 / a0
 
             ' The out-of-plane criterion applies the same usage as αult,k, scaled by GammaM1 and
             ' divided by the reduction factor. It therefore grows as χop falls.
-            Dim CoefNBckctotyty1e As Double = gamma1 / Xalpha2 * (NmEd / ResistanceAxialPl + AmpliteMajorCD_Edx / NplRdM)
+            Dim CritereOP As Double = gamma1 / Xalpha2 * (NmEd / ResistanceAxialPl + AmpliteMajorCD_Edx / NplRdM)
 
             Dim TexteIntroCR1, CoefBiSeuilMini1, TexteIntroCR11, CoefBiSeuilMini11, TexteIntroCR2 As String
 
             ' Each call fills an introductory text and a threshold suffix, which frame its
             ' criterion on the printed line.
-            MiseEnFormeSyntheseELU(CoefNbckMaxTotyTy1e, "", TexteIntroCR1, CoefBiSeuilMini1, TexteIntroCR2)
-            MiseEnFormeSyntheseELU(CoefNBckctotyty1e, "", TexteIntroCR11, CoefBiSeuilMini11, TexteIntroCR2)
-            AddLigneNDC(DTAB01 & BlocELU("LWOCRITERIA") & DTAB02 & TexteIntroCR1 & "\SG\s\-b,ip\=" & DTABE1 & GetStringInUnit(CoefNbckMaxTotyTy1e, Enu_TypeVariable.SansDimension, 4, 3, True) & CoefBiSeuilMini1 & DTAB03 & TexteIntroCR11 & "\SG\s\-b,op\=" & DTABE2 & GetStringInUnit(CoefNBckctotyty1e, Enu_TypeVariable.SansDimension, 4, 3, True) & CoefBiSeuilMini11)
+            MiseEnFormeSyntheseELU(CritereIP, "", TexteIntroCR1, CoefBiSeuilMini1, TexteIntroCR2)
+            MiseEnFormeSyntheseELU(CritereOP, "", TexteIntroCR11, CoefBiSeuilMini11, TexteIntroCR2)
+            AddLigneNDC(DTAB01 & BlocELU("LWOCRITERIA") & DTAB02 & TexteIntroCR1 & "\SG\s\-b,ip\=" & DTABE1 & GetStringInUnit(CritereIP, Enu_TypeVariable.SansDimension, 4, 3, True) & CoefBiSeuilMini1 & DTAB03 & TexteIntroCR11 & "\SG\s\-b,op\=" & DTABE2 & GetStringInUnit(CritereOP, Enu_TypeVariable.SansDimension, 4, 3, True) & CoefBiSeuilMini11)
 
         End With
 

@@ -103,18 +103,18 @@ Partial Module Mod_NoteDeCalcul
 
         'calcul du ratio
         '---------------
-        Dim Sgmo As Double
+        Dim RatioCritere As Double
 
         ' The sign of the force is ignored and the larger magnitude governs. Example: Eff_Max 120
         ' and Eff_Min −150 give 150 / VplcRd.
-        Sgmo = Math.Max(Math.Abs(Eff_Max), Math.Abs(Eff_Min)) / VplcRd
+        RatioCritere = Math.Max(Math.Abs(Eff_Max), Math.Abs(Eff_Min)) / VplcRd
         Dim DiagContrainte As String
         Dim SymboleRatio As String
         Dim Localisation As String
         ' Only DiagContrainte and SymboleRatio go into the report line below. Localisation is not
         ' printed.
-        MiseEnFormeSyntheseELU(Sgmo, "", DiagContrainte, SymboleRatio, Localisation)
-        AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & DiagContrainte & "\SG\s\-V,o\=\T48=\T51" & GetStringInUnit(Sgmo, Enu_TypeVariable.SansDimension, 4, 3) & SymboleRatio)
+        MiseEnFormeSyntheseELU(RatioCritere, "", DiagContrainte, SymboleRatio, Localisation)
+        AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & DiagContrainte & "\SG\s\-V,o\=\T48=\T51" & GetStringInUnit(RatioCritere, Enu_TypeVariable.SansDimension, 4, 3) & SymboleRatio)
 
 
     End Sub
@@ -178,14 +178,14 @@ Partial Module Mod_NoteDeCalcul
 
         'calcul du ratio
         '---------------
-        Dim Sgmo As Double
+        Dim RatioCritere As Double
 
-        Sgmo = Math.Max(Math.Abs(Eff_Max), Math.Abs(Eff_Min)) / MplRd
+        RatioCritere = Math.Max(Math.Abs(Eff_Max), Math.Abs(Eff_Min)) / MplRd
         Dim DiagContrainte As String
         Dim SymboleRatio As String
         Dim Localisation As String
-        MiseEnFormeSyntheseELU(Sgmo, "", DiagContrainte, SymboleRatio, Localisation)
-        AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & DiagContrainte & "\SG\s\-V,o\=\T48=\T51" & GetStringInUnit(Sgmo, Enu_TypeVariable.SansDimension, 4, 3) & SymboleRatio)
+        MiseEnFormeSyntheseELU(RatioCritere, "", DiagContrainte, SymboleRatio, Localisation)
+        AddLigneNDC(DTAB01 & BlocELU("LWOCRITERION") & DTAB02 & DiagContrainte & "\SG\s\-V,o\=\T48=\T51" & GetStringInUnit(RatioCritere, Enu_TypeVariable.SansDimension, 4, 3) & SymboleRatio)
 
 
     End Sub

@@ -2401,7 +2401,7 @@ Module Mod_Outils
         Dim lMessageStud As Boolean = False
         Dim MesgStud As String = ""
         Dim iLine, Dum, iExt As Integer
-        Dim LaPostur As Single
+        Dim VersionFichier As Single
         Dim NL() As String, Nw As Integer
         Dim MStud, StrDum As String
         Dim Tempo As Double
@@ -2430,15 +2430,15 @@ Module Mod_Outils
             iLine = iLine + 1
             LigneCourante = MyLinesOfFile.Lines(iLine)
             ' A first line carrying one of the banner strings marks a versioned file, and the
-            ' company moves to the next line. Otherwise LaPostur stays 0, so every version test
+            ' company moves to the next line. Otherwise VersionFichier stays 0, so every version test
             ' below takes the oldest layout.
             If LigneCourante.IndexOf("GARLEDOR Cellular Beams") > -1 Or LigneCourante.IndexOf("JALNEREN Cellular Beams") > -1 _
             Or LigneCourante.IndexOf("PriroNor Cellular Beams") > -1 Then
                 '*** Version positive : prise en compte de la postérieure
                 Dum = LigneCourante.IndexOf(" - v")
                 ' Substring(Dum + 4) skips the four characters " - v". For example, "… - v2.5"
-                ' gives LaPostur 2.5.
-                LaPostur = CSng(TraiteReal(LigneCourante.Substring(Dum + 4)))
+                ' gives VersionFichier 2.5.
+                VersionFichier = CSng(TraiteReal(LigneCourante.Substring(Dum + 4)))
                 iLine = iLine + 1
                 MyBeam.Societe = MyLinesOfFile.Lines(iLine)
             Else
@@ -2515,7 +2515,7 @@ Module Mod_Outils
 
             ' Files at version 2.09 or below have no cut-type line. Later files read it, and any
             ' code other than 0 or 1 leaves Decoupe unchanged.
-            If LaPostur <= 2.09 Then
+            If VersionFichier <= 2.09 Then
                 '*** Cas des vieilles poutres : toujours Poutrelle ACB.
                 MyBeam.Decoupe = Cls_Beam.Enu_TypeDecoupe.PoutrelleACB
             Else
@@ -2753,7 +2753,7 @@ Module Mod_Outils
             ' Files after version 1.19 carry a sixth field, the cut depth. It is used to place the
             ' chord height, so Decoupe must already be known here. Older files leave the chord
             ' heights unset by this routine.
-            If LaPostur > 1.19 Then
+            If VersionFichier > 1.19 Then
                 'Ajout du paramètre d'entrée par l'utilisateur dans le fichier de transport
 
                 CutTraitSup3 = CSng(TraiteReal(NL(6))) / FactPostB
@@ -2785,7 +2785,7 @@ Module Mod_Outils
             MyBeam.SectionInf.Tw = CDbl(TraiteReal(NL(4))) / FactPostB
             MyBeam.SectionInf.Rc = CDbl(TraiteReal(NL(5))) / FactPostB
 
-            If LaPostur > 1.19 Then
+            If VersionFichier > 1.19 Then
                 'Ajout du paramètre d'entrée par l'utilisateur dans le fichier de transport
                 CutTraitInf4 = CSng(TraiteReal(NL(6))) / FactPostB
                 If MyBeam.Decoupe = Cls_Beam.Enu_TypeDecoupe.PoutrelleACB Then
@@ -2841,7 +2841,7 @@ Module Mod_Outils
 
 
             'Lecture paramètres charges
-            If LaPostur < 2.4 Then
+            If VersionFichier < 2.4 Then
 
             Else
                 ' An unpropped slab beam has two extra construction blocks before the three normal

@@ -2166,24 +2166,24 @@ Module Mod_SolutionsDecoupeHVariable
     ''' </summary>
     Private Sub AjouterSolution(ByRef Solutions As List(Of struc_SolutionDecoupe), ByVal lDiaConstant As Boolean, ByVal CosBetaN As Double, ByVal DiaOri As Double, ByVal DiaExt As Double, ByVal wMontant As Double, ByVal Entraxe As Double, ByVal LongueurRef As Double, ByVal xDecal As Double, ByVal HMembInf As Double, ByVal HMembSup As Double, ByVal nbOuv As Integer, ByVal TauxPerte As Double)
 
-        Dim Sltn As New struc_SolutionDecoupe
+        Dim NouvelleSolution As New struc_SolutionDecoupe
 
-        Sltn.DiaOri = DiaOri
-        Sltn.DiaExt = DiaExt
-        Sltn.Espacement = Entraxe
+        NouvelleSolution.DiaOri = DiaOri
+        NouvelleSolution.DiaExt = DiaExt
+        NouvelleSolution.Espacement = Entraxe
         ' The ratio, spacing over diameter, is only stored for constant diameters; variable
         ' layouts keep the default.
-        If lDiaConstant Then Sltn.Alpha = Sltn.Espacement / DiaOri
-        Sltn.Longueur = LongueurRef
-        Sltn.HMembInf = HMembInf
-        Sltn.HMembSup = HMembSup
+        If lDiaConstant Then NouvelleSolution.Alpha = NouvelleSolution.Espacement / DiaOri
+        NouvelleSolution.Longueur = LongueurRef
+        NouvelleSolution.HMembInf = HMembInf
+        NouvelleSolution.HMembSup = HMembSup
         ' Callers pass the whole-beam count, nRef times the count of one half.
-        Sltn.nbOuv = nbOuv
-        Sltn.wMontant = wMontant
-        Sltn.CosBetaN = CosBetaN
-        Sltn.xDecal = xDecal
-        Sltn.TauxPerte = TauxPerte
-        Solutions.Add(Sltn)
+        NouvelleSolution.nbOuv = nbOuv
+        NouvelleSolution.wMontant = wMontant
+        NouvelleSolution.CosBetaN = CosBetaN
+        NouvelleSolution.xDecal = xDecal
+        NouvelleSolution.TauxPerte = TauxPerte
+        Solutions.Add(NouvelleSolution)
 
     End Sub
 

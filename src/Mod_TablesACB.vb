@@ -78,7 +78,7 @@ Module Mod_TablesACB
         Dim FileOut As String
         Dim nPoints As Integer
         Dim QMAXI As Double
-        Dim MaxiPordil As Double
+        Dim TMAXI As Double
         Dim [iF] As Integer
         Dim iC As Integer
         Dim ColIndex As Integer
@@ -99,7 +99,7 @@ Module Mod_TablesACB
         End If
         [iF] = 2 : ColIndex = MyFile.Lines([iF]).IndexOf("=")
         If ColIndex >= 0 Then
-            MaxiPordil = TraiteReal(MyFile.Lines([iF]).Substring(ColIndex + 1).Trim)
+            TMAXI = TraiteReal(MyFile.Lines([iF]).Substring(ColIndex + 1).Trim)
         Else
             lOK = False : Exit Sub
         End If
@@ -128,7 +128,7 @@ Module Mod_TablesACB
         ' variable-load and total deflections, checked at characteristic values; shrinkage follows
         ' the program option. The file gives no fire temperature, so fire stays off.
         Dim OptionsELS As str_OptionsELS, OptionsFire As struc_OptionsFIRE
-        OptionsELS.FlecheQ_Maxi = QMAXI : OptionsELS.FlecheT_Maxi = MaxiPordil
+        OptionsELS.FlecheQ_Maxi = QMAXI : OptionsELS.FlecheT_Maxi = TMAXI
         OptionsELS.lCritereQVar = True : OptionsELS.lELSReel = True
         OptionsELS.lRetrait = OptionsLogiciel.lAddShrink
         For iC = 1 To nPoints

@@ -64,7 +64,7 @@ Partial Module Mod_Verifications
         Dim RauxSup, RauxInf As Double
         Dim iOuv, iSec As Integer
         Dim xSec, LOuv, CoefAlpha As Double
-        Dim MyRault, MyNSup, MyNInf, MyNDalle As Double
+        Dim MyMRd, MyNSup, MyNInf, MyNDalle As Double
         Dim EpaisseurCollaborante As Double
         Dim ZextDalle As Double
         Dim Fck As Double
@@ -136,10 +136,10 @@ Partial Module Mod_Verifications
                                       MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, _
                                       MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, _
                                       FySup, FyInf, hSup, hInf, EDalle, LDalle, ZextDalle, Fck, CoefGammaM, CoefGammaC, _
-                                      CoefAlpha, MyRault, MyNSup, MyNInf, MyNDalle)
+                                      CoefAlpha, MyMRd, MyNSup, MyNInf, MyNDalle)
 
             'if CoefAlpha<1 --> section sous critère 3 --> NON ductile --> vérification requise
-            MRdOuv(iOuv) = MyRault
+            MRdOuv(iOuv) = MyMRd
             NRdSup(iOuv) = MyNSup
             NRdInf(iOuv) = MyNInf
             NRdDalle(iOuv) = MyNDalle
@@ -168,7 +168,7 @@ Partial Module Mod_Verifications
         Dim RauxSup, RauxInf As Double
         Dim iOuv As Integer
         Dim xSec, LOuv, CoefAlpha As Double
-        Dim MyRault, MyNSup, MyNInf, MyNDalle As Double
+        Dim MyMRd, MyNSup, MyNInf, MyNDalle As Double
         Dim EpaisseurCollaborante As Double
         Dim ZextDalle As Double
         Dim Fck As Double
@@ -267,7 +267,7 @@ Partial Module Mod_Verifications
                 End If
             End If
 
-            ' Only MyRault and the three axial forces are kept. CoefAlpha is overwritten by each
+            ' Only MyMRd and the three axial forces are kept. CoefAlpha is overwritten by each
             ' call and never stored.
             MomentPlastiqueSectionOuv(1, 0, MyBeam.HauteurOri - MyBeam.HMembInfOri, MyBeam.HMembInfOri, _
                                       LOuv, _
@@ -276,10 +276,10 @@ Partial Module Mod_Verifications
                                       MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, _
                                       MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, _
                                       FySup, FyInf, hSup, hInf, EDalle, LDalle, ZextDalle, Fck, GammaM0, GammaC, _
-                                      CoefAlpha, MyRault, MyNSup, MyNInf, MyNDalle)
+                                      CoefAlpha, MyMRd, MyNSup, MyNInf, MyNDalle)
 
             'if CoefAlpha<1 --> section sous critère 3 --> NON ductile --> vérification requise
-            MRdOuv(iOuv) = MyRault
+            MRdOuv(iOuv) = MyMRd
             NRdSup(iOuv) = MyNSup
             NRdInf(iOuv) = MyNInf
             NRdDalle(iOuv) = MyNDalle
@@ -308,7 +308,7 @@ Partial Module Mod_Verifications
         Dim RauxSup, RauxInf As Double
         Dim iOuv As Integer
         Dim xSec, LOuv As Double
-        Dim MyRault, MyNSup, MyNInf, MyNDalle, MyZANP As Double
+        Dim MyMRd, MyNSup, MyNInf, MyNDalle, MyZANP As Double
         Dim ZextDalle As Double
         Dim Fck As Double
         Dim nOuv As Integer
@@ -421,9 +421,9 @@ Partial Module Mod_Verifications
                                       MyBeam.SectionSup.Tw, MyBeam.SectionInf.Tw, _
                                       MyBeam.SectionSup.Rc, MyBeam.SectionInf.Rc, _
                                       FySup, FyInf, hSup, hInf, EDalle, LDalle(iOuv), ZextDalle, Fck, GammaM0, GammaC, _
-                                      MyZANP, MyRault, MyNSup, MyNInf, MyNDalle)
+                                      MyZANP, MyMRd, MyNSup, MyNInf, MyNDalle)
 
-            MRdOuv(iOuv) = MyRault
+            MRdOuv(iOuv) = MyMRd
             NRdSup(iOuv) = MyNSup
             NRdInf(iOuv) = MyNInf
             NRdDalle(iOuv) = MyNDalle
@@ -1050,7 +1050,6 @@ Partial Module Mod_Verifications
                                                  , ByVal BetaW As Double, ByVal Vhm As Double _
                                                  , ByVal Mhm As Double, ByVal GammaM2 As Double, ByRef GorgeA As Double)
         'Au droit du montant
-        Dim raiz3 As Double = Math.Sqrt(3)
         Dim aMV As Double
         Dim aMT As Double
 
@@ -1067,8 +1066,8 @@ Partial Module Mod_Verifications
                                                     , ByVal BetaW As Double, ByVal Vhm As Double _
                                                     , ByVal GammaM2 As Double, ByRef GorgeA As Double)
         'Au droit du montant
-        Dim raiz3 As Double = Math.Sqrt(3)
-        GorgeA = Math.Abs(Vhm) * BetaW * raiz3 / (2 * wMontant * Fu * 1000000.0) * GammaM2
+        Dim Racine3 As Double = Math.Sqrt(3)
+        GorgeA = Math.Abs(Vhm) * BetaW * Racine3 / (2 * wMontant * Fu * 1000000.0) * GammaM2
     End Sub
     ''' <summary>
     ''' For ACB-cut beams, walks each pair of neighbouring openings whose shared post passes

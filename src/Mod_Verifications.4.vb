@@ -198,15 +198,15 @@ Partial Module Mod_Verifications
             ' the lower chord.
             Call CheckELUDeversement(MyBeam, iComb, iverif, NmSup, NmInf, Moments, GammaM, lTemp, kZt, kET, GammaLTSup, GammaLTInf, iTLTMaxSup, iTLTMaxInf)
 
-            Dim Peli As Double
+            Dim Signe As Double
             ' Sign convention: the stored ratio is positive when the upper chord governs and
             ' negative when the lower chord governs. A tie goes to the lower chord.
             If GammaLTSup > GammaLTInf Then
-                Peli = 1
+                Signe = 1
                 GammaLT = GammaLTSup
                 iTLTMax = iTLTMaxSup
             Else
-                Peli = -1
+                Signe = -1
                 GammaLT = GammaLTInf
                 iTLTMax = iTLTMaxInf
             End If
@@ -214,13 +214,13 @@ Partial Module Mod_Verifications
                 ' The comparison uses the absolute value of the stored signed ratio, so the
                 ' envelope across combinations is by magnitude, whichever chord produced it.
                 If GammaLT > Abs(MyBeam.VerificationsFeu.Deversement.Critere) Then
-                    MyBeam.VerificationsFeu.Deversement.Critere = Peli * GammaLT
+                    MyBeam.VerificationsFeu.Deversement.Critere = Signe * GammaLT
                     MyBeam.VerificationsFeu.Deversement.IndicesMax.iCombinaison = iComb
                     MyBeam.VerificationsFeu.Deversement.IndicesMax.iReference = iTLTMax
                 End If
             Else
                 If GammaLT > Abs(MyBeam.Verifications(iverif).ELUDeversement) Then
-                    MyBeam.Verifications(iverif).ELUDeversement = Peli * GammaLT
+                    MyBeam.Verifications(iverif).ELUDeversement = Signe * GammaLT
                     MyBeam.Verifications(iverif).IndiceELUDeversement.iCombinaison = iComb
                     MyBeam.Verifications(iverif).IndiceELUDeversement.iReference = iTLTMax
                 End If
@@ -903,12 +903,12 @@ Partial Module Mod_Verifications
 
     Public Sub CheckCisaillementUnMontant(wMontant As Double, tWSup As Double, tWInf As Double, Vhm As Double, FySup As Double, FyInf As Double, GammaM0 As Double, ByRef GammaVhSup As Double, ByRef GammaVhInf As Double)
         Dim A As Double
-        Dim RaiseTree1div3 As Double
+        Dim Racine3 As Double
         Dim Avz1InSup As Double
         Dim Avz1InInf As Double
 
         ' The CType to Single rounds √3 to single precision before it is used as a Double.
-        RaiseTree1div3 = CType(Sqrt(3.0), Single)
+        Racine3 = CType(Sqrt(3.0), Single)
 
         ' Zero shear returns zero ratios before dividing by the resistances.
         If Vhm = 0 Then
@@ -922,8 +922,8 @@ Partial Module Mod_Verifications
         ' The shear resistance is post width × web thickness × Fy / (√3·GammaM0), multiplied by A²
         ' = 10⁶. Example: 0.2 × 0.01 × 355 / 1.732 × 10⁶ ≈ 409,900, so a shear of 100,000 gives a
         ' ratio of about 0.24.
-        Avz1InSup = (wMontant * tWSup) * FySup / (RaiseTree1div3 * GammaM0) * A * A
-        Avz1InInf = (wMontant * tWInf) * FyInf / (RaiseTree1div3 * GammaM0) * A * A
+        Avz1InSup = (wMontant * tWSup) * FySup / (Racine3 * GammaM0) * A * A
+        Avz1InInf = (wMontant * tWInf) * FyInf / (Racine3 * GammaM0) * A * A
 
         ' The absolute value makes the ratio independent of the shear direction. Each chord's web
         ' thickness and yield strength give its own ratio.

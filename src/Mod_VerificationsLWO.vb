@@ -550,7 +550,7 @@ Module Mod_VerificationsLWO
 
         Terme1 = 2.0726169242287651E+12 * InertieZ / LongCr ^ 2
         Terme2 = (CoefK / CoefKw) ^ 2 * InertieW / InertieZ
-        Terme3 = (LongCr / PI) ^ 2 * (InertieT / InertieZ) * (GSHEAR / 210000)
+        Terme3 = (LongCr / PI) ^ 2 * (InertieT / InertieZ) * (GSHEAR / EYOUNG)
         Terme4 = CoefC2 * DecalZG
 
         MomentCritiqueDeversementLWO = CoefC1 * Terme1 * (Sqrt(Terme2 + Terme3 + Terme4 ^ 2) - Terme4)
@@ -1266,7 +1266,7 @@ Module Mod_VerificationsLWO
 
         ' Epsilon here is pi * sqrt(210000 / FyAcier), not the usual sqrt(235 / FyAcier); for
         ' FyAcier = 355 it is about 76.4.
-        Epsilon = PI * Sqrt(210000 / FyAcier)
+        Epsilon = PI * Sqrt(EYOUNG / FyAcier)
         If lCircular Then
             ' The effective length is the smaller of a multiple of the diagonal from post width
             ' and opening height and a multiple of the opening height; rectangular openings use
@@ -1316,7 +1316,7 @@ Module Mod_VerificationsLWO
         Dim dCoefGammaC As Double
         Dim dCoefGammaM0 As Double = MyBeam.Gamma.GammaM0
         dCoefGammaC = MyBeam.Gamma.GammaC
-        Dim CritBLocaliToril As Double
+        Dim ResConnexion As Double
         Dim Excent As Double
         Dim EpSlab As Double
         Dim iAEff As Double
@@ -1415,7 +1415,7 @@ Module Mod_VerificationsLWO
 
         ' Connector resistance available between the two opening centres, from
         ' ResistanceConnexionEntreXPos.
-        CritBLocaliToril = ResistanceConnexionEntreXPos(MyBeam.Ouvertures.Item(iOuv).xPos, MyBeam.Ouvertures.Item(iOuv + 1).xPos,
+        ResConnexion = ResistanceConnexionEntreXPos(MyBeam.Ouvertures.Item(iOuv).xPos, MyBeam.Ouvertures.Item(iOuv + 1).xPos,
                                                         MyBeam.Gamma.GammaV, MyBeam.Gamma.GammaV2, MyBeam.PorteeH, MyBeam.Dalle)
 
         MGEd = Moments(MyBeam.SecOuv(iOuv))
@@ -1434,7 +1434,7 @@ Module Mod_VerificationsLWO
 
         ' MiAcierEd removes the part carried by the connectors, acting at their arm about the top
         ' tee centroid, and divides the rest by the steel lever arm between the two tee centroids.
-        MiAcierEd = (VEd * DistDispo - CritBLocaliToril * (zGSup + EpSlab - 0.5 * iAEff)) / (MyBeam.SectionSup.Ht - zGInf - zGSup)
+        MiAcierEd = (VEd * DistDispo - ResConnexion * (zGSup + EpSlab - 0.5 * iAEff)) / (MyBeam.SectionSup.Ht - zGInf - zGSup)
         MVoD = Max(Abs(M3c), Abs(MiAcierEd))
         JTDalle = EpSlab - iAEff / 2
 
@@ -1447,8 +1447,8 @@ Module Mod_VerificationsLWO
 
         ' The two post forces differ only in which tee's share is subtracted; their larger
         ' magnitude becomes the post moment MwpEd.
-        Vweb_Ed_Plus = (VEd - 2 * Mbw2) * DistDispo / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
-        Vweb_Ed_Minus = (VEd - 2 * Mby) * DistDispo / 2 + MVoD * Excent - 0.5 * CritBLocaliToril * (JTDalle + zGSup)
+        Vweb_Ed_Plus = (VEd - 2 * Mbw2) * DistDispo / 2 + MVoD * Excent - 0.5 * ResConnexion * (JTDalle + zGSup)
+        Vweb_Ed_Minus = (VEd - 2 * Mby) * DistDispo / 2 + MVoD * Excent - 0.5 * ResConnexion * (JTDalle + zGSup)
         MwpEd = Max(Abs(Vweb_Ed_Plus), Abs(Vweb_Ed_Minus))
 
         ' From here on any stiffening counts, single- or double-sided, as in the steel-only check,
@@ -1745,7 +1745,7 @@ Module Mod_VerificationsLWO
         Dim ResistanceTraction As Double
         Dim ResistanceCompression As Double
         Dim tract As Double
-        Dim VuwkR As Double
+        Dim VplRdNet As Double
         Dim zGInf As Double
         Dim zGSup As Double
 
@@ -1832,12 +1832,12 @@ Module Mod_VerificationsLWO
             ' The larger shear on either side of the opening section; tract is also passed on as
             ' the chord's shear in the buckling check.
             tract = Max(Math.Abs(EffortsT(MyBeam.SecOuv(iOuv), 0)), Math.Abs(EffortsT(MyBeam.SecOuv(iOuv), 1)))
-            VuwkR = (ProfileAireV - MyBeam.Ouvertures.Item(iOuv).Hauteur * MyBeam.SectionSup.Tw) * FyAcier * 1000000.0 / Sqrt(3) / GammaM0
+            VplRdNet = (ProfileAireV - MyBeam.Ouvertures.Item(iOuv).Hauteur * MyBeam.SectionSup.Tw) * FyAcier * 1000000.0 / Sqrt(3) / GammaM0
 
             ' Shear ratio against the plastic resistance of the web beside the opening. It also
             ' feeds the reduced resistances below, the Vierendeel checks and the chord-buckling
             ' bypass.
-            CritereV2 = tract / VuwkR
+            CritereV2 = tract / VplRdNet
 
             '----------------------------------
             ' Interaction Moment- effort tranchant
@@ -2121,7 +2121,7 @@ Module Mod_VerificationsLWO
         ofr = PI ^ 2
         Lambda = 0.5
         Gamma = 1
-        MomentCritiqueLT = ofr * 210000 * 1000000.0 * InertieF / (Lambda * Longueur) ^ 2 * Sqrt((Lambda / Gamma) ^ 2 * InertieW / InertieF + (Lambda * Longueur) ^ 2 * GSHEAR * InertieT / (2072616.924228765 * InertieF))
+        MomentCritiqueLT = ofr * EYOUNG * 1000000.0 * InertieF / (Lambda * Longueur) ^ 2 * Sqrt((Lambda / Gamma) ^ 2 * InertieW / InertieF + (Lambda * Longueur) ^ 2 * GSHEAR * InertieT / (2072616.924228765 * InertieF))
     End Function
     ''' <summary>
     ''' A fixed stiffness constant times Inertie over LongueurF squared; callers pass half the
@@ -2671,7 +2671,7 @@ Module Mod_VerificationsLWO
         Dim Diameter2 As Double
         Dim lRaidiG As Boolean = (MyBeam.Ouvertures.Item(iOuv).RaidissageLongi = Cls_Ouverture.Enu_RaidissageLongi.DoubleSided)
         ep0 = MyBeam.Dalle.Epaisseur
-        Dim wsbemZc As Double
+        Dim ResConnexion As Double
         Dim xO As Double = MyBeam.Ouvertures.Item(iOuv).xPos
         Diameter2 = MyBeam.Ouvertures.Item(iOuv).Largeur
         Dim hs As Double = EpSlab / 2
@@ -2696,8 +2696,8 @@ Module Mod_VerificationsLWO
         End If
 
         ' Résistance de la connexion au droit de l'ouverture
-        wsbemZc = ResistanceConnexionEntreXPos(xO - Diameter2 / 2, xO + Diameter2 / 2, GammaV2, GammaVRd5, MyBeam.PorteeH, MyBeam.Dalle)
-        MvcRd = wsbemZc * (ep0 + zGTeeTop - 0.5 * hs)
+        ResConnexion = ResistanceConnexionEntreXPos(xO - Diameter2 / 2, xO + Diameter2 / 2, GammaV2, GammaVRd5, MyBeam.PorteeH, MyBeam.Dalle)
+        MvcRd = ResConnexion * (ep0 + zGTeeTop - 0.5 * hs)
 
     End Sub
     ''' <summary>
@@ -2849,7 +2849,7 @@ Module Mod_VerificationsLWO
             End If
 
             If Not lSLRaidissageVertical Then
-                Lamda7 = PI * Sqrt(210000 / FyAcier)
+                Lamda7 = PI * Sqrt(EYOUNG / FyAcier)
 
                 Select Case MyBeam.Ouvertures.Item(iOuv).Shape
                     Case Cls_Ouverture.Enu_Shape.OUVERTURECIRCULAIRE
@@ -3089,7 +3089,7 @@ Module Mod_VerificationsLWO
         Dim AreaW7 As Double
         Dim Epsilon As Double
         Dim Azlim As Double
-        Dim Qforcws7 As Double
+        Dim ChiW7 As Double
 
         Eta = OptionsLogiciel.EtaShearBuckling
         RacTrois = Math.Sqrt(3)
@@ -3107,8 +3107,8 @@ Module Mod_VerificationsLWO
         If Lambda7 > Azlim Then
             ' Il faut vérifier le cisaillement
             Kw = Lambda7 / (86.4 * Epsilon)
-            Qforcws7 = CourbeReductionShear(Kw, Eta, False)
-            VbRd = Qforcws7 * AreaW7 * Tw * FyAcier * 1000000.0 / RacTrois / GammaM1
+            ChiW7 = CourbeReductionShear(Kw, Eta, False)
+            VbRd = ChiW7 * AreaW7 * Tw * FyAcier * 1000000.0 / RacTrois / GammaM1
             CritereVb = VEd / VbRd
         Else
             CritereVb = 0
