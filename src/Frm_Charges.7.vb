@@ -705,8 +705,8 @@ Partial Public Class Frm_Charges
             xReel = CSng(xUnivers(MyParAff, xSouris))
             yReel = CSng(yUnivers(MyParAff, ySouris))
             CoordonneesPolaires(xReel, yReel)
-            'LA COORDONNEE ANGULAIRE SE TROUVE DANS YREEL
-            'LE RAYON EST DANS XREEL
+            'LA COORDONNEE ANGULAIRE SE TROUVE DANS XREEL
+            'LE RAYON EST DANS YREEL
             Raw = CSng(xForceRef + (xReel - xInitial))
         Else
             ' On a straight beam, the pixel displacement is divided by the drawing scale CRed.
