@@ -1447,7 +1447,7 @@ FinTrait:
 
                     If lReferenceG Then
 
-                        xSMax = tabPoutres(iPoutreEnCours).Longueur - MaintienLocal.xSections(iCotation) * tabPoutres(iPoutreEnCours).RayCourbe - ((MaintienLocal.nbSectMaintenues - 2 - iCotation) * dSpaceMini)
+                        xSMax = ((MaintienLocal.xSections(MaintienLocal.nbSectMaintenues - 1) - MaintienLocal.xSections(iCotation)) * tabPoutres(iPoutreEnCours).RayCourbe) - ((MaintienLocal.nbSectMaintenues - 2 - iCotation) * dSpaceMini)
                         txt_Cotation.Text = GetStringPolaire(MaintienLocal.xSections(iCotation + 1), MaintienLocal.xSections(iCotation), False)
                     Else
 
@@ -1820,7 +1820,7 @@ FinTrait:
                         MaintienLocal.xSections(iEditCot + 1) = MaintienLocal.xSections(iEditCot) + xSaisie * kUnitLongueur(CInt(indUnitLongueur)) / tabPoutres(iPoutreEnCours).RayCourbe
 
                         If iCotation < MaintienLocal.nbSectMaintenues - 2 Then
-                            If MaintienLocal.xSections(iEditCot + 2) < MaintienLocal.xSections(iEditCot + 1) + dSpaceMini Then
+                            If MaintienLocal.xSections(iEditCot + 2) < MaintienLocal.xSections(iEditCot + 1) + dSpaceMini / tabPoutres(iPoutreEnCours).RayCourbe Then
                                 iRef = MaintienLocal.nbSectMaintenues - 3 - iEditCot
                                 ' If the next section is now too close, the sections after the
                                 ' edited one are spread evenly up to the last section's angle.
@@ -1835,6 +1835,17 @@ FinTrait:
                     Else
 
                         MaintienLocal.xSections(iEditCot + 1) = MaintienLocal.xSections(iEditCot + 2) - xSaisie * kUnitLongueur(CInt(indUnitLongueur)) / tabPoutres(iPoutreEnCours).RayCourbe
+                        ' If the previous section is now too close, sections 1 to k are spread
+                        ' evenly from the first section's angle.
+                        If iEditCot > 0 Then
+                            If MaintienLocal.xSections(iEditCot) > MaintienLocal.xSections(iEditCot + 1) - dSpaceMini / tabPoutres(iPoutreEnCours).RayCourbe Then
+                                iRef = iEditCot
+                                DeltaMoy = (MaintienLocal.xSections(iEditCot + 1) - MaintienLocal.xSections(0)) / (iRef + 1)
+                                For i = 1 To iRef
+                                    MaintienLocal.xSections(i) = MaintienLocal.xSections(0) + i * DeltaMoy
+                                Next i
+                            End If
+                        End If
                     End If
 
                 Else

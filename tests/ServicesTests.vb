@@ -34,4 +34,59 @@ Public Class ServicesTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Restraint window on the curved template (radius 28, span 6.5) with four evenly spread
+    ''' sections; spacing k is opened as a user would and Valeur (m) typed and validated.
+    ''' Returns the section angles.
+    ''' </summary>
+    Private Shared Function CoteCourbe(ByVal lGauche As Boolean, ByVal k As Integer, ByVal Valeur As Double) As Double()
+        Demarre()
+        tabPoutres(iPoutreEnCours) = New Cls_Beam("C")
+        InitialisePoutre(tabPoutres(iPoutreEnCours), 4, Cls_Beam.Enu_Supports.BiAppuyee, Cls_Beam.Enu_ConfigurationHVariable.AxeNeutreHorinzontal, Cls_Beam.Enu_TypeDecoupe.PoutrelleACB, False)
+        With tabPoutres(iPoutreEnCours).MaintienLateral
+            .lContinu = False
+            .AjouteMaintien()
+            .AjouteMaintien()
+        End With
+        iComWnd = Enu_Fenetre.Nulle
+        Using F As New Frm_MaintienLateral()
+            Dim Champ = Function(Nom As String) GetType(Frm_MaintienLateral).GetField(Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim Gere = Sub(Nom As String, e As EventArgs) GetType(Frm_MaintienLateral).GetMethod(Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F, e})
+            Gere("Frm_MaintienLateral_Load", EventArgs.Empty)
+            Champ("lReferenceG").SetValue(F, lGauche)
+            Champ("iCompM").SetValue(F, CShort(-1))
+            Champ("iCotation").SetValue(F, k)                   ' mouse on the label of spacing k
+            Champ("xCotations").SetValue(F, New Single(1) {})
+            Gere("img_Main_MouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+            F.txt_Cotation.Text = (Valeur / kUnitLongueur(indUnitLongueur)).ToString(Globalization.CultureInfo.InvariantCulture)
+            Gere("txt_Cotation_KeyPress", New Windows.Forms.KeyPressEventArgs(Chr(13)))
+            Return CType(Champ("MaintienLocal").GetValue(F), Cls_MaintienLateral).xSections
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub CoteCourbeGaucheLaisseLesSectionsEloignees()
+        Dim x() As Double = CoteCourbe(True, 0, 1.5)             ' sections 1 and 2 stay 2.1 m apart
+        Dim A As Double = tabPoutres(iPoutreEnCours).AnglePoutreCourbe
+        Assert.Equal(-A / 2 + 1.5 / 28, x(1), 9)
+        Assert.Equal(A / 6, x(2), 9)
+    End Sub
+
+    <Fact>
+    Public Sub CoteCourbeGaucheBorneeParLAppui()
+        Dim x() As Double = CoteCourbe(True, 0, 8.0)             ' more than the 6.5 m arc
+        Dim A As Double = tabPoutres(iPoutreEnCours).AnglePoutreCourbe
+        Assert.Equal(-A / 6, x(1), 9)                            ' refused, nothing moves
+        Assert.Equal(A / 2, x(3), 9)
+    End Sub
+
+    <Fact>
+    Public Sub CoteCourbeDroiteRepartitLesSectionsPrecedentes()
+        Dim x() As Double = CoteCourbe(False, 1, 5.0)            ' section 2 moves left of section 1
+        Dim A As Double = tabPoutres(iPoutreEnCours).AnglePoutreCourbe
+        Assert.Equal(A / 2 - 5.0 / 28, x(2), 9)
+        Assert.Equal((x(0) + x(2)) / 2, x(1), 9)
+    End Sub
+
+
 End Class
