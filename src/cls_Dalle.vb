@@ -262,15 +262,16 @@ Public Class cls_Dalle
                              ByRef lModif As Boolean, ByRef lModifBac As Boolean, _
                              ByRef lModifStud As Boolean, ByRef lModifBeton As Boolean)
         ' Same copy as the overload above, but it also reports changes. lModif is raised by
-        ' differences in RebarFy, sLMax, nZones or any of the three zone slots. The deck, concrete
-        ' and connector flags come back from their own transfer calls.
+        ' differences in the thickness, plank thickness, slab type, propping, opening and plank
+        ' flags, RebarFy, sLMax, nZones or any of the three zone slots. The deck, concrete and
+        ' connector flags come back from their own transfer calls.
         lModif = False
-        If Epaisseur <> MyDalle.Epaisseur Then lModif = False
-        If EpPreDalle <> MyDalle.EpPreDalle Then lModif = False
-        If dType <> MyDalle.dType Then lModif = False
-        If lEtaiement <> MyDalle.lEtaiement Then lModif = False
-        If lTremie <> MyDalle.lTremie Then lModif = False
-        If lPreDalle <> MyDalle.lPreDalle Then lModif = False
+        If Epaisseur <> MyDalle.Epaisseur Then lModif = True
+        If EpPreDalle <> MyDalle.EpPreDalle Then lModif = True
+        If dType <> MyDalle.dType Then lModif = True
+        If lEtaiement <> MyDalle.lEtaiement Then lModif = True
+        If lTremie <> MyDalle.lTremie Then lModif = True
+        If lPreDalle <> MyDalle.lPreDalle Then lModif = True
 
         If RebarFy <> MyDalle.RebarFy Then lModif = True
 

@@ -88,5 +88,20 @@ Public Class ServicesTests
         Assert.Equal((x(0) + x(2)) / 2, x(1), 9)
     End Sub
 
+    <Fact>
+    Public Sub TransfertDalleSignaleEpaisseurEtEtaiement()
+        Dim Dalle As cls_Dalle = LitPoutre("composite").Dalle
+        Dim Autre As New cls_Dalle(), lModif, lBac, lStud, lBeton As Boolean
+        Autre.TransfertFrom(Dalle)
+        Autre.Epaisseur = Dalle.Epaisseur + 0.02
+        Dalle.TransfertFrom(Autre, lModif, lBac, lStud, lBeton)
+        Assert.True(lModif)
+        Autre.lEtaiement = Not Dalle.lEtaiement
+        Dalle.TransfertFrom(Autre, lModif, lBac, lStud, lBeton)
+        Assert.True(lModif)
+        Dalle.TransfertFrom(Autre, lModif, lBac, lStud, lBeton)
+        Assert.False(lModif)                                     ' same slab again: no change
+    End Sub
+
 
 End Class
