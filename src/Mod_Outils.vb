@@ -559,11 +559,14 @@ Module Mod_Outils
 
         lZero = "0"c
         ' With no decimals, Math.Round uses round-half-to-even, so 2.5 gives "2" and 3.5 gives
-        ' "4". With decimals, the floor is kept and the rest is formatted below.
+        ' "4". With decimals, the sign is written first, then the floor of the size is kept and
+        ' the rest is formatted below: -1.25 gives "-" + "1" + "." + "25".
         If iDec = 0 Then
             Entier = CInt(Math.Round(Valeur))
         Else
             Valeur = Math.Round(Valeur, iDec)
+            If Valeur < 0 Then Reponse.Append("-")
+            Valeur = Math.Abs(Valeur)
             Entier = CInt(Math.Floor(Valeur))
         End If
         Reponse.Append(Entier.ToString)

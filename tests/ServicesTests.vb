@@ -103,5 +103,13 @@ Public Class ServicesTests
         Assert.False(lModif)                                     ' same slab again: no change
     End Sub
 
+    <Fact>
+    Public Sub FrmReelNegatifEtArrondi()
+        Assert.Equal("3.00", FrmReel(2.996, 2))
+        Assert.Equal("12.5", FrmReel(12.5, 1))
+        Assert.Equal("-1.25", FrmReel(-1.25, 2))
+        Assert.Equal("-0.5", FrmReel(-0.5, 1))
+        Assert.Equal("0.00", FrmReel(-0.001, 2))
+    End Sub
 
 End Class
