@@ -676,10 +676,12 @@ Public Class Cls_BeamModulesFleche
         Dim DifmomDal As Double
         Dim DifmomDal1 As Double
         Dim MomInfP, MomInfP1 As Double
-        ' The top tee and the slab shares are taken from the opening moment, and the slab share is
-        ' also taken from the post moment.
+        ' The top tee, bottom tee and slab shares are taken from the opening moment, and the slab
+        ' share is also taken from the post moment.
         MomSupO = MyModuleCMixte.kNmSup * MmO
         MomSupO1 = MyModuleCMixte.kNmSup * MmO1
+        MomInfP = MyModuleCMixte.kNmInf * MmO
+        MomInfP1 = MyModuleCMixte.kNmInf * MmO1
         MomDalO = MyModuleCMixte.kNmDal * MmO
         MomDalO1 = MyModuleCMixte.kNmDal * MmO1
         MomDalP = MyModuleCMixte.kNmDal * MmP

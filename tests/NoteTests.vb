@@ -107,4 +107,20 @@ Public Class NoteTests
         Assert.Contains("x = 8.000 m", Lignes.First(Function(l) l.Contains("GLT,max")))
     End Sub
 
+    <Fact>
+    Public Sub CompositeOpenCellDeflectionCountsTheBottomTee()
+        Dim Beam As Cls_Beam = LitPoutre("composite")
+        Calcul(Beam)
+        Dim Modules As New Cls_BeamModulesFleche
+        Modules.ConstruireModulesMixte(Beam, False)
+        Dim Drapeaux As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim C As strucModuleCMixte = CType(GetType(Cls_BeamModulesFleche).GetField("ModuleCm", Drapeaux).GetValue(Modules), List(Of strucModuleCMixte))(0)
+        ' The same moment at the opening and at the post and no shear leave only the axial terms
+        ' of the two tees and of the slab.
+        Dim Fleche As Double = CDbl(GetType(Cls_BeamModulesFleche).GetMethod("ParticipationModuleCMixte", Drapeaux).Invoke(Modules, New Object() {C, 1000.0, 1.0, 1000.0, 1.0, 0.0, 0.0}))
+        Dim Attendue As Double = (C.CoefTeAxialSup * C.kNmSup ^ 2 + C.CoefTeAxialInf * C.kNmInf ^ 2 + C.CoefSlabAxial * C.kNmDal ^ 2) * 1000.0
+        Assert.True(C.CoefTeAxialInf * C.kNmInf ^ 2 > 0)
+        Assert.InRange(Fleche / Attendue, 0.999999, 1.000001)
+    End Sub
+
 End Class
