@@ -193,7 +193,7 @@ Partial Module Mod_NoteDeCalcul
 
             ' Longueur de calcul
             AddLigneNDC(DTAB02 & BlocCharges.Item("SLAREA") & " :" & "\T60S = L d = " & _
-                        VB.Format(SurfaceCharge, fmtUnitLongueur(indUnitLongueur)) & _
+                        VB.Format(SurfaceCharge / kUnitLongueur(indUnitLongueur) ^ 2, fmtUnitLongueur(indUnitLongueur)) & _
                         " " & tabUnitLongueur(indUnitLongueur) & "\+2\=")
 
             ' The line is not ended here, so the width "and d = ..." is added to the same line by

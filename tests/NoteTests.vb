@@ -123,4 +123,23 @@ Public Class NoteTests
         Assert.InRange(Fleche / Attendue, 0.999999, 1.000001)
     End Sub
 
+    <Fact>
+    Public Sub LoadedAreaInTheChosenLengthUnit()
+        Dim Beam As Cls_Beam = LitPoutre("cellular")
+        Beam.Chargements(0).SurfacicF = 2000
+        Calcul(Beam)
+        Dim Lignes As New List(Of String)
+        indUnitLongueur = 1
+        Try
+            AAA_EditionNOTEdeCALCUL(False)
+            MyNote.EcrireNote(Lignes)
+            MyNote.Dispose()
+        Finally
+            indUnitLongueur = 0
+        End Try
+        ' Vertical surface load: the top flange length times the loaded width, in cm2.
+        Dim Aire As Double = Beam.LongueurSemelleSup * Beam.LargeurSurfacicLoad / 0.0001
+        Assert.Contains("S = L d = " & Format(Aire, "0.0") & " cm2", Lignes.First(Function(l) l.Contains("S = L d")))
+    End Sub
+
 End Class
