@@ -66,9 +66,9 @@ Partial Module Mod_NoteDeCalcul
                     Param1 = 1 : Param2 = MyBeam.Ouvertures.Count
                     EditionCritereElancementOuverturesPoutreHauteurVariable(MyBeam, Param1, Param2, TABW2, " :\T45")
                 Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
-                    ' For PoutreHV only half the openings are passed. CInt rounds half to even, so
-                    ' 7 openings give 3.5 → 4 and 5 openings give 2.5 → 2.
-                    Param1 = 1 : Param2 = CInt(MyBeam.Ouvertures.Count / 2)
+                    ' For PoutreHV only half the openings are passed, the middle one included when
+                    ' the count is odd: 7 openings give 4 and 5 openings give 3.
+                    Param1 = 1 : Param2 = (MyBeam.Ouvertures.Count + 1) \ 2
                     EditionCritereElancementOuverturesPoutreHauteurVariable(MyBeam, Param1, Param2, TABW2, " :\T45")
 
             End Select

@@ -142,4 +142,35 @@ Public Class NoteTests
         Assert.Contains("S = L d = " & Format(Aire, "0.0") & " cm2", Lignes.First(Function(l) l.Contains("S = L d")))
     End Sub
 
+    ''' <summary>Two-slope beam with five openings, the largest one in the middle, and its note.</summary>
+    Private Function NotePoutreDeuxPentesCinqOuvertures() As List(Of String)
+        Demarre()
+        Dim Fichier As String = CopieSample("tapered")
+        File.WriteAllText(Fichier, File.ReadAllText(Fichier).Replace("   Type      = 2", "   Type      = 3").Replace("   LeftH     = 0.75000", "   LeftH     = 0.60000").Replace("   RightH    = 0.60000", "   RightH    = 0.75000").Replace("   BotLeftH  = 0.37500", "   BotLeftH  = 0.30000"))
+        Dim lOK As Boolean
+        tabPoutres(iPoutreEnCours) = New Cls_Beam("tapered")
+        tabPoutres(iPoutreEnCours).ReadBeamInFile(Fichier, lOK)
+        Assert.True(lOK)
+        Dim Beam As Cls_Beam = tabPoutres(iPoutreEnCours)
+        For i As Integer = 5 To 9 : Beam.Ouvertures.Remove(i) : Next
+        Dim Diametres() As Double = {0.4, 0.45, 0.5, 0.45, 0.4}
+        For i As Integer = 0 To 4
+            Beam.Ouvertures(i).xPos = 1.0 + i
+            Beam.Ouvertures(i).Diametre = Diametres(i)
+        Next
+        Calcul(Beam)
+        AAA_EditionNOTEdeCALCUL(False)
+        Dim Lignes As New List(Of String)
+        MyNote.EcrireNote(Lignes)
+        MyNote.Dispose()
+        Return Lignes
+    End Function
+
+    <Fact>
+    Public Sub TwoSlopeBeamWithFiveOpeningsChecksTheMiddleOneForSlenderness()
+        Dim Lignes As List(Of String) = NotePoutreDeuxPentesCinqOuvertures()
+        ' Opening 3, 500 mm over the 12 mm web.
+        Assert.Contains("= 41.67", Lignes.First(Function(l) l.Contains("Opening slenderness at opening 3")))
+    End Sub
+
 End Class
