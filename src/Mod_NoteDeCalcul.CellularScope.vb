@@ -21,6 +21,9 @@ Partial Module Mod_NoteDeCalcul
 
         ' Opening-related lines are written only when the beam has at least one opening.
         If MyBeam.Ouvertures.Count > 0 Then
+            ' The two Ht/a0 lines of the variable-height types are labelled with the openings
+            ' RatioHsurA0 reads: the first one and the last reference one.
+            Param1 = 1 : Param2 = MyBeam.NombreOuverturesReference
             Select Case MyBeam.Type
                 ' These types get a single Ht/a0 line, taken from the True side of RatioHsurA0.
                 Case Cls_Beam.Enu_TypeBeam.HauteurConstante, Cls_Beam.Enu_TypeBeam.PoutreCourbe, Cls_Beam.Enu_TypeBeam.PoutreMixte
@@ -36,8 +39,8 @@ Partial Module Mod_NoteDeCalcul
                     AddLigneNDC(TABW2 & Bloc("COERATIO") & " H\-t\= / a\-0\= " & Bloc("COEOPENING") & " " & Format(Param1, "0") & " :\T45H\-t\= / a\-0\= = " & Format(Ratio1, "0.00") & RatioStr)
                     RatioStr = ChaineComparaisonHtSurA0(Ratio2)
                     AddLigneNDC(TABW2 & Bloc("COERATIO") & " H\-t\= / a\-0\= " & Bloc("COEOPENING") & " " & Format(Param2, "0") & " :\T45H\-t\= / a\-0\= = " & Format(Ratio2, "0.00") & RatioStr)
-                ' Same output as the PoutreHV branch; only the Param values filled in later differ
-                ' between the two types.
+                ' Same output as the PoutreHV branch; only the reference opening count behind
+                ' Param2 differs between the two types.
                 Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente
                     Ratio1 = MyBeam.RatioHsurA0(True)
                     Ratio2 = MyBeam.RatioHsurA0(False)

@@ -173,4 +173,12 @@ Public Class NoteTests
         Assert.Contains("= 41.67", Lignes.First(Function(l) l.Contains("Opening slenderness at opening 3")))
     End Sub
 
+    <Fact>
+    Public Sub TwoSlopeBeamRatioLinesNameTheirOpenings()
+        Dim Lignes As List(Of String) = NotePoutreDeuxPentesCinqOuvertures()
+        Assert.DoesNotContain(Lignes, Function(l) l.Contains("Ht / a0 at opening 0"))
+        ' Opening 1 at x = 1 m: 0.65 m high for 0.40 m.
+        Assert.Contains("= 1.63", Lignes.First(Function(l) l.Contains("Ht / a0 at opening 1 ")))
+    End Sub
+
 End Class
