@@ -216,7 +216,7 @@ Public Class Frm_EtatOuverturesLWO_NEW
     End Sub
     ''' <summary>
     ''' Shared by Valider and Précédent: both validate, copy the edits to the global beam, flag it
-    ''' as modified only if a value really changed, then close.
+    ''' as modified only if a value really changed, set the window marker for the caller, then close.
     ''' </summary>
     Private Sub cmd_Valider_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Valider.Click, cmd_Precedent.Click
         'Validation de la page
@@ -231,6 +231,16 @@ Public Class Frm_EtatOuverturesLWO_NEW
             ' the beam's modified state alone.
             If lModif Then
                 tabPoutres(iPoutreEnCours).EstModifiee()
+            End If
+
+            ' Outside the wizard Nulle tells the caller the edits were kept; inside it, Previous
+            ' goes back to the slab (composite) or cut step and Next goes on to the restraints.
+            If Not lWizard Then
+                iComWnd = Enu_Fenetre.Nulle
+            ElseIf sender Is cmd_Precedent Then
+                If tabPoutres(iPoutreEnCours).EstPoutreMixte Then iComWnd = Enu_Fenetre.Dalle Else iComWnd = Enu_Fenetre.Decoupe
+            Else
+                iComWnd = Enu_Fenetre.MaintienLateral
             End If
 
             Me.Close()

@@ -94,6 +94,23 @@ Public Class JoinsTests
     End Sub
 
     <Fact>
+    Public Sub RaidisseursLWOValidesRendentLaSuiteAuAppelant()
+        Assert.False(LitPoutre("lwo").EstPoutreMixte)        ' steel beam: Previous goes to the cut step
+        Dim Valide = Function(Appel As Enu_Fenetre, lPrecedent As Boolean) As Enu_Fenetre
+                         iComWnd = Appel
+                         Using F As New Frm_EtatOuverturesLWO_NEW()
+                             Gere(F, "Frm_EtatOuverturesLWO_NEW_Load", EventArgs.Empty)
+                             Dim Bouton As Button = If(lPrecedent, F.cmd_Precedent, F.cmd_Valider)
+                             F.GetType().GetMethod("cmd_Valider_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {Bouton, EventArgs.Empty})
+                         End Using
+                         Return iComWnd
+                     End Function
+        Assert.Equal(Enu_Fenetre.Nulle, Valide(Enu_Fenetre.Nulle, False))                     ' OK from the toolbar
+        Assert.Equal(Enu_Fenetre.Decoupe, Valide(Enu_Fenetre.Decoupe, True))                  ' wizard, Previous
+        Assert.Equal(Enu_Fenetre.MaintienLateral, Valide(Enu_Fenetre.Decoupe, False))          ' wizard, Next
+    End Sub
+
+    <Fact>
     Public Sub BoutTapeDeChargeRepartieDevientSection()
         LitPoutre("cellular")
         Using F As New Frm_Charges()
