@@ -392,6 +392,7 @@ Partial Public Class Frm_DecoupeHVariable
                                                                                                                txt_SDiametreO.TextChanged, _
                                                                                                                txt_SDiametre.TextChanged
         Dim rRV As Double
+        Dim lValide As Boolean
 
         If lBuild Then Exit Sub
         If ValideSaisieTextBox(sender, True, DIAMETREMINI / kUnitLongueur(indUnitDimensions), _
@@ -399,25 +400,33 @@ Partial Public Class Frm_DecoupeHVariable
             sender.ForeColor = ColorError.Couleur
         Else
             sender.ForeColor = ColorOK.Couleur
+            lValide = True
         End If
 
 
-        ' The Select runs after validation whatever its outcome; txt_SDiametre sets origin and end
-        ' together, giving equal diameters along the beam.
+        ' The Select runs after validation whatever its outcome, but only an accepted value is
+        ' stored and regenerates the layout; txt_SDiametre sets origin and end together, giving
+        ' equal diameters along the beam.
         Select Case sender.name
             Case txt_SDiametre.Name
                 Me.tab_ErrP.Item(Enu_Variables.Diametre).SetError(Me.txt_SDiametre, "")
-                Me.DiaSOri = rRV * kUnitLongueur(indUnitDimensions)
-                Me.DiaSExt = rRV * kUnitLongueur(indUnitDimensions)
-                Me.GestionValeurModifiee()
+                If lValide Then
+                    Me.DiaSOri = rRV * kUnitLongueur(indUnitDimensions)
+                    Me.DiaSExt = rRV * kUnitLongueur(indUnitDimensions)
+                    Me.GestionValeurModifiee()
+                End If
             Case txt_SDiametreE.Name
                 Me.tab_ErrP.Item(Enu_Variables.DiametreE).SetError(Me.txt_SDiametreE, "")
-                Me.DiaSExt = rRV * kUnitLongueur(indUnitDimensions)
-                Me.GestionValeurModifiee()
+                If lValide Then
+                    Me.DiaSExt = rRV * kUnitLongueur(indUnitDimensions)
+                    Me.GestionValeurModifiee()
+                End If
             Case txt_SDiametreO.Name
                 Me.tab_ErrP.Item(Enu_Variables.Diametre0).SetError(Me.txt_SDiametreO, "")
-                Me.DiaSOri = rRV * kUnitLongueur(indUnitDimensions)
-                Me.GestionValeurModifiee()
+                If lValide Then
+                    Me.DiaSOri = rRV * kUnitLongueur(indUnitDimensions)
+                    Me.GestionValeurModifiee()
+                End If
         End Select
 
     End Sub

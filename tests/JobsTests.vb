@@ -103,4 +103,27 @@ Public Class JobsTests
         End Using
     End Sub
 
+    Private Shared Function Invoque(ByVal F As Object, ByVal Nom As String, ParamArray Args() As Object) As Object
+        Return F.GetType().GetMethod(Nom, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Args)
+    End Function
+
+    Private Shared Function Champ(ByVal F As Object, ByVal Nom As String) As FieldInfo
+        Return F.GetType().GetField(Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+    End Function
+
+    <Fact>
+    Public Sub TaperedDiameterBelowMinimumIsNotStored()
+        LitPoutre("tapered")
+        Using F As New Frm_DecoupeHVariable
+            F.Show()
+            Dim Origine As Double = CDbl(Champ(F, "DiaSOri").GetValue(F))
+            Dim Boite As TextBox = CType(Ctl(F, "txt_SDiametreO"), TextBox)
+            Boite.Text = "abc"
+            Assert.Equal(Origine, CDbl(Champ(F, "DiaSOri").GetValue(F)), 6)
+            Boite.Text = "0.001"
+            Assert.Equal(Origine, CDbl(Champ(F, "DiaSOri").GetValue(F)), 6)
+            F.Close()
+        End Using
+    End Sub
+
 End Class
