@@ -311,8 +311,8 @@ Public Class Frm_EditBacAcier
         ' height of 0.06 gives 0.12.
         Dim LargeurBac As Double
         '-
-        etq_Etiquette.Text = Listebac(KeyBac).Etiquette
         If KeyBac <> -1 Then
+            etq_Etiquette.Text = Listebac(KeyBac).Etiquette
             LargeurBac = Listebac(KeyBac).h * 2
             Call ListeBac(KeyBac).DrawStyle(e.Graphics, img_Bac.ClientRectangle.Width, img_Bac.ClientRectangle.Height, 0, 0, LargeurBac, Cls_Bac.Enu_VariablesBac.Aucune, 5, True, False, False, ParAff, False, 0.02F, 0)
         End If
@@ -364,6 +364,7 @@ Public Class Frm_EditBacAcier
                 If DemandeConfirmation(strSupprimeTous) Then
                     Grid_Sheets.Rows.Clear()
                     Listebac.Clear()
+                    KeyBac = -1
                     ' Gestion du menu editer
                     lModif = True
                     MenuEnregistrerBase.Enabled = False
@@ -416,6 +417,10 @@ Public Class Frm_EditBacAcier
                             InddRow = InddRow + 1
                         Loop
                     Next j
+                    ' KeyBac was read from the numbers before renumbering; read it again from the
+                    ' row now selected, or none.
+                    KeyBac = -1
+                    Call Grid_Sheets_SelectionChanged(sender, e)
                 End If
             End If
         End If
@@ -536,6 +541,8 @@ Public Class Frm_EditBacAcier
     ''' </summary>
     Private Sub GestionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid_Sheets.Click
         Dim nbCellSel As Integer = Grid_Sheets.GetCellCount(DataGridViewElementStates.Selected)
+        ' A click on an emptied grid selects nothing.
+        If Grid_Sheets.SelectedCells.Count = 0 Then Exit Sub
 
         ' recupere en index et Key     
         IndBac = CInt(Grid_Sheets.Item(Col_Ind.Index, Grid_Sheets.SelectedCells.Item(0).RowIndex).Value)

@@ -126,4 +126,18 @@ Public Class JobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DeckEditorPaintsNothingWithNoProfileSelected()
+        Demarre()
+        Using F As New Frm_EditBacAcier
+            F.Show()
+            Champ(F, "KeyBac").SetValue(F, -1)
+            Dim Img As Control = CType(Ctl(F, "img_Bac"), Control)
+            Using B As New Drawing.Bitmap(100, 100), G As Drawing.Graphics = Drawing.Graphics.FromImage(B)
+                Invoque(F, "img_Bac_Paint", Img, New PaintEventArgs(G, New Drawing.Rectangle(0, 0, 100, 100)))
+            End Using
+            F.Close()
+        End Using
+    End Sub
+
 End Class
