@@ -868,6 +868,9 @@ Partial Public Class Frm_SectionsNewBase
         Dim Reduc As String
         Dim iLigne As Integer
 
+        ' With no steel displayable for the profile there is no row to read, and the section keeps
+        ' its steel.
+        If GridAciers.Rows.Count = 0 Then Exit Sub
         ' If nothing is selected, a row derived from the remembered index is reselected before the
         ' row is read.
         If GridAciers.SelectedCells.Count = 0 Then

@@ -140,4 +140,27 @@ Public Class JobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SectionProfileWithNoSteelShownCannotBeValidated()
+        LitPoutre("cellular")
+        Dim Choix As EnuChoiceAcier = OptionsDataBase.ChoiceSteel
+        Using F As New Frm_SectionsNewBase
+            F.Show()
+            Try
+                Dim Profils As DataGridView = CType(Ctl(F, "Grid_ProfilesSup"), DataGridView)
+                Dim Catalogue As strucCatalogue = CType(Champ(F, "MyCatalogue").GetValue(F), strucCatalogue)
+                Dim Profil As String = CStr(Invoque(F, "NettoieNomProfil", Profils(0, 1).Value.ToString))
+                Dim Section As Cls_SectionNew = Catalogue.Series(CType(Ctl(F, "lst_GammeS"), ListBox).Text).Profiles(Profil)
+                Array.Clear(Section.IndStandart, 0, Section.IndStandart.Length)
+                OptionsDataBase.ChoiceSteel = EnuChoiceAcier.StandardSteelOnly
+                Profils.CurrentCell = Profils(0, 1)
+                Assert.Equal(0, CType(Ctl(F, "GridAciers"), DataGridView).Rows.Count)
+                Assert.False(CType(Ctl(F, "cmd_Valider"), Button).Enabled)
+            Finally
+                OptionsDataBase.ChoiceSteel = Choix
+            End Try
+            F.Close()
+        End Using
+    End Sub
+
 End Class
