@@ -246,8 +246,8 @@ Partial Public Class Frm_DecoupeHVariable
 
     ''' <summary>
     ''' Tests one layout of linearly varying openings against every design criterion and returns
-    ''' False if any of them fails. The checks run in sequence without stopping early, though some
-    ''' blocks are skipped once lPossible is False.
+    ''' False if any of them fails. Too few openings return False at once; the other checks run in
+    ''' sequence without stopping early, though some blocks are skipped once lPossible is False.
     ''' </summary>
     Public Function CasEstPossibleTeConstant(Dia01 As Single, Dia0N As Single, Entraxe As Single, LRef As Single, HO As Single, HE As Single,
                                      DecoupeK As Single, MySection As Cls_Section) As Boolean
@@ -290,7 +290,7 @@ Partial Public Class Frm_DecoupeHVariable
         ' minimum end posts, plus one: a remaining 9000 with spacing 900 gives 10 + 1 = 11
         ' openings.
         nbOuvertures = CInt(Math.Floor((LRef / CosBeta - (Dia01 + Dia0N) / 2 - 2 * WMONTANTMINI / CosBeta) / Entraxe) + 1)
-        If nbOuvertures < LimitesACB.NombreOuverturesMini Then lPossible = False
+        If nbOuvertures < LimitesACB.NombreOuverturesMini Then Return False
 
 
         ' Sum of both end posts divided by two, i.e. the width of each post when the posts are

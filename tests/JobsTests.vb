@@ -112,6 +112,14 @@ Public Class JobsTests
     End Function
 
     <Fact>
+    Public Sub TaperedTeeCheckRejectsSpanWithNoOpening()
+        Dim Beam As Cls_Beam = LitPoutre("tapered")
+        Using F As New Frm_DecoupeHVariable
+            Assert.False(F.CasEstPossibleTeConstant(0.4F, 0.4F, 0.6F, 0.5F, 0.6F, 0.6F, 0.03F, Beam.SectionSup))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TaperedDiameterBelowMinimumIsNotStored()
         LitPoutre("tapered")
         Using F As New Frm_DecoupeHVariable
