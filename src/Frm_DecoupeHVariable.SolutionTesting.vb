@@ -512,8 +512,8 @@ Partial Public Class Frm_DecoupeHVariable
         Select Case iK
             Case Enu_MontantExtremites.MontantExtremiteImpose
                 ' End post imposed at the far end: the first centre is set back from LRef_N by the
-                ' post, the spacings and Dia01/2, all projected onto the horizontal.
-                xPosition = LRef_N - (wMontantBord + (nbOuvertures - 1) * Entraxe + Dia01 / 2.0) * CosBeta
+                ' post, the spacings and half the last diameter Dia0N/2, all projected onto the horizontal.
+                xPosition = LRef_N - (wMontantBord + (nbOuvertures - 1) * Entraxe + Dia0N / 2.0) * CosBeta
             Case Enu_MontantExtremites.MontantOrigineImpose
                 ' Origin post imposed: the first centre is the post plus half the first diameter,
                 ' projected.

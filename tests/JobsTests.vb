@@ -112,6 +112,18 @@ Public Class JobsTests
     End Function
 
     <Fact>
+    Public Sub TaperedLayoutWithEndPostImposedEndsOnThatPost()
+        Dim Beam As Cls_Beam = LitPoutre("tapered")
+        Using F As New Frm_DecoupeHVariable
+            Dim FinImposee As Object = [Enum].Parse(GetType(Frm_DecoupeHVariable).GetNestedType("Enu_MontantExtremites", BindingFlags.NonPublic), "MontantExtremiteImpose")
+            Invoque(F, "GenereMyBeam", Beam, True, 0.6F, 0.6F, 0.3F, 0.5F, 0.6F, 0.25F, FinImposee)
+            Dim Dernier As Cls_Ouverture = Beam.Ouvertures(Beam.Ouvertures.Count - 1)
+            Assert.Equal(0.5, Dernier.Diametre, 6)
+            Assert.Equal(Beam.PorteeH - 0.25, Dernier.xPos + Dernier.Diametre / 2, 4)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TaperedTeeCheckRejectsSpanWithNoOpening()
         Dim Beam As Cls_Beam = LitPoutre("tapered")
         Using F As New Frm_DecoupeHVariable
