@@ -402,7 +402,7 @@ Partial Public Class Cls_Beam
                 iRef = 0
             Else
                 ' For HauteurVariableBiPente beams only half the openings count as reference, so the far end
-                ' is at key Count/2 - 1.
+                ' is at key (Count + 1) \ 2 - 1.
                 iRef = NombreOuverturesReference - 1
             End If
             AlphaOuverture = Espacement / Ouvertures(iRef).Diametre
@@ -514,9 +514,9 @@ Partial Public Class Cls_Beam
     Public ReadOnly Property NombreOuverturesReference As Integer
         Get
             If Type = Enu_TypeBeam.HauteurVariableBiPente Then
-                ' Count / 2 is a Double, and CInt rounds halves to the nearest even number. So 5
-                ' openings give 2, while 7 give 4.
-                Return CInt(Ouvertures.Count / 2)
+                ' The middle opening is counted when the count is odd: 5 openings give 3 and 7
+                ' give 4.
+                Return (Ouvertures.Count + 1) \ 2
             Else
                 Return Ouvertures.Count
             End If

@@ -179,6 +179,8 @@ Public Class NoteTests
         Assert.DoesNotContain(Lignes, Function(l) l.Contains("Ht / a0 at opening 0"))
         ' Opening 1 at x = 1 m: 0.65 m high for 0.40 m.
         Assert.Contains("= 1.63", Lignes.First(Function(l) l.Contains("Ht / a0 at opening 1 ")))
+        ' The far reference opening is the middle one, as with 7 openings.
+        Assert.Contains(Lignes, Function(l) l.Contains("Ht / a0 at opening 3 "))
     End Sub
 
 End Class
