@@ -951,9 +951,9 @@ Partial Module Mod_Verifications
         Dim GammaV As Double
 
         Dim kyT As Double
-        ' In fire, GammaMFeu applies, and the strength factor kyTemp is used only when lTemp is
-        ' set. At normal temperature, kyT is never read.
-        If lIncendie Then
+        ' In fire or at an imposed temperature, GammaMFeu applies, and the strength factor kyTemp
+        ' is used only when lTemp is set; lIncendie only decides where results are stored.
+        If lIncendie Or lTemp Then
             GammaM0 = MyBeam.Gamma.GammaMFeu
             If lTemp Then
                 kyT = kyTemp
@@ -962,6 +962,7 @@ Partial Module Mod_Verifications
             End If
         Else
             GammaM0 = MyBeam.Gamma.GammaM0
+            kyT = 1.0
         End If
 
 
@@ -1004,6 +1005,7 @@ Partial Module Mod_Verifications
                 Else
                     ' Every ratio is written to the table, whether or not it governs. The table is
                     ' indexed by iGauche, while the recorded reference below is iGauche+1.
+                    GammaV = GammaV / kyT
                     MyBeam.Verifications(iverif).tabELURatioShearMontant(iComb, iGauche) = GammaV
                     'Alim table tabRSMontant
                     If MyBeam.Verifications(iverif).ELUCisaillementMontant < GammaV Then

@@ -212,7 +212,7 @@ Partial Module Mod_Verifications
                     ' properties.
                     Case Cls_Beam.Enu_TypeBeam.HauteurVariableMonoPente, Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
                         Call CritereELUStabiliteMontantHVariable(MyBeam, NoCritere, 0, tabEffortsOuv(NoCritere), tabAciersOuv(NoCritere), fy, fu, lReductionFy, AuxDouble, MyReductionE)
-                        Call CritereELUCisaillementMontant(MyBeam, 0, NoCritere, tabEffortsOuv(NoCritere), MRep, VRep, fy, fu, False)
+                        Call CritereELUCisaillementMontant(MyBeam, 0, NoCritere, tabEffortsOuv(NoCritere), MRep, VRep, fy, fu, False, lReductionFy, AuxDouble)
                         Call ParametreELUGorgeMontantHVariable(MyBeam, NoCritere, tabEffortsOuv(NoCritere), tabRepTranchantInf, ZOuverture, Rdy)
                         Call CritereELUVoilementCisaillement(MyBeam, Hourdis, Gwd, NoCritere, 0, tabAciersOuv(NoCritere), tabMomentsOuv(NoCritere), tabEffortsOuv(NoCritere), fy, fu)
                         Call CritereELUSectionsBrutes(MyBeam, NoCritere, 0, tabEffortsOuv(NoCritere), tabAciersOuv(NoCritere), tabMomentsOuv(NoCritere), fy, fu, False, lReductionFy, AuxDouble, tabKi)

@@ -292,4 +292,26 @@ Public Class BeamTests
         Assert.False(Beam.TabMVinterne(1).lELU)
     End Sub
 
+    <Theory>
+    <InlineData("cellular")>
+    <InlineData("tapered")>
+    Public Sub ImposedTemperatureReducesWebPostShear(ByVal Nom As String)
+        Dim Beam As Cls_Beam = LitPoutre(Nom)
+        Dim lExpert As Boolean = InfoACB.lExpert, lReduction As Boolean = OptionsLogiciel.lImposeReduction, Temperature As Double = OptionsLogiciel.ImposedTemp
+        InfoACB.lExpert = True
+        Try
+            OptionsLogiciel.lImposeReduction = False
+            Calcul(Beam)
+            Dim Froid As Double = Beam.Verifications(0).ELUCisaillementMontant
+            Assert.True(Froid > 0)
+            ' At 500 degrees fy is reduced by ky = 0.78, with the fire partial factor, as in the
+            ' other checks of the beam.
+            OptionsLogiciel.lImposeReduction = True : OptionsLogiciel.ImposedTemp = 500
+            Calcul(Beam)
+            Assert.Equal(Froid * Beam.Gamma.GammaMFeu / Beam.Gamma.GammaM0 / ReductionFy(500), Beam.Verifications(0).ELUCisaillementMontant, 6)
+        Finally
+            InfoACB.lExpert = lExpert : OptionsLogiciel.lImposeReduction = lReduction : OptionsLogiciel.ImposedTemp = Temperature
+        End Try
+    End Sub
+
 End Class
