@@ -3195,8 +3195,10 @@ Module Mod_VerificationsLWO
     ''' <summary>
     ''' Composite checks of the sections without openings. Bending uses the composite section with
     ''' the slab depth from EDalleSec when lDegreConnexion is set and the full resistant depth
-    ''' otherwise. Shear and shear buckling are checked on the steel profile alone. The shear side
-    ''' next to openings is chosen as in the steel-only version.
+    ''' otherwise. Shear, shear buckling and, above a shear ratio of 0.5, the bending-shear
+    ''' interaction are checked on the steel profile alone; up to 0.5 the interaction ratio is the
+    ''' composite bending ratio. The shear side next to openings is chosen as in the steel-only
+    ''' version.
     ''' </summary>
     Private Sub CritereELUMixtes_LWOSectionsBrutes(ByRef MyBeam As Cls_Beam,
                                                    ByVal iComb As Integer,
@@ -3284,6 +3286,12 @@ Module Mod_VerificationsLWO
                     MyBeam.VerificationsLWO(iVerif).ELU_BrutV.RatioMax = CritV
                     MyBeam.VerificationsLWO(iVerif).ELU_BrutV.Indice.iCombinaison = iComb
                     MyBeam.VerificationsLWO(iVerif).ELU_BrutV.Indice.iReference = iSec
+                End If
+                ' Interaction flexion - cisaillement, as in the steel-only check
+                If CritV > 0.5 Then
+                    CritMV = MEd / ResistanceInteractionMV(MyBeam.SectionSup, MyBeam.SectionSup.ModulePlastiqueYYProfile, CritV, FyAcier, GammaM0)
+                Else
+                    CritMV = CritM
                 End If
                 MyBeam.VerificationsLWO(iVerif).ELU_BrutMV.TabRatio(iComb, iSec) = CritMV
                 If CritMV > MyBeam.VerificationsLWO(iVerif).ELU_BrutMV.RatioMax Then

@@ -184,9 +184,8 @@ Public Class BeamTests
         Assert.Equal(As_ + bn * x, Aire, 5)
     End Sub
 
-    <Fact>
-    Public Sub CompositeLwoServiceDeflectionAddsTheLiveLoad()
-        ' The composite sample with two isolated openings (type 9), as the deflection window shows it.
+    ''' <summary>The composite sample with two isolated openings (type 9), as the current beam.</summary>
+    Private Function LitPoutreLwoMixte() As Cls_Beam
         Demarre()
         Dim Lignes As New List(Of String), Saute As Boolean
         For Each L As String In File.ReadAllLines(Path.Combine(Samples, "composite.acb"))
@@ -205,6 +204,13 @@ Public Class BeamTests
         tabPoutres(iPoutreEnCours) = New Cls_Beam("lwomixte")
         tabPoutres(iPoutreEnCours).ReadBeamInFile(Fichier, lOK)
         Assert.True(lOK)
+        Return tabPoutres(iPoutreEnCours)
+    End Function
+
+    <Fact>
+    Public Sub CompositeLwoServiceDeflectionAddsTheLiveLoad()
+        ' The composite sample with two isolated openings, as the deflection window shows it.
+        LitPoutreLwoMixte()
         Using F As New Frm_ResultatFleche()
             Dim Drapeaux As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
             F.GetType().GetMethod("Frm_ResultatFleche_Load", Drapeaux).Invoke(F, {F, EventArgs.Empty})
@@ -290,6 +296,27 @@ Public Class BeamTests
         Assert.Equal(2, Beam.TabMVinterne.Count)
         Assert.True(Beam.TabMVinterne(0).lELU)
         Assert.False(Beam.TabMVinterne(1).lELU)
+    End Sub
+
+    <Fact>
+    Public Sub CompositeLwoGrossSectionsCheckBendingWithShear()
+        Dim Beam As Cls_Beam = LitPoutreLwoMixte()
+        Dim lExpert As Boolean = InfoACB.lExpert
+        InfoACB.lExpert = True    ' lets the made-up beam out of the original scope through
+        Try
+            Calcul(Beam)
+        Finally
+            InfoACB.lExpert = lExpert
+        End Try
+        Dim V As struc_VerificationsLWO = Beam.VerificationsLWO(0)
+        Assert.True(V.ELU_BrutM.RatioMax > 0)
+        ' Up to half the plastic shear resistance the interaction ratio is the bending one.
+        For iSec As Integer = 0 To Beam.nSec - 1
+            If Beam.tSec(iSec) <> Cls_Beam.Enu_TypeSection.Ouverture AndAlso V.ELU_BrutV.TabRatio(0, iSec) <= 0.5 Then
+                Assert.Equal(V.ELU_BrutM.TabRatio(0, iSec), V.ELU_BrutMV.TabRatio(0, iSec))
+            End If
+        Next
+        Assert.True(V.ELU_BrutMV.RatioMax >= V.ELU_BrutM.RatioMax)
     End Sub
 
     <Theory>
