@@ -720,21 +720,22 @@ Partial Module Mod_Verifications
 
                 'Gestion des critères d'application pour la couture normale
                 If lDalleIsole Then
-                    ' For an isolated slab, the top layer must carry surface 1 and at least half
-                    ' the minimum. The bottom layer carries whatever surface 0 needs beyond the
-                    ' top layer, again at least half the minimum.
+                    ' For an isolated slab, AsfSupMaxima is the bottom layer, the only one that
+                    ' crosses surface 1 (b-b): it carries surface 1 and at least half the minimum.
+                    ' AsfInfMaxima is the top layer: it carries whatever surface 0 (a-a, crossed by
+                    ' both layers) needs beyond the bottom layer, again at least half the minimum.
                     AsfSupMaxima = System.Math.Max(Asf / 2, RebarMaxSurf(1).AsfSurSf)
                     AsfInfMaxima = System.Math.Max(Asf / 2, RebarMaxSurf(0).AsfSurSf - AsfSupMaxima)
                 Else
-                    ' For other slabs all the computed steel goes to the bottom layer, with at
-                    ' least half the minimum, and the top layer gets none.
+                    ' For other slabs all the computed steel goes to AsfInfMaxima, the single
+                    ' As/sf value, with at least half the minimum, and AsfSupMaxima gets none.
                     AsfInfMaxima = System.Math.Max(Asf / 2, RebarMaxSurf(0).AsfSurSf)
                     AsfSupMaxima = 0
                 End If
 
                 AsfTot = AsfInfMaxima + AsfSupMaxima
                 ' When the two layers together fall short of the minimum, the minimum is
-                ' redistributed. With a single surface all of it goes to the bottom layer.
+                ' redistributed. With a single surface all of it goes to AsfInfMaxima.
                 If AsfTot < Asf Then
                     If AsfTot = 0 Then
                         AsfInfMaxima = Asf / NbSurfPot
@@ -767,7 +768,8 @@ Partial Module Mod_Verifications
                     End If
                 End If
                 ' RebarMax_Moy and RebarMax_Post start with zeroed fields, so any positive layer
-                ' area is recorded. They feed RebarTop and RebarBot respectively.
+                ' area is recorded. They feed RebarTop and RebarBot respectively: AsfInfMaxima is
+                ' the top layer (or the single value) and AsfSupMaxima the bottom layer.
                 If AsfInfMaxima > RebarMax_Moy.AsfSurSf Then
                     RebarMax_Moy.AsfSurSf = AsfInfMaxima
                     RebarMax_Moy.iSection = iListSectionsLocauxMaxi.Item(j)
