@@ -69,9 +69,9 @@ Partial Module Mod_NoteDeCalcul
                     Param1 = 1 : Param2 = MyBeam.Ouvertures.Count
                     EditionCritereElancementOuverturesPoutreHauteurVariable(MyBeam, Param1, Param2, TABW2, " :\T45")
                 Case Cls_Beam.Enu_TypeBeam.HauteurVariableBiPente
-                    ' For PoutreHV only half the openings are passed, the middle one included when
-                    ' the count is odd: 7 openings give 4 and 5 openings give 3.
-                    Param1 = 1 : Param2 = (MyBeam.Ouvertures.Count + 1) \ 2
+                    ' For PoutreHV only the reference half of the openings is passed, the middle
+                    ' one included when the count is odd: 7 openings give 4 and 5 openings give 3.
+                    Param1 = 1 : Param2 = MyBeam.NombreOuverturesReference
                     EditionCritereElancementOuverturesPoutreHauteurVariable(MyBeam, Param1, Param2, TABW2, " :\T45")
 
             End Select
