@@ -103,14 +103,6 @@ Public Class JobsTests
         End Using
     End Sub
 
-    Private Shared Function Invoque(ByVal F As Object, ByVal Nom As String, ParamArray Args() As Object) As Object
-        Return F.GetType().GetMethod(Nom, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Args)
-    End Function
-
-    Private Shared Function Champ(ByVal F As Object, ByVal Nom As String) As FieldInfo
-        Return F.GetType().GetField(Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-    End Function
-
     <Fact>
     Public Sub TaperedLayoutWithEndPostImposedEndsOnThatPost()
         Dim Beam As Cls_Beam = LitPoutre("tapered")

@@ -54,6 +54,16 @@ Public Module Programme
         Return Lignes.Where(Function(l) l.Contains("=") And Not l.Contains("mm")).Max(Function(l) Double.Parse(l.Split("="c)(1), Globalization.CultureInfo.InvariantCulture))
     End Function
 
+    ''' <summary>Calls a private instance method of F (a form's handler, say).</summary>
+    Public Function Invoque(ByVal F As Object, ByVal Nom As String, ParamArray Args() As Object) As Object
+        Return F.GetType().GetMethod(Nom, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Args)
+    End Function
+
+    ''' <summary>A field of F, private or public.</summary>
+    Public Function Champ(ByVal F As Object, ByVal Nom As String) As FieldInfo
+        Return F.GetType().GetField(Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+    End Function
+
     ''' <summary>Runs the program itself with the given arguments, in the test configuration.</summary>
     Public Function LanceProgramme(ByVal Arguments As String, ByVal Repertoire As String) As Integer
         Demarre()

@@ -50,17 +50,15 @@ Public Class ServicesTests
         End With
         iComWnd = Enu_Fenetre.Nulle
         Using F As New Frm_MaintienLateral()
-            Dim Champ = Function(Nom As String) GetType(Frm_MaintienLateral).GetField(Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim Gere = Sub(Nom As String, e As EventArgs) GetType(Frm_MaintienLateral).GetMethod(Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F, e})
-            Gere("Frm_MaintienLateral_Load", EventArgs.Empty)
-            Champ("lReferenceG").SetValue(F, lGauche)
-            Champ("iCompM").SetValue(F, CShort(-1))
-            Champ("iCotation").SetValue(F, k)                   ' mouse on the label of spacing k
-            Champ("xCotations").SetValue(F, New Single(1) {})
-            Gere("img_Main_MouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+            Invoque(F, "Frm_MaintienLateral_Load", F, EventArgs.Empty)
+            Champ(F, "lReferenceG").SetValue(F, lGauche)
+            Champ(F, "iCompM").SetValue(F, CShort(-1))
+            Champ(F, "iCotation").SetValue(F, k)                   ' mouse on the label of spacing k
+            Champ(F, "xCotations").SetValue(F, New Single(1) {})
+            Invoque(F, "img_Main_MouseDown", F, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             F.txt_Cotation.Text = (Valeur / kUnitLongueur(indUnitLongueur)).ToString(Globalization.CultureInfo.InvariantCulture)
-            Gere("txt_Cotation_KeyPress", New Windows.Forms.KeyPressEventArgs(Chr(13)))
-            Return CType(Champ("MaintienLocal").GetValue(F), Cls_MaintienLateral).xSections
+            Invoque(F, "txt_Cotation_KeyPress", F, New Windows.Forms.KeyPressEventArgs(Chr(13)))
+            Return CType(Champ(F, "MaintienLocal").GetValue(F), Cls_MaintienLateral).xSections
         End Using
     End Function
 
