@@ -341,7 +341,7 @@ Partial Module Mod_NoteDeCalcul
             Dim InertieGauchissementYY As Double
             If lRaidisseur Then
                 ' Warping stiffness is computed only for a stiffened tee; the plain tee gets zero.
-                InertieGauchissementYY = InertieGauchissementTeRaidi(InertieFlexionYY, Hm, Tf, tSlStrucRaid)
+                InertieGauchissementYY = InertieGauchissementTeRaidi(InertieFlexionYY, Hm, bf, Tf, tSlStrucRaid)
             Else
                 InertieGauchissementYY = 0
             End If

@@ -2046,7 +2046,7 @@ Module Mod_VerificationsLWO
         InertieT = InertieTeRaidiZTorsion(Hm, bEff, tf, Tw, Rc, Bsl, Tsl)
         InertieY = InertieTeRaidiYFlexion(MyBeam.SectionSup, Hm, lRaidiG, True, Bsl, Tsl)
         If lRaidiG Then
-            InertieW = InertieGauchissementTeRaidi(InertieZ, Hm, tf, Tsl)
+            InertieW = InertieGauchissementTeRaidi(InertieZ, Hm, bEff, tf, Tsl)
         Else
             InertieW = 0
         End If
@@ -2217,10 +2217,12 @@ Module Mod_VerificationsLWO
         InertieTeRaidiZTorsion = Inertie
     End Function
     ''' <summary>
-    ''' Warping constant of a stiffened tee. It is called only for DoubleSided chords; unstiffened
-    ''' chords get zero warping inertia in CritereELUStabiliteMembrure.
+    ''' Warping constant of a stiffened tee, taken as two flanges: the tee flange, of weak-axis
+    ''' inertia Bf^3 Tf / 12, and the stiffener share the chord's InertieMZ, so Iw = (1 - If / Iz) If h^2.
+    ''' It is called only for DoubleSided chords; unstiffened chords get zero warping inertia in
+    ''' CritereELUStabiliteMembrure.
     ''' </summary>
-    Public Function InertieGauchissementTeRaidi(ByVal InertieMZ As Double, ByVal Hm As Double, ByVal Tf As Double, ByVal Tsl As Double) As Double
+    Public Function InertieGauchissementTeRaidi(ByVal InertieMZ As Double, ByVal Hm As Double, ByVal Bf As Double, ByVal Tf As Double, ByVal Tsl As Double) As Double
         'Calcul de l'inertie de gauchissement d'une section en T raidie'
 
         Dim InertZT As Double
@@ -2228,8 +2230,9 @@ Module Mod_VerificationsLWO
         Dim sqrt2 As Double
 
         sqrt2 = Sqrt(2)
+        InertZT = Bf ^ 3 * Tf / 12
 
-        Inertie = (1 - InertZT / InertieMZ) * InertieMZ * (Hm - Tf / 2 - ((1 + sqrt2) * Tsl) / 2)
+        Inertie = (1 - InertZT / InertieMZ) * InertZT * (Hm - Tf / 2 - ((1 + sqrt2) * Tsl) / 2) ^ 2
 
         InertieGauchissementTeRaidi = Inertie
     End Function

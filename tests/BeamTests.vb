@@ -254,6 +254,14 @@ Public Class BeamTests
     End Sub
 
     <Fact>
+    Public Sub StiffenedChordWarpingJoinsFlangeAndStiffener()
+        ' 100 mm tee of an IPE 600 with 12 mm stiffeners: flange 1686 cm4 of Iz = 2365 cm4, 76 mm
+        ' from the stiffeners, so Iw = 1686 (2365 - 1686) / 2365 7.6^2, about 28000 cm6.
+        Dim Iw As Double = Mod_VerificationsLWO.InertieGauchissementTeRaidi(0.00002365, 0.1, 0.22, 0.019, 0.012)
+        Assert.InRange(Iw * 1000000000000.0, 27900, 28100)
+    End Sub
+
+    <Fact>
     Public Sub LwoSlenderWebInPureBendingIsClassThree()
         Dim Beam As Cls_Beam = LitPoutre("lwo")
         ' IPE 600 with a 4.5 mm web in S235: c/t about 114, above the class 2 limit of 83 but
